@@ -1,0 +1,8 @@
+Imports Xunit
+
+Public Class SmokeTests
+    <Fact>
+    Public Sub Runs()
+        Assert.True(True)
+    End Sub
+End Class
