@@ -1031,6 +1031,7 @@ Public Class App : Implements IDisposable
         Else
             Me._statistics = New StatisticalSettings(Me)
         End If
+        If Me.Parameters.Contains("nostats") Then Me._statistics.TrackStatistics = False
 
         ' --- Load our app custom settings. This is done here so its path can be referenced.
         If Me.customSettingsType IsNot Nothing Then
@@ -1235,7 +1236,7 @@ Public Class App : Implements IDisposable
 
             ' --- Save the system settings.
             Me.Settings.System.Save(Of SystemSettings)(Me.Locations.File.System)
-            Me.Statistics.Save(Of SystemSettings)(Me.Locations.File.Statistics)
+            Me.Statistics.Save(Of StatisticalSettings)(Me.Locations.File.Statistics)
             Me.Plugins.Save()
 
             ' --- Clean up locations if there's any.

@@ -9,7 +9,7 @@ Namespace IO
 
     ''' <summary> Class for operations with files. </summary>
     <System.Xml.Serialization.XmlType("VellaZa.Framework.IO.File")>
-    Public NotInheritable Class File
+    Partial Public NotInheritable Class File
 
         ''' <summary> Checks if a file exists. </summary>
         ''' <param name="path"> File path to check. </param>

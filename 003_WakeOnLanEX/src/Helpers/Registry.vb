@@ -1,64 +1,14 @@
-Imports Microsoft.Win32
-
 Namespace Helpers
 
     Friend Class Registry
 
-        ''' <summary>
-        ''' Adds or removes a value under the current user's Run key. Returns True only if that
-        ''' change went through without an exception.
-        ''' </summary>
+        ''' <summary> The Run key helpers of FW.Registry.Common. </summary>
         Friend Shared Function StartWithWindows(name As String, fileName As String, parameters As String, enable As Boolean) As Boolean
-
-            Dim regKey As RegistryKey = Nothing
-            Dim succeeded As Boolean = False
-
-            If parameters Is Nothing Then parameters = ""
-
-            Try
-                ' OpenSubKey returns Nothing if the key is missing. The call below then throws,
-                ' which is caught and reported as False.
-                regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-                If enable Then
-                    ' The path is quoted so spaces in it do not split the command, e.g.
-                    ' "C:\Program Files\App\app.exe" /min.
-                    regKey.SetValue(name, Chr(34) & fileName & Chr(34) & " " & parameters)
-                    succeeded = True
-                Else
-                    ' Passing False means a value that is already absent raises no error, so
-                    ' disabling twice still succeeds.
-                    regKey.DeleteValue(name, False)
-                    succeeded = True
-                End If
-            Catch ex As Exception
-                succeeded = False
-            Finally
-                If regKey IsNot Nothing Then regKey.Close()
-
-            End Try
-
-            Return succeeded
-
+            Return FW.Registry.Common.StartWithWindows(name, fileName, parameters, enable)
         End Function
 
         Friend Shared Function DoesStartWithWindows(name As String) As Boolean
-
-            If name Is Nothing OrElse name.Length = 0 Then Return False
-
-            Dim regKey As RegistryKey = Nothing
-            Dim startKey As Object = Nothing
-
-            Try
-                regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", False)
-                startKey = regKey.GetValue(name, Nothing)
-            Catch ex As Exception
-            Finally
-                If regKey IsNot Nothing Then regKey.Close()
-            End Try
-
-            ' Only the presence of the value is checked, not which program it starts.
-            Return (startKey IsNot Nothing)
-
+            Return FW.Registry.Common.DoesStartWithWindows(name)
         End Function
 
     End Class
