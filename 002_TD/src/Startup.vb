@@ -63,7 +63,7 @@ Public NotInheritable Class Startup
         _app = New App("Twitter Delitter", "GARVIRIO_TWITTERDELITTER", args, Nothing, Nothing, AppExpiryDate, Nothing, Nothing)
         If _app.State.ShouldExit Then Return
 
-        App.Settings.Application.EnablePlugins = Settings.ApplicationSettings.PluginMode.Enabled
+        App.Settings.Application.EnablePlugins = ApplicationSettings.PluginMode.Enabled
 
         '---------------------------------------------------------------------------------------------------------------------------
         'v1.1 - Add Plugin system to the application
@@ -133,54 +133,54 @@ Public NotInheritable Class Startup
 
             Dim filename = App.Locations.File.Custom("AppData-TweetArchive")
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Twitter", _16_TwitterBird_options, "Tweets", "Imported Twitter feed.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Twitter", _16_TwitterBird_options, "Tweets", "Imported Twitter feed.", filename))
             End If
 
             filename = App.Locations.File.Custom("AppData-Queue")
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Twitter", _16_TwitterBird_delete, "Tweets", "Tweet deletion queue.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Twitter", _16_TwitterBird_delete, "Tweets", "Tweet deletion queue.", filename))
             End If
 
             filename = App.Locations.File.Custom("AppData-Score")
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Configuration", magic_wand, "Tweet Scores", "Tweet Score rule sets.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Configuration", magic_wand, "Tweet Scores", "Tweet Score rule sets.", filename))
             End If
 
             filename = App.Locations.File.Custom("AppData-MainListViewData")
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Configuration", table_header, "Main ListView", "Any customised settings for the main ListView.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Configuration", table_header, "Main ListView", "Any customised settings for the main ListView.", filename))
             End If
 
             filename = App.Locations.File.Statistics
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Configuration", chart_pie2, "Statistics", "Application statistics (times launched, etc).", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Configuration", chart_pie2, "Statistics", "Application statistics (times launched, etc).", filename))
             End If
 
             filename = App.Locations.File.Settings
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Configuration", preferences, "Settings", "Main application settings.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Configuration", preferences, "Settings", "Main application settings.", filename))
             End If
 
             filename = App.Locations.File.System
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Configuration", window_size, "Window Metrics", "Application window locations and dimensions.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Configuration", window_size, "Window Metrics", "Application window locations and dimensions.", filename))
             End If
 
             filename = App.Locations.File.Log
             If filename.ExistsOnDisk.Item1 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Configuration", history2, "Log", "Previous session's log.", filename))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Configuration", history2, "Log", "Previous session's log.", filename))
             End If
 
             If App.Locations.Path.Plugins.GetFileCount() > 0 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Plugins", components, "Plugins", "Installed plugins.", App.Locations.Path.Plugins))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Plugins", components, "Plugins", "Installed plugins.", App.Locations.Path.Plugins))
             End If
 
             If App.Locations.Path.Languages.GetFileCount() > 0 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Metadata", components, "Languages", "Installed languages.", App.Locations.Path.Languages))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Metadata", components, "Languages", "Installed languages.", App.Locations.Path.Languages))
             End If
 
             If App.Locations.Path.Themes.GetFileCount() > 0 Then
-                .Locations.Add(New Settings.BackupRestoreSettings.LocationFile("Metadata", components, "Themes", "Installed themes.", App.Locations.Path.Themes))
+                .Locations.Add(New BackupRestoreSettings.LocationFile("Metadata", components, "Themes", "Installed themes.", App.Locations.Path.Themes))
             End If
 
         End With

@@ -534,7 +534,7 @@ End Class
 	End Property
 
 	Private Shared WithEvents ctxSystray As ContextMenuStrip
-	Private Shared WithEvents ctxSystray_ToggleWindow, ctxSystray_Exit As ToolStripMenuItem
+	Friend Shared WithEvents ctxSystray_ToggleWindow, ctxSystray_Exit As ToolStripMenuItem
 
 #End Region
 

@@ -4,9 +4,9 @@
 '
 ' Usage: mono UpdateServer.exe [folder] [port]   (defaults: ./updates beside the exe, 8765)
 ' Publish an update by placing its file at <folder>/<application id>/<version>/<file>, e.g.
-' updates/wakeonlanex/3.1.0.0/Wake On LAN Ex.exe. /updates.json then lists, for each application id,
+' updates/someapp/2.1.0.0/Some App.exe. /updates.json then lists, for each application id,
 ' the highest version folder and the first file in it:
-'   { "wakeonlanex": { "version": "3.1.0.0", "file": "wakeonlanex/3.1.0.0/Wake%20On%20LAN%20Ex.exe" } }
+'   { "someapp": { "version": "2.1.0.0", "file": "someapp/2.1.0.0/Some%20App.exe" } }
 
 Imports System.IO
 Imports System.Net

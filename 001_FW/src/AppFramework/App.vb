@@ -458,7 +458,7 @@ Public Class App : Implements IDisposable
         ''' The path string array containing strings indicating paths that have been created.
         ''' </param>
         Public Sub New(ByVal includesCustom As Boolean,
-                       ByVal paths As Collections.ObjectModel.Collection(Of String))
+                       ByVal paths As Global.System.Collections.ObjectModel.Collection(Of String))
 
             Me._IncludesCustom = includesCustom
 
@@ -468,7 +468,7 @@ Public Class App : Implements IDisposable
             If paths IsNot Nothing AndAlso paths.Count > 0 Then
                 Me._paths = paths
             Else
-                Me._paths = New Collections.ObjectModel.Collection(Of String)
+                Me._paths = New Global.System.Collections.ObjectModel.Collection(Of String)
             End If
 
         End Sub
@@ -477,7 +477,7 @@ Public Class App : Implements IDisposable
         ''' Creates a new instance of the <see cref="AppPathsCreatedEventArgs" /> class.
         ''' </summary>
         Public Sub New()
-            Me._paths = New Collections.ObjectModel.Collection(Of String)
+            Me._paths = New Global.System.Collections.ObjectModel.Collection(Of String)
         End Sub
 
         ''' <summary>
@@ -491,15 +491,15 @@ Public Class App : Implements IDisposable
         ''' <summary>
         ''' The backing property for <see cref="Paths"/>.
         ''' </summary>
-        Private _paths As Collections.ObjectModel.Collection(Of String)
+        Private _paths As Global.System.Collections.ObjectModel.Collection(Of String)
 
         ''' <summary>
         ''' Provides a list of the system paths that were created.
         ''' </summary>
-        Public ReadOnly Property Paths As Collections.ObjectModel.ReadOnlyCollection(Of String)
+        Public ReadOnly Property Paths As Global.System.Collections.ObjectModel.ReadOnlyCollection(Of String)
             Get
                 ' A new read-only wrapper is made on every read; it is not a copy of the list.
-                Return New Collections.ObjectModel.ReadOnlyCollection(Of String)(_paths)
+                Return New Global.System.Collections.ObjectModel.ReadOnlyCollection(Of String)(_paths)
             End Get
         End Property
 
@@ -1585,7 +1585,7 @@ Public Class App : Implements IDisposable
         If Not Me._neverSaveAnything Then
 
             ' --- Set up our folders - Paths, Themes, Plugins, Updates, Logs.
-            Dim foldersCreated As New Collections.ObjectModel.Collection(Of String)
+            Dim foldersCreated As New Global.System.Collections.ObjectModel.Collection(Of String)
 
             ' --- First, create the Application Data path (~\Username\AppData\Local\%PROCESSBASE%)
             Dim result As (Created As Boolean, Existed As Boolean, Path As String) = CreateDirectory(Locations.Path.ApplicationData)
@@ -1658,7 +1658,7 @@ Public Class App : Implements IDisposable
         If Not Me._neverSaveAnything Then
 
             ' --- Set up our custom folders here.
-            Dim foldersCreated As New Collections.ObjectModel.Collection(Of String)
+            Dim foldersCreated As New Global.System.Collections.ObjectModel.Collection(Of String)
 
             ' --- Now do our custom paths
             ' --- Since the typed accessor for the paths and locations really grunts (it's a dictionary),

@@ -138,7 +138,7 @@ Public Class AppForms
             End If
         End If
         If saved Is Nothing AndAlso Has(options, RegisterFormOptions.CenterOnScreen) Then
-            Dim area As Rectangle = Screen.FromControl(form).WorkingArea
+            Dim area As Rectangle = Screen.FromRectangle(form.Bounds).WorkingArea
             form.StartPosition = FormStartPosition.Manual
             form.Location = New Point(area.X + (area.Width - form.Width) \ 2, area.Y + (area.Height - form.Height) \ 2)
         End If

@@ -17,6 +17,7 @@ Namespace AppFramework
         ''' <summary> The severity of an entry. </summary>
         Public Enum LogLevel
             Debug
+            Normal
             Information
             Warning
             ErrorFriendly
@@ -45,7 +46,7 @@ Namespace AppFramework
         Public ReadOnly Property Entries As New List(Of Entry)
 
         ''' <summary> Adds an entry; <paramref name="text"/> and <paramref name="category"/> may be Nothing. </summary>
-        Public Function Add(ByVal text As String, ByVal level As LogLevel, ByVal category As String) As Entry
+        Public Function Add(ByVal text As String, Optional ByVal level As LogLevel = LogLevel.Information, Optional ByVal category As String = Nothing) As Entry
             Dim item As New Entry(text, level, category)
             SyncLock Me.Entries
                 Me.Entries.Add(item)

@@ -48,7 +48,7 @@ Namespace AppFramework
         End Function
 
         ''' <summary> Determines whether any of the switches is present. </summary>
-        Public Function Contains(ByVal names() As String) As Boolean
+        Public Function Contains(ByVal ParamArray names() As String) As Boolean
             Return names.Any(Function(n) Me.Contains(n))
         End Function
 

@@ -29,6 +29,16 @@ Namespace ExtensionMethods
             cueBanners.Add(control, text)
         End Sub
 
+        ''' <summary> Selects and focuses the item, keeping or clearing the other selected items, and scrolls it into view. </summary>
+        <Extension>
+        Public Sub [Select](item As ListViewItem, keepOtherSelections As Boolean, ensureVisible As Boolean)
+            If item Is Nothing OrElse item.ListView Is Nothing Then Return
+            If Not keepOtherSelections Then item.ListView.SelectedItems.Clear()
+            item.Selected = True
+            item.Focused = True
+            If ensureVisible Then item.EnsureVisible()
+        End Sub
+
         ''' <summary> Holds back layout and drawing of the control until ResumeDrawing. </summary>
         <Extension>
         Public Sub SuspendDrawing(control As Control)

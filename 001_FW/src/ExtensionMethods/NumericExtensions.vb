@@ -16,15 +16,20 @@ Namespace ExtensionMethods
 
         ''' <summary> zero, one or many, as the value says; "{value}" in the text becomes the number. </summary>
         <Extension>
-        Public Function ToQuantityString(value As Integer, zero As String, one As String, many As String) As String
+        Public Function ToQuantityString(value As Integer, zero As String, one As String, many As String, Optional provider As IFormatProvider = Nothing) As String
             Dim text = If(value = 0, zero, If(value = 1, one, many))
-            Return If(text, "").Replace("{value}", value.ToString("N0", CultureInfo.CurrentCulture))
+            Return If(text, "").Replace("{value}", value.ToString("N0", If(provider, CultureInfo.CurrentCulture)))
         End Function
 
         ''' <summary> A byte count in the largest fitting unit, e.g. "512 bytes", "1.5 KB", "3.21 GB". </summary>
         <Extension>
         Public Function ToFormattedFilesize(bytes As Long) As String
             Return FormatSize(bytes, sizeUnits.Length - 1, CultureInfo.CurrentCulture, "%size% %unit%")
+        End Function
+
+        <Extension>
+        Public Function ToFormattedFilesize(bytes As Integer) As String
+            Return ToFormattedFilesize(CLng(bytes))
         End Function
 
         <Extension>

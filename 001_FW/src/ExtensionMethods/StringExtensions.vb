@@ -261,6 +261,24 @@ Namespace ExtensionMethods
             Return IO.Directory.GetFiles(path, options)
         End Function
 
+        ''' <summary> The file name of a path, with its extension. </summary>
+        <Extension>
+        Public Function GetFileName(path As String) As String
+            Return Global.System.IO.Path.GetFileName(path)
+        End Function
+
+        ''' <summary> The file name of a path, without its extension. </summary>
+        <Extension>
+        Public Function GetFileNameWithoutExtension(path As String) As String
+            Return Global.System.IO.Path.GetFileNameWithoutExtension(path)
+        End Function
+
+        ''' <summary> The path with its extension replaced ("jso" or ".jso"). </summary>
+        <Extension>
+        Public Function ChangeExtension(path As String, extension As String) As String
+            Return Global.System.IO.Path.ChangeExtension(path, extension)
+        End Function
+
         ''' <summary> The last part of a path: "C:\Data\Logs\" gives "Logs". </summary>
         <Extension>
         Public Function GetLastPath(path As String) As String

@@ -26,10 +26,10 @@ Friend Class AuthenticateTwitter
 
     Private Sub AuthenticateTwitter_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
         Select Case e.KeyCode
-            ' F2 and F3 do nothing in the NotRegistered edition, while F4 works in every edition.
-            Case Keys.F2 : If TD.Common.Features.Edition = TD.Common.Features.Editions.NotRegistered Then Exit Sub
+            ' F2 and F3 do nothing in the Free edition, while F4 works in every edition.
+            Case Keys.F2 : If TD.Common.Features.Edition = TD.Common.Features.Editions.Free Then Exit Sub
                 Me.cmdGoToTwitter.PerformClick(False)
-            Case Keys.F3 : If TD.Common.Features.Edition = TD.Common.Features.Editions.NotRegistered Then Exit Sub
+            Case Keys.F3 : If TD.Common.Features.Edition = TD.Common.Features.Editions.Free Then Exit Sub
                 Me.cmdAuthenticatePin.PerformClick(False)
             Case Keys.F4 : Me.lnkUpgradeInformation_LinkClicked(Me.lnkUpgradeInformation, Nothing)
             Case Keys.Snapshot, Keys.F12 : TD.Common.Gui.ScreenshotForm(Me)

@@ -68,8 +68,8 @@ Friend Class Ebooks
         End If
 
         tbrMain_TweetsToGenerate.Value = Startup.AppSettings.Ebooks.TweetGenerationCount
-        ' Generate refuses to run while the state is still Uninitialized.
-        If Twitter.Ebooks.State = States.StateType.Uninitialized Then Twitter.Ebooks.Initialize()
+        ' Generate refuses to run while the state is still NotReady.
+        If Twitter.Ebooks.State = Twitter.Ebooks.States.NotReady Then Twitter.Ebooks.Initialize()
 
         ' Set only after the stored count has been loaded into the up-down, so that load is not
         ' saved back as a user change.
@@ -112,7 +112,7 @@ Friend Class Ebooks
         enableWindowButton.Text = If(e.Button.Checked, "EBOOKS IS ENABLED", "EBOOKS IS DISABLED")
         enableWindowButton.ToolTip = If(e.Button.Checked, "Disable the eBooks feature...", "Enable the eBooks feature...")
 
-        If e.Button.Checked AndAlso Twitter.Ebooks.State = States.StateType.Uninitialized Then Twitter.Ebooks.Initialize()
+        If e.Button.Checked AndAlso Twitter.Ebooks.State = Twitter.Ebooks.States.NotReady Then Twitter.Ebooks.Initialize()
     End Sub
 
     Private Sub tbrMain_AddBlankTweet_Click(sender As Object, e As EventArgs) Handles tbrMain_AddBlankTweet.Click
@@ -130,7 +130,7 @@ Friend Class Ebooks
         txtTweetDetails_Text.SelectAll()
     End Sub
     Private Sub tbrMain_PostToTwitterFeed_Click(sender As Object, e As EventArgs) Handles tbrMain_PostToTwitterFeed.Click
-        If Features.Edition = Features.EditionType.Free Then Messages.Feat.NotAvailableInFreeEdition() : Exit Sub
+        If Features.Edition = Features.Editions.Free Then Messages.Feat.NotAvailableInFreeEdition() : Exit Sub
 
         If Not Twitter.Auth.IsLoggedIn Then
             If Not [Startup].App.Message(
@@ -342,7 +342,7 @@ Friend Class Ebooks
             Exit Sub
         End If
 
-        If Twitter.Ebooks.State = States.StateType.Uninitialized Then
+        If Twitter.Ebooks.State = Twitter.Ebooks.States.NotReady Then
             [Startup].App.Message("Currently generating tweet information; try again in a few seconds...", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
             Exit Sub
         End If

@@ -50,17 +50,17 @@ Partial Public Class Main
 
     Private Sub lvwTweets_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles lvwTweets.ItemSelectionChanged
         If Startup.AppSettings.Advanced.TweetScoreMatchesFollowsActiveTweet AndAlso
-           TweetScoreMatches.IsAvailable Then
+           Common.Forms.TweetScoreMatches.IsAvailable Then
             ' The scoring window follows the first selected tweet, and it gets Nothing when the
             ' selection is empty.
-            TweetScoreMatches.Tweet = If(lvwTweets.SelectedObjects.Count > 0,
+            Common.Forms.TweetScoreMatches.Tweet = If(lvwTweets.SelectedObjects.Count > 0,
                                          DirectCast(lvwTweets.SelectedObjects(0), Tweet),
                                          Nothing)
         End If
 
         ' This reuses the View Details handler so the details window shows the first selected
         ' tweet.
-        If Startup.AppSettings.Tweets.FollowActiveTweetInTweetDetails AndAlso TweetDetails IsNot Nothing Then
+        If Startup.AppSettings.Tweets.FollowActiveTweetInTweetDetails AndAlso Common.Forms.TweetDetails IsNot Nothing Then
             'If using this setting, and the Tweet Details window exists, then bug that dialog with the selected item..
             ctxTweets_ViewDetails.PerformClick()
         End If
@@ -339,7 +339,7 @@ Partial Public Class Main
 
 #Region "Metro Support"
 
-    Private Sub metroSubscription_PropertyChanged(sender As Object, e As FW.MetroBackend.PropertyChangedEventArgs)
+    Private Sub metroSubscription_PropertyChanged(sender As Object, e As FW.MetroBackend.PropertyChangedEventArgs) Handles metroSubscription.PropertyChanged
         'Setup the gradient panel's colours from the active theme..
         graNoFiltersApplied.MiddleColor = ActiveTheme.Colors.AccentLightest.LightenColor(65)
         graNoFiltersApplied.TitleColor = ActiveTheme.Colors.AccentDark
@@ -554,8 +554,8 @@ Partial Public Class Main
                                        Dim result As String = tweet.Text
 
                                        ' Decoding runs always, or only when the text contains "&"
-                                       ' under WhenRequired. For example, "&amp;" becomes "&".
-                                       If Startup.AppSettings.Advanced.TweetHtmlDecoding = SettingsClasses.Advanced.HtmlDecoding.Always OrElse (Startup.AppSettings.Advanced.TweetHtmlDecoding = SettingsClasses.Advanced.HtmlDecoding.WhenRequired AndAlso result.Contains("&")) Then
+                                       ' under Auto. For example, "&amp;" becomes "&".
+                                       If Startup.AppSettings.Advanced.TweetHtmlDecoding = SettingsClasses.Advanced.HtmlDecoding.Always OrElse (Startup.AppSettings.Advanced.TweetHtmlDecoding = SettingsClasses.Advanced.HtmlDecoding.Auto AndAlso result.Contains("&")) Then
                                            'Results appear pre-decoded..
                                            result = WebUtility.HtmlDecode(tweet.Text)
                                        End If

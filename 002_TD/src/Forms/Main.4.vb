@@ -7,6 +7,19 @@ Namespace Forms
 
 #Region "Windows Form Designer generated code"
 
+        ''' <summary>
+        ''' Builds the window, creates the Sequence that InitializeComponent leaves out, and hooks the handlers
+        ''' that carry no Handles clause.
+        ''' </summary>
+        Public Sub New()
+            InitializeComponent()
+            Sequence = New FW.Forms.Controls.Sequence(components)
+            AddHandler Load, AddressOf Main_Load
+            AddHandler KeyUp, AddressOf Main_KeyUp
+            AddHandler FormClosing, AddressOf Main_FormClosing
+            AddHandler mnuSearch.Click, AddressOf mnuSearch_Click
+        End Sub
+
         'NOTE: The following procedure is required by the Windows Form Designer
         'It can be modified using the Windows Form Designer.  
         'Do not modify it using the code editor.

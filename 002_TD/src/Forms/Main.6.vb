@@ -17,6 +17,7 @@ Partial Public Class Main
 
 #Region " Constants "
 
+    Friend Const WINDOW_TITLE As String = "Twitter Delitter"
 
 #End Region
 
@@ -40,6 +41,8 @@ Partial Public Class Main
 
 #Region " Fields "
 
+    Private WithEvents metroSubscription As FW.MetroBackend.Subscription
+
 #End Region
 
     Private Async Sub tmrAutoLogin_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAutoLogin.Tick
@@ -51,7 +54,7 @@ Partial Public Class Main
         Await Twitter.Auth.SetCredentialsAsync(Nothing, Nothing).ConfigureAwait(True)
         ' If sign-in fails, neither the rate-limit view nor the live stream is started.
         If Twitter.Auth.IsLoggedIn Then
-            If App.Forms.ShouldAutoOpen("RateLimit") Then ShowRateLimits()
+            If App.Forms.ShouldAutoOpen("RateLimit") Then Common.Forms.ShowRateLimits()
             If AppSettings.Twitter.LiveStreamTweets Then
                 Twitter.Service.StartStream()
             End If

@@ -5,8 +5,7 @@ Imports TD.Twitter
 Imports TD.Types
 Imports Tweetinvi.Parameters
 Imports Tweetinvi.Models
-Imports BiQubic.Framework.ExtensionMethods
-Imports FW = BiQubic.Framework
+Imports FW.ExtensionMethods
 
 Namespace Forms
 Partial Class Main
@@ -534,7 +533,7 @@ Partial Class Main
       If tweet.InDeletionQueue Then Continue For
 
       checkedTweets.Add(tweet)
-      Queue.Add(tweet, False)
+      TD.Twitter.Queue.Add(tweet, False)
     Next
 
     ' With UserFired off, handlers that test it treat this unchecking as programmatic, so it

@@ -77,7 +77,7 @@ Friend Class RateLimit
 #End Region 'complete
 
 #Region "Events"
-    Private Sub lvwRateLimits_DoubleClick(sender As Object, e As MouseEventArgs) Handles lvwRateLimits.DoubleClick
+    Private Sub lvwRateLimits_DoubleClick(sender As Object, e As EventArgs) Handles lvwRateLimits.DoubleClick
         If lvwRateLimits.SelectedItems.Count = 0 Then Exit Sub
         ' Only the login placeholder row reacts to a double-click. The refresh runs only if the
         ' login actually succeeded.

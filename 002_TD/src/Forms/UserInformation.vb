@@ -1,4 +1,4 @@
-Imports VellaZa.Framework, TD.Common, TD.Compression, TD.SandDock, TD.ThemeManager, TD.Info, TD.Types, TD.Types.SettingsClasses.UserInformation, TD.Twitter
+Imports FW, TD.Common, TD.Compression, TD.SandDock, TD.ThemeManager, TD.Info, TD.Types, TD.Types.SettingsClasses.UserInformation, TD.Twitter, TD.Twitter.Auth
 Imports FW.ExtensionMethods.StringExtensions, FW.MetroBackend
 Imports Tweetinvi
 Imports Tweetinvi.Models

@@ -31,7 +31,7 @@ Friend Class Handler
 	''' </summary>
 	Friend Shared Sub Initialize()
 		'Add the current form references into the Plugin host
-		_host.Forms._main = My.Forms.Main
+		_host.Forms._main = Common.Forms.Main
 
 		'Launch the plugins
 		For Each pi As AppFramework.Plugins.Plugin In Startup.App.Plugins.List

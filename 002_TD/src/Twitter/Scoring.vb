@@ -53,7 +53,7 @@ Friend Class Scoring
 
     ' While DoNotSave is set, changes to List stay in memory and are not written.
     If Not DoNotSave Then
-      Dim Result As (SavedOK As Boolean, ErrorMessage As String) = SaveAsJson(List, Startup.App.Locations.File.Custom("AppData-Score"), FW.IO.File.Serializer.SerializerOptions.Normal)
+      Dim Result As (SavedOK As Boolean, ErrorMessage As String) = ObjectExtensions.SaveAsJson(List, Startup.App.Locations.File.Custom("AppData-Score"), FW.IO.File.Serializer.SerializerOptions.Normal)
       If Not Result.SavedOK Then
         Startup.App.Logging.Add($"Error saving tweet score data: {Result.ErrorMessage}", FW.AppFramework.Logging.LogLevel.Error)
       End If
@@ -88,7 +88,7 @@ Friend Class Scoring
     If fileName.IsEmpty(True) Then Throw New ArgumentNullException(NameOf(fileName), $"{NameOf(fileName)} is null (Nothing in Visual Basic) or empty.")
     If ruleSet Is Nothing Then Throw New ArgumentNullException(NameOf(ruleSet), $"{NameOf(ruleSet)} is null (Nothing in Visual Basic) or empty.")
 
-    Return SaveAsJson(ruleSet, fileName, FW.IO.File.Serializer.SerializerOptions.Normal)
+    Return ObjectExtensions.SaveAsJson(ruleSet, fileName, FW.IO.File.Serializer.SerializerOptions.Normal)
 
   End Function
 
@@ -102,7 +102,7 @@ Friend Class Scoring
         ' set are removed; separators and untagged fixed items stay in place.
         For i As Integer = .DropDownItems.Count - 1 To 0 Step -1
           If TypeOf .DropDownItems(i) IsNot ToolStripSeparator AndAlso .DropDownItems(i).Tag IsNot Nothing Then
-            RemoveHandler .DropDownItems(i).Click, AddressOf My.Forms.Main.tbrTweets_TweetScore_RuleSet_Click
+            RemoveHandler .DropDownItems(i).Click, AddressOf Common.Forms.Main.tbrTweets_TweetScore_RuleSet_Click
             .DropDownItems.RemoveAt(i)
           End If
         Next
@@ -116,7 +116,7 @@ Friend Class Scoring
             If .Name.IsEmpty(True) Then .Name = "<untitled>"
             ' A single "&" would be read as a mnemonic prefix and hidden, so it is doubled: "Q&A"
             ' is shown as "Q&A" only when passed as "Q&&A".
-            Dim MenuItem As New ToolStripMenuItem(.Name.Replace("&", "&&"), Nothing, New EventHandler(AddressOf My.Forms.Main.tbrTweets_TweetScore_RuleSet_Click)) With {.Tag = List(i)}
+            Dim MenuItem As New ToolStripMenuItem(.Name.Replace("&", "&&"), Nothing, New EventHandler(AddressOf Common.Forms.Main.tbrTweets_TweetScore_RuleSet_Click)) With {.Tag = List(i)}
             MenuItem.ShortcutKeyDisplayString = .Version.ToString()
             If Common.Forms.Main.imlImages.Images.ContainsKey(.ImageKey) Then MenuItem.Image = Common.Forms.Main.imlImages.Images(.ImageKey)
             PopulateToolTip(MenuItem)

@@ -2,7 +2,6 @@ Imports System.Xml.Serialization
 Imports WakeOnLanEX.Enumerations
 Imports WakeOnLanEX.Forms
 Imports WakeOnLanEX.Types
-Imports FW = BiQubic.Framework
 
 Namespace Common
 
@@ -25,6 +24,11 @@ Namespace Common
         Friend Shared Property Settings As WakeOnLanEX.Forms.Settings
 
         Friend Shared Property ActionEditor As WakeOnLanEX.Forms.ActionEditor
+
+        ''' <summary> The older About, entry editor and action editor windows, while one is open. </summary>
+        Friend Shared Property About As WakeOnLanEX.Forms.About
+        Friend Shared Property EditEntry As WakeOnLanEX.Forms.EditEntry
+        Friend Shared Property CustomList As WakeOnLanEX.Forms.CustomActionEditor
 
         ''' <summary>
         ''' Maintains a reference to any device instrumentation forms - keyed against the device

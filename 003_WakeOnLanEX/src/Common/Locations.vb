@@ -13,16 +13,16 @@ Namespace Common
     ''' </summary>
     Friend Shared Function EnablePortableMode() As Boolean
       ' Copy from the AppData directory to the application directory.
-      Dim result As Settings.LocationsSettings.FileResult = App.Locations.CopyAppDataToApp( True, True )
+      Dim result As FW.AppFramework.Settings.LocationsSettings.FileResult = Startup.App.Locations.CopyAppDataToApp( True, True )
       Select Case result
-        Case Settings.LocationsSettings.FileResult.ErrorCreateFile
+        Case FW.AppFramework.Settings.LocationsSettings.FileResult.ErrorCreateFile
           Messages.Portable.CreateFileFailed()
-        Case Settings.LocationsSettings.FileResult.ErrorCopy
+        Case FW.AppFramework.Settings.LocationsSettings.FileResult.ErrorCopy
           Messages.Portable.CopyAppDataToAppFailed()
-        Case Settings.LocationsSettings.FileResult.None
+        Case FW.AppFramework.Settings.LocationsSettings.FileResult.None
           Messages.Portable.CopyAppDataToAppSuccessful()
       End Select
-      Return ( result = Settings.LocationsSettings.FileResult.None )
+      Return ( result = FW.AppFramework.Settings.LocationsSettings.FileResult.None )
     End Function
 
     ''' <summary>
@@ -31,16 +31,16 @@ Namespace Common
     ''' </summary>
     Friend Shared Function DisablePortableMode() As Boolean
       ' Copy from the application directory to the AppData directory.
-      Dim result As Settings.LocationsSettings.FileResult = App.Locations.CopyAppToAppData( True )
+      Dim result As FW.AppFramework.Settings.LocationsSettings.FileResult = Startup.App.Locations.CopyAppToAppData( True )
       Select Case result
-        Case Settings.LocationsSettings.FileResult.ErrorCreateFile
+        Case FW.AppFramework.Settings.LocationsSettings.FileResult.ErrorCreateFile
           Messages.Portable.CreateFileFailed()
-        Case Settings.LocationsSettings.FileResult.ErrorCopy
+        Case FW.AppFramework.Settings.LocationsSettings.FileResult.ErrorCopy
           Messages.Portable.CopyAppToAppDataFailed()
-        Case Settings.LocationsSettings.FileResult.None
+        Case FW.AppFramework.Settings.LocationsSettings.FileResult.None
           Messages.Portable.CopyAppToAppDataSuccessful()
       End Select
-      Return ( result = Settings.LocationsSettings.FileResult.None )
+      Return ( result = FW.AppFramework.Settings.LocationsSettings.FileResult.None )
     End Function
 
     ''' <summary>
@@ -50,6 +50,22 @@ Namespace Common
       Help.Show( Help.OnlineDocumentation.DOMAIN_PRODUCT_PURCHASE )
     End Sub
 #End Region
+
+    ''' <summary> Folders that the older code reads as Locations.Path. </summary>
+    Friend Class Path
+      Friend Shared ReadOnly Property ApplicationData As String
+        Get
+          Return Startup.App.Locations.Path.ApplicationData
+        End Get
+      End Property
+
+      ''' <summary> Folder of the older theme that Common.Theme loads: theme.xml and its images. </summary>
+      Friend Shared ReadOnly Property ActiveTheme As String
+        Get
+          Return Startup.App.Locations.Path.Themes
+        End Get
+      End Property
+    End Class
 
   End Class
 End Namespace

@@ -2,7 +2,7 @@ Option Explicit On
 Option Strict On
 Option Infer Off
 
-Namespace Common
+Namespace Common.Messages
 
     ''' <summary>
     ''' Displays messagebox limited to called functions, to ease debugging.

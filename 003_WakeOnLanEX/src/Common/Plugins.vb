@@ -29,12 +29,12 @@ Namespace Common
 
       ' Initialize the plugins (if any)
       For Each p As FW.AppFramework.Plugins.Plugin In _
-        App.Plugins.List
+        Startup.App.Plugins.List
         ' A failed plugin is logged at Error under "Plugins" and the loop moves on, so one bad
         ' plugin doesn't stop the rest. Nothing is shown to the user.
-        Dim result As FW.AppFramework.Plugins.PluginInitializationResult = App.Plugins.Initialize( p )
+        Dim result As FW.AppFramework.Plugins.PluginInitializationResult = Startup.App.Plugins.Initialize( p )
         If result <> FW.AppFramework.Plugins.PluginInitializationResult.Success Then
-          App.Logging.Add( _
+          Startup.App.Logging.Add( _
             String.Format( _
               "Error initialising plugin {0} ({1}).", _
               p.Name, _

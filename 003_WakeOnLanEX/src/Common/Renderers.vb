@@ -1,4 +1,4 @@
-Imports WakeOnLanEX.FW
+Imports FW
 Imports System.Xml.Serialization
 
 Namespace Common

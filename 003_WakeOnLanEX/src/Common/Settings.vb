@@ -1,7 +1,7 @@
-Imports WakeOnLanEX.FW.MetroBackend
+Imports FW.MetroBackend
 
 Imports System.Xml.Serialization
-Imports WakeOnLanEX.FW
+Imports FW
 
 Namespace Common
 

@@ -147,41 +147,38 @@ Namespace Common
 
 
             ' Currently manually set images from 16x16.
-            Forms.Main.picNoEntries_Donate.Image = GetImage(ImageSize.size16, "16_exclamationmark")
             ' Each control is given an image read from Images16, so every key used here must be
             ' added above first.
             Forms.Main.tbrMain_AddEntry.Image = GetImage(ImageSize.size16, "16_addressbook_add")
             Forms.Main.tbrMain_EditEntry.Image = GetImage(ImageSize.size16, "16_addressbook_edit")
             Forms.Main.tbrMain_RemoveEntry.Image = GetImage(ImageSize.size16, "16_addressbook_remove")
             ' The off image is always set here, whatever the current portable mode.
-            Forms.Main.tbrMain_PortableMode.Image = GetImage(ImageSize.size16, "16_portablemode_off")
+            Forms.Main.tbrMain_Menu_PortableMode.Image = GetImage(ImageSize.size16, "16_portablemode_off")
             Forms.Main.tbrMain_CustomActions.Image = GetImage(ImageSize.size16, "16_customactioneditor")
-            Forms.Main.tbrMain_Settings.Image = GetImage(ImageSize.size16, "16_settings")
+            Forms.Main.tbrMain_Menu.Image = GetImage(ImageSize.size16, "16_settings")
             Forms.Main.tbrMain_About.Image = GetImage(ImageSize.size16, "16_about")
             Forms.Main.tbrMain_Help.Image = GetImage(ImageSize.size16, "16_help")
-            Forms.Main.tbrMain_MinimiseToTray.Image = GetImage(ImageSize.size16, "16_minimise")
             Forms.Main.tbrMain_Action.Image = GetImage(ImageSize.size16, "16_sendaction")
             Forms.Main.tbrMain_Action_WakeUp.Image = GetImage(ImageSize.size16, "16_action_wakeup")
             Forms.Main.tbrMain_Action_LogOff.Image = GetImage(ImageSize.size16, "16_action_logoff")
             Forms.Main.tbrMain_Action_Shutdown.Image = GetImage(ImageSize.size16, "16_action_shutdown")
-            Forms.Main.tbrMain_Action_Message.Image = GetImage(ImageSize.size16, "16_action_message")
+            Forms.Main.ctxSendAction_Message.Image = GetImage(ImageSize.size16, "16_action_message")
             ' This reuses the custom action editor toolbar image.
             Forms.Main.tbrMain_Action_Custom_EditList.Image = GetImage(ImageSize.size16, "16_customactioneditor")
-            Forms.Main.ctxAddressBook_Selection_None.Image = GetImage(ImageSize.size16, "16_selection_none")
-            Forms.Main.ctxAddressBook_Selection_All.Image = GetImage(ImageSize.size16, "16_selection_all")
+            Forms.Main.ctxAddressBook_Entries_Selection_None.Image = GetImage(ImageSize.size16, "16_selection_none")
+            Forms.Main.ctxAddressBook_Entries_Selection_All.Image = GetImage(ImageSize.size16, "16_selection_all")
             ' These reuse the status images, so they depend on the status block above.
-            Forms.Main.ctxAddressBook_Selection_Online.Image = GetImage(ImageSize.size16, "16_status_online")
-            Forms.Main.ctxAddressBook_Selection_Offline.Image = GetImage(ImageSize.size16, "16_status_offline")
+            Forms.Main.ctxAddressBook_Entries_Selection_Online.Image = GetImage(ImageSize.size16, "16_status_online")
+            Forms.Main.ctxAddressBook_Entries_Selection_Offline.Image = GetImage(ImageSize.size16, "16_status_offline")
             Forms.Main.ctxAddressBook_Action.Image = GetImage(ImageSize.size16, "16_sendaction")
             Forms.Main.ctxAddressBook_Action_WakeUp.Image = GetImage(ImageSize.size16, "16_action_wakeup")
             Forms.Main.ctxAddressBook_Action_LogOff.Image = GetImage(ImageSize.size16, "16_action_logoff")
             Forms.Main.ctxAddressBook_Action_Shutdown.Image = GetImage(ImageSize.size16, "16_action_shutdown")
-            Forms.Main.ctxAddressBook_Action_Message.Image = GetImage(ImageSize.size16, "16_action_message")
-            Forms.Main.ctxAddressBook_Columns.Image = GetImage(ImageSize.size16, "16_columneditor")
+            Forms.Main.ctxAddressBook_View_Columns.Image = GetImage(ImageSize.size16, "16_columneditor")
             Forms.Main.ctxAddressBook_Custom.Image = GetImage(ImageSize.size16, "16_custom")
             ' Exit shares the log-off image.
-            Forms.Main.ctxNotifyIcon_Exit.Image = GetImage(ImageSize.size16, "16_action_logoff")
-            Forms.Main.ctxNotifyIcon_HideShowWindow.Image = GetImage(ImageSize.size16, "16_window")
+            Systray.ctxSystray_Exit.Image = GetImage(ImageSize.size16, "16_action_logoff")
+            Systray.ctxSystray_ToggleWindow.Image = GetImage(ImageSize.size16, "16_window")
 
 
             ' Load 32x32.
@@ -198,7 +195,7 @@ Namespace Common
 
 
             ' Currently manually set images from 48x48.
-            Forms.Main.graNoEntries.Image = GetImage(ImageSize.size48, "48_addressbook")
+            Forms.Main.picNoEntries_AddEntry.Image = GetImage(ImageSize.size48, "48_addressbook")
 
         End Function
 
@@ -225,7 +222,6 @@ Namespace Common
             ElseIf form = Enumerations.Form.AutoDiscovery Then
 
                 Active.AutoDiscoveryWindow.Apply(Forms.AutoDiscovery)
-                Active.AutoDiscoveryWindow.GradientPanelTop.Apply(Forms.AutoDiscovery.graTop)
 
             ElseIf form = Enumerations.Form.CustomActionEditor Then
 

@@ -1,7 +1,6 @@
 Imports System.Xml.Serialization
 
-Imports VellaZa.Framework.ExtensionMethods
-Imports FW = VellaZa.Framework
+Imports FW.ExtensionMethods
 Imports WakeOnLanEX.Types
 Imports WakeOnLanEX.Types.SettingsClasses
 Imports WakeOnLanEX.Enumerations
@@ -395,9 +394,9 @@ Friend Class Actions
             customEntries = AddressBooks.Active.Entries
         End If
 
-        ' When an edition is set, the first processed device skips staggering, because the flag is
-        ' cleared after that device.
-        Dim noMACIDInitialized As Boolean = (Common.Features.Edition <> lkEditions.None)
+        ' When a licensed edition is set (any but the unlicensed Free edition), the first processed
+        ' device skips staggering, because the flag is cleared after that device.
+        Dim noMACIDInitialized As Boolean = (Common.Features.Edition <> Common.Features.Editions.Free)
 
         Dim sendsPerDevice As Integer
         Dim staggerWakeUpSettingApplies As Boolean

@@ -1,7 +1,7 @@
-Imports BiQubic.Framework.AppFramework
+Imports FW.AppFramework
 Imports System.Xml.Serialization
-Imports BiQubic.Framework.ExtensionMethods
-Imports BiQubic.Framework.IO.File.Serializer
+Imports FW.ExtensionMethods
+Imports FW.IO.File.Serializer
 Imports WakeOnLanEX.Types
 Imports WakeOnLanEX.Enumerations
 Imports WakeOnLanEX.Types.DeviceClasses
@@ -136,7 +136,7 @@ Namespace Core
 
                 _list.Add(newBook)
             Else
-                Dim bookFiles = Startup.App.Locations.Path.Custom("AppData-AddressBooks").GetFiles(BiQubic.Framework.IO.Directory.SearchOptions.JsonOptions)
+                Dim bookFiles = Startup.App.Locations.Path.Custom("AppData-AddressBooks").GetFiles(FW.IO.Directory.SearchOptions.JsonOptions)
 
                 ' An empty folder gets a new "Main" book saved to disk, so the list is never empty
                 ' after a scan.
@@ -188,7 +188,7 @@ Namespace Core
             Dim fileName = name.MakeFilesystemLegal(True)
             If fileName.IsEmpty(True) Then fileName = "New"
 
-            Dim bookFileName = BiQubic.Framework.IO.File.GetNextUniqueName(Startup.App.Locations.Path.Custom("AppData-AddressBooks"),
+            Dim bookFileName = FW.IO.File.GetNextUniqueName(Startup.App.Locations.Path.Custom("AppData-AddressBooks"),
                                                           $"{fileName}?.jso", " %index%", True).Item1
             book.FileName = bookFileName
             If saveToDisk Then Save(book)
@@ -322,7 +322,7 @@ Namespace Core
                 fileName = book.Name.MakeFilesystemLegal(True)
             End If
             If fileName.IsEmpty(True) Then
-                fileName = BiQubic.Framework.Utility.Randomisation.RandomString(8, True)
+                fileName = FW.Utility.Randomisation.RandomString(8, True)
             End If
             fileName = fileName.ChangeExtension("jso")
 
@@ -472,7 +472,8 @@ Namespace Core
                 Return
             End If
 
-            If Common.Features.Edition = Common.EditionType.Trial Then
+            ' Features.Editions has no Trial edition, so this applies to none of them.
+            If Common.Features.Edition.ToString() = "Trial" Then
                 book.IsReadOnly = False
             End If
 

@@ -141,7 +141,7 @@ Namespace Core
         Dim item As New ListViewItem With {
           .Checked = device.General.IsChecked,
           .ImageKey = "state_unknown",
-          .ToolTipText = If(Settings.Main.Advanced.DisableNotesToolTips = False, device.General.Notes, _empty),
+          .ToolTipText = If(Common.Settings.Main.Advanced.DisableNotesToolTips = False, device.General.Notes, _empty),
           .Tag = device
         }
 
@@ -288,17 +288,17 @@ Namespace Core
     Friend Shared Function InjectCodes(device As Device, text As String) As String
       Dim output As String = text
 
-      output = output.Replace("%ip", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.IP), device.Network.IP))
-      output = output.Replace("%name", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Name), device.General.Name))
-      output = output.Replace("%status", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.InternalState.ConnectionStatus.ToString), device.InternalState.ConnectionStatus.ToString))
-      output = output.Replace("%port", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.Port.ToString), device.Network.Port.ToString))
-      output = output.Replace("%notes", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Notes), device.General.Notes))
-      output = output.Replace("%broadcastaddress", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.BroadcastAddress), device.Network.BroadcastAddress))
-      output = output.Replace("%macid", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.MacID), device.Network.MacID))
-      output = output.Replace("%frontend", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Frontend), device.General.Frontend))
-      output = output.Replace("%group", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Group), device.General.Group))
+      output = output.Replace("%ip", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.IP), device.Network.IP))
+      output = output.Replace("%name", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Name), device.General.Name))
+      output = output.Replace("%status", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.InternalState.ConnectionStatus.ToString), device.InternalState.ConnectionStatus.ToString))
+      output = output.Replace("%port", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.Port.ToString), device.Network.Port.ToString))
+      output = output.Replace("%notes", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Notes), device.General.Notes))
+      output = output.Replace("%broadcastaddress", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.BroadcastAddress), device.Network.BroadcastAddress))
+      output = output.Replace("%macid", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.Network.MacID), device.Network.MacID))
+      output = output.Replace("%frontend", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Frontend), device.General.Frontend))
+      output = output.Replace("%group", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(device.General.Group), device.General.Group))
       ' AutoPing is inserted as an integer string rather than as True or False.
-      output = output.Replace("%autoping", If(Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(CType(device.Network.AutoPing, Boolean).ToInteger(True).ToString), CType(device.Network.AutoPing, Boolean).ToInteger(True).ToString))
+      output = output.Replace("%autoping", If(Common.Settings.Main.Advanced.EncodedUrlEntities, Net.WebUtility.UrlEncode(CType(device.Network.AutoPing, Boolean).ToInteger(True).ToString), CType(device.Network.AutoPing, Boolean).ToInteger(True).ToString))
 
       ' WoLEX specific
       output = output.Replace("%ticks", Environment.TickCount.ToString)
@@ -307,7 +307,7 @@ Namespace Core
       Try
         ' An invalid DateTimeFormatting pattern throws a FormatException; in that case the token
         ' becomes "[datetime error]".
-        output = output.Replace("%datetime", DateTime.Now.ToString(Settings.Main.Advanced.DateTimeFormatting))
+        output = output.Replace("%datetime", DateTime.Now.ToString(Common.Settings.Main.Advanced.DateTimeFormatting))
       Catch ex As Exception
         output = output.Replace("%datetime", "[datetime error]")
       End Try

@@ -3,8 +3,6 @@ Imports WakeOnLanEX.Common.Theme
 Imports WakeOnLanEX.Common.Locations
 Imports WakeOnLanEX.Enumerations
 
-Imports VellaZa.Update
-
 
 Namespace Forms
 Friend Class About
@@ -73,8 +71,7 @@ Friend Class About
 
     Private Sub lnkCheckForUpdate_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkCheckForUpdate.LinkClicked
 
-        Dim mwUpdate As New Updater(Me, "wakeonlanex2", "http://www.softwaresite.example", "Wake On LAN Ex 2", Application.ProductVersion.Substring(0, 4))
-        mwUpdate.CheckForUpdate()
+        Startup.App.Updates.Check()
 
     End Sub
 

@@ -361,7 +361,7 @@ Friend Class ActionEditor
     Private Sub SetAccents(ByVal active As Boolean)
         ' Accent colours are applied only with the Metro toolbar style. The footer colour follows
         ' whether the window is active.
-        If Settings.Main.Gui.ToolbarStyle = Enumerations.ToolbarStyle.Metro Then
+        If Common.Settings.Main.Gui.ToolbarStyle = Enumerations.ToolbarStyle.Metro Then
 
             MetroBackend.ActiveTheme.Apply(Me.tbrActions)
 

@@ -251,12 +251,12 @@ Namespace Forms
                     ' The target name is the book name made filesystem-legal. When that comes out
                     ' empty, the imported file's own name is used. Either way the extension
                     ' becomes .jso inside the AppData-AddressBooks folder.
-                    Dim destFile As String = IO.Path.Combine(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), IO.Path.ChangeExtension(If(Not book.Name.MakeFilesystemLegal(False).IsEmpty(True), book.Name.MakeFilesystemLegal(False), IO.Path.GetFileNameWithoutExtension(dlgOpen.FileName())), ".jso"))
+                    Dim destFile As String = System.IO.Path.Combine(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), System.IO.Path.ChangeExtension(If(Not book.Name.MakeFilesystemLegal(False).IsEmpty(True), book.Name.MakeFilesystemLegal(False), System.IO.Path.GetFileNameWithoutExtension(dlgOpen.FileName())), ".jso"))
 
                     ' A unique name is derived from the source file's name, not from the book
                     ' name, only when the first choice already exists.
                     If destFile.ExistsOnDisk.Item1 Then _
-                        destFile = IO.Path.Combine(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), File.GetNextUniqueName(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), IO.Path.GetFileNameWithoutExtension(dlgOpen.FileName) & "?.jso", " %index%", False).Item1)
+                        destFile = System.IO.Path.Combine(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), File.GetNextUniqueName(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), System.IO.Path.GetFileNameWithoutExtension(dlgOpen.FileName) & "?.jso", " %index%", False).Item1)
 
                     Dim res As (Success As Boolean, ErrorMessage As String) = book.SaveAsJson(destFile, File.Serializer.SerializerOptions.None)
                     If Not res.Success Then
@@ -533,7 +533,7 @@ Namespace Forms
                 destFile = Startup.App.Locations.GetTempFile("jso", "tmp", True)
                 If destFile.IsEmpty(True) Then Startup.App.Message("Error asking the operating system if it could create a temporary empty file.|Ensure WoLEX3 has write permissions to the system's Temp directory.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
             Else
-                Dim fileName As String = IO.Path.GetFileName(book.RemoteSource.Url())
+                Dim fileName As String = System.IO.Path.GetFileName(book.RemoteSource.Url())
                 If Not fileName.IsEmpty(True) Then fileName = fileName.MakeFilesystemLegal(False)
                 If fileName.IsEmpty(True) Then
                     fileName = book.Name.MakeFilesystemLegal(False)
@@ -545,7 +545,7 @@ Namespace Forms
                 ' The file name comes from the last URL segment and the extension is forced to
                 ' .jso. A URL ending in /books/office.json is stored as office.jso. When the
                 ' segment is empty after legalising, the book name is used instead.
-                destFile = IO.Path.Combine(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), IO.Path.ChangeExtension(fileName, ".jso"))
+                destFile = System.IO.Path.Combine(Startup.App.Locations.Path.Custom("AppData-AddressBooks"), System.IO.Path.ChangeExtension(fileName, ".jso"))
             End If
 
             ' This check happens before any file is deleted or any book removed, so answering No
@@ -563,7 +563,7 @@ Namespace Forms
 
             Try
                 My.Computer.Network.DownloadFile(book.RemoteSource.Url(), destFile, userName, password)
-            Catch ex As Security.SecurityException
+            Catch ex As System.Security.SecurityException
                 If userName.IsEmpty(True) AndAlso password.IsEmpty(True) Then
                     Startup.App.Message(String.Format("The server requires a username/password.||    Error: {0}", ex.Message), Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
                 Else

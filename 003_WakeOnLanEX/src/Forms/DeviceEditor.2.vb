@@ -1,8 +1,8 @@
-Imports BiQubic.Framework
-Imports BiQubic.Framework.ExtensionMethods
+Imports FW
+Imports FW.ExtensionMethods
 Imports System.Net
 Imports System.Net.NetworkInformation
-Imports FW = BiQubic.Framework
+Imports FW.MetroBackend
 Imports WakeOnLanEX.Common
 Imports WakeOnLanEX.Core
 Imports WakeOnLanEX.Enumerations
@@ -12,7 +12,7 @@ Imports WakeOnLanEX.Types.DeviceClasses.Network
 Imports WakeOnLanEX.Types.DeviceClasses.History
 Imports System.Threading
 Imports WakeOnLanEX.Types.DeviceClasses
-Imports BiQubic.Framework.Forms.Controls
+Imports FW.Forms.Controls
 
 Namespace Forms
 

@@ -156,7 +156,7 @@ Namespace Forms
 		Private Sub SetAccents(active As Boolean)
 			' All accent colours change only with the Metro toolbar style; other styles leave the
 			' form as it is.
-			If Settings.Main.Gui.ToolbarStyle = ToolbarStyle.Metro Then
+			If Common.Settings.Main.Gui.ToolbarStyle = ToolbarStyle.Metro Then
 				Me.graMenu.StartColor = If(active, MetroBackend.ActiveTheme.Colors.Accent, MetroBackend.ActiveTheme.Colors.ControlLightLight)
 				Me.graMenu.BackColor = If(active, MetroBackend.ActiveTheme.Colors.Accent, MetroBackend.ActiveTheme.Colors.ControlLightLight)
 				Me.graBottom.BackColor = If(active, MetroBackend.ActiveTheme.Colors.AccentLight, MetroBackend.ActiveTheme.Colors.ControlLightLight)
@@ -326,7 +326,7 @@ Namespace Forms
 
 			' A ticked box takes the global send count, so a device's own count is replaced by the
 			' current setting on every save.
-			Me.Device.Network.TotalSends = If(Me.chkNetwork_SendMultipleWakeUps.Checked, Settings.Main.Advanced.TotalWakeUpSends, 1)
+			Me.Device.Network.TotalSends = If(Me.chkNetwork_SendMultipleWakeUps.Checked, Common.Settings.Main.Advanced.TotalWakeUpSends, 1)
 			Me.Device.Network.AutoPing = Me.chkNetwork_AutoPing.Checked
 			Me.Device.Network.AutoPingShowNotification = Me.chkNetwork_AutoPing_ShowNotification.Checked
 

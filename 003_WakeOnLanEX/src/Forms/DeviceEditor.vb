@@ -1,10 +1,9 @@
 Imports System.Net.Mail
 Imports System.Net.NetworkInformation
 Imports System.Threading
-Imports VellaZa.Framework
-Imports VellaZa.Framework.Extensions
-Imports VellaZa.Framework.Forms.Extensions
-Imports FW = VellaZa.Framework
+Imports FW
+Imports FW.Extensions
+Imports FW.Forms.Extensions
 Imports WakeOnLanEX.Controls
 Imports WakeOnLanEX.DLLs
 Imports WakeOnLanEX.Enumerations

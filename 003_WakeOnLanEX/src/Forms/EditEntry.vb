@@ -68,16 +68,16 @@ Friend Class EditEntry
         ' added before the save.
         If Me._editType = WakeOnLanEX.Enumerations.EditType.AddEntry Then
 
-            Core.AddressBook.Add(Me._entry)
+            Core.Devices.Add(Me._entry.ToDevice())
 
         End If
 
-        Core.AddressBook.Save()
-        Core.AddressBook.Display(Common.Forms.Main.lvwAddressBook)
+        Core.AddressBooks.Save()
+        Core.Devices.Display(Common.Forms.Main.lvwAddressBook)
 
         If Common.Settings.Main.Network.PingAddressBookEntries = True Then
 
-            Core.Ping.StartTimer()
+            Network.Ping.StartTimer()
 
         End If
 

@@ -92,7 +92,7 @@ Public Class InstrumentationCounters : Inherits MetroForm
 #Region " Event Handlers "
 
     Private Sub InstrumentationCounters_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call App.Forms.Register(Me, FW.AppFramework.AppForms.RegisterFormOptions.Default)
+        Call Startup.App.Forms.Register(Me, FW.AppFramework.AppForms.RegisterFormOptions.Default)
 
         ' Initialize window buttons...
         Me.refreshWindowButton = New FW.Forms.Controls.Metro.WindowButtons.TextButton("REFRESH", "Refresh the category counters list...")
@@ -131,7 +131,7 @@ Public Class InstrumentationCounters : Inherits MetroForm
         Me.SelectedCounter = If(Me.lvwCategories.SelectedItems.Count > 0, DirectCast(Me.lvwCategories.SelectedItems(0).Tag, PerformanceCategoryAndCounter), Nothing)
     End Sub
 
-    Private Sub lvwCategories_DoubleClick(sender As Object, e As MouseEventArgs) Handles lvwCategories.DoubleClick
+    Private Sub lvwCategories_DoubleClick(sender As Object, e As EventArgs) Handles lvwCategories.DoubleClick
         If Me.lvwCategories.SelectedItems.Count = 0 Then Exit Sub
 
         ' Add current item to the selected listview...
@@ -161,7 +161,7 @@ Public Class InstrumentationCounters : Inherits MetroForm
         If Me._selectedCounter Is Nothing Then Exit Sub
 
         ' Show current description in a dialog apart...
-        Call App.Message(Me._selectedCounter.Counter.CounterHelp, String.Format("{0}: {1}", Me._selectedCounter.PerfCounter.Parent.Category, Me._selectedCounter.Counter.CounterName), MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
+        Call Startup.App.Message(Me._selectedCounter.Counter.CounterHelp, String.Format("{0}: {1}", Me._selectedCounter.PerfCounter.Parent.Category, Me._selectedCounter.Counter.CounterName), MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
     End Sub
 
 #End Region

@@ -36,13 +36,13 @@ Partial Public Class Main : Inherits MetroForm
     splitContainer.Panel2Collapsed = True
 
     ' Initialise column editor
-    If Settings.Main.Advanced.SuppressNotWritableWarning Then
+    If Common.Settings.Main.Advanced.SuppressNotWritableWarning Then
     End If
     ' A failure while setting up columns is logged and loading carries on with whatever columns
     ' exist.
     Try
       ColumnEditor = New FW.ColumnEditor(lvwAddressBook, Startup.App.Locations.File.Custom("Columns"))
-      Settings.PopulateDefaultColumns()
+      Common.Settings.PopulateDefaultColumns()
       ColumnEditor.Load(Startup.App.Locations.File.Custom("Columns"))
       ColumnEditor.DisplayColumns()
     Catch ex As Exception
@@ -66,7 +66,7 @@ Partial Public Class Main : Inherits MetroForm
     graNoEntries.EndColor = Color.White
 
     ' Set safe exit timer to user-defined interval
-    tmrSafeExit.Interval = Settings.Main.Advanced.SafeExitInterval
+    tmrSafeExit.Interval = Common.Settings.Main.Advanced.SafeExitInterval
 
     ' Load multiple address book stuff
     If Features.MultipleAddressBooks Then
@@ -83,14 +83,14 @@ Partial Public Class Main : Inherits MetroForm
     Gui.DisplayPortableMode()
 
     ' Apply user-defined settings
-    Settings.Apply(True)
+    Common.Settings.Apply(True)
 
     ' Add control draggers
     AddFormDragger(tbrMain, graInstrumentation, graNoEntries, labNoEntries_Body, picNoEntries_AddEntry)
 
     ' 'Or' evaluates both sides; either the setting or one of the command-line switches starts the
     ' window minimised.
-    If Settings.Main.Startup.StartMinimised Or
+    If Common.Settings.Main.Startup.StartMinimised Or
        Startup.App.Parameters.Contains("minimize", "minimise", "hidden", "hide", "boot") Then
       WindowState = FormWindowState.Minimized
       ' This timer is also switched off in FormClosing so it cannot fire during shutdown.
@@ -107,10 +107,10 @@ Partial Public Class Main : Inherits MetroForm
     Catch ex As Exception
     End Try
 
-    If Settings.Main.Network.PingAddressBookEntries Then
+    If Common.Settings.Main.Network.PingAddressBookEntries Then
       ' The ping handler is called directly with Nothing for sender and args, so it must not rely
       ' on either.
-      If Settings.Main.Network.PingAddressBookEntriesAtStartup Then Network.Ping.PingTimer_Elapsed(Nothing, Nothing)
+      If Common.Settings.Main.Network.PingAddressBookEntriesAtStartup Then Network.Ping.PingTimer_Elapsed(Nothing, Nothing)
     End If
 
     ' Check for registered plugin version checks
@@ -122,8 +122,8 @@ Partial Public Class Main : Inherits MetroForm
   End Sub
 
   Private Sub Main_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
-    If Settings.Main.Advanced.AutoSizeLastColumn Then
-      lvwAddressBook.SetLastColumnSize(FW.Forms.Controls.ListView.ColumnSizeFlag.Last, Settings.Main.Advanced.AutoSizeLastColumnPadding)
+    If Common.Settings.Main.Advanced.AutoSizeLastColumn Then
+      lvwAddressBook.SetLastColumnSize(FW.Forms.Controls.ListView.ColumnSizeFlag.Last, Common.Settings.Main.Advanced.AutoSizeLastColumnPadding)
     End If
     ' The banner is brought to the front again because resizing can leave it behind the list.
     If graNoEntries.Visible Then graNoEntries.BringToFront()
@@ -134,8 +134,8 @@ Partial Public Class Main : Inherits MetroForm
 
     ' The override colour is used only when it is enabled and not an empty colour; otherwise the
     ' theme accent is used.
-    Dim tmpColor As Color = If(Settings.Main.Gui.EnableOverrideAccentColour AndAlso Settings.Main.Gui.OverrideAccentColour.IsEmpty = False,
-                               Settings.Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
+    Dim tmpColor As Color = If(Common.Settings.Main.Gui.EnableOverrideAccentColour AndAlso Common.Settings.Main.Gui.OverrideAccentColour.IsEmpty = False,
+                               Common.Settings.Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
 
     labInstrumentation_UptimeValue.ForeColor = tmpColor
     labInstrumentation_ProcessesValue.ForeColor = tmpColor
@@ -148,8 +148,8 @@ Partial Public Class Main : Inherits MetroForm
 
     labNoEntries_Title.ForeColor = tmpColor
     labNoEntries_Body.ForeColor = tmpColor
-    graNoEntries.StartColor = If(Settings.Main.Gui.EnableOverrideAccentColour AndAlso Settings.Main.Gui.OverrideAccentColour.IsEmpty = False,
-                                 Settings.Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
+    graNoEntries.StartColor = If(Common.Settings.Main.Gui.EnableOverrideAccentColour AndAlso Common.Settings.Main.Gui.OverrideAccentColour.IsEmpty = False,
+                                 Common.Settings.Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
   End Sub
 
   Private Sub Main_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
@@ -166,8 +166,8 @@ Partial Public Class Main : Inherits MetroForm
 
     ' The gradient keeps the accent colour while inactive, unlike the labels above, which turn
     ' grey.
-    graNoEntries.StartColor = If(Settings.Main.Gui.EnableOverrideAccentColour AndAlso Settings.Main.Gui.OverrideAccentColour.IsEmpty = False,
-                                 Settings.Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
+    graNoEntries.StartColor = If(Common.Settings.Main.Gui.EnableOverrideAccentColour AndAlso Common.Settings.Main.Gui.OverrideAccentColour.IsEmpty = False,
+                                 Common.Settings.Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
   End Sub
 
   Private Sub Main_OnMinimizeButtonClicked(ByVal sender As Object, e As MinimizeButton.OnMinimizeEventArgs) Handles MyBase.OnMinimizeButtonClicked
@@ -181,9 +181,9 @@ Partial Public Class Main : Inherits MetroForm
         tbrMain_Help.PerformClick()
       Case Keys.W
         If e.Control Then
-          If Settings.Main.Gui.CtrlWAction = Types.SettingsClasses.Gui.CtrlWActions.MinimiseApplication Then
+          If Common.Settings.Main.Gui.CtrlWAction = Types.SettingsClasses.Gui.CtrlWActions.MinimiseApplication Then
             Keyboard.Perform(Enumerations.KeyAction.App_Minimise)
-          ElseIf Settings.Main.Gui.CtrlWAction = Types.SettingsClasses.Gui.CtrlWActions.ExitApplication Then
+          ElseIf Common.Settings.Main.Gui.CtrlWAction = Types.SettingsClasses.Gui.CtrlWActions.ExitApplication Then
             Keyboard.Perform(Enumerations.KeyAction.App_Close)
           End If
         End If
@@ -198,7 +198,7 @@ Partial Public Class Main : Inherits MetroForm
         ' Escape is left to the list while a label is being edited, so it cancels the edit there.
         If lvwAddressBook.IsEditingLabel = False Then
           If e.Alt = False AndAlso e.Control = False AndAlso e.Shift = False Then
-            Keyboard.Perform(Settings.Main.Keyboard.KeyEscape)
+            Keyboard.Perform(Common.Settings.Main.Keyboard.KeyEscape)
           End If
         End If
       Case Keys.F3
@@ -222,8 +222,8 @@ Partial Public Class Main : Inherits MetroForm
 
     ' A safe exit is needed when forced, or when instrumentation was used and SafeExitInterval is
     ' above zero; the close is then cancelled so the safe exit timer can finish it later.
-    If Settings.Main.Advanced.ForceSafeExit OrElse (Core.Devices.InstrumentationWasUsed AndAlso
-       Settings.Main.Advanced.SafeExitInterval > 0) Then
+    If Common.Settings.Main.Advanced.ForceSafeExit OrElse (Core.Devices.InstrumentationWasUsed AndAlso
+       Common.Settings.Main.Advanced.SafeExitInterval > 0) Then
       e.Cancel = True
       ' A repeat close during shutdown stays cancelled and returns here, so the timers and busy
       ' indicator are not restarted.
@@ -256,8 +256,8 @@ Partial Public Class Main : Inherits MetroForm
     Network.Ping.StopTimer()
 
     ' Perform a safe exit if required, otherwise exit immediately
-    If Settings.Main.Advanced.ForceSafeExit OrElse (Core.Devices.InstrumentationWasUsed AndAlso
-       Settings.Main.Advanced.SafeExitInterval > 0) Then
+    If Common.Settings.Main.Advanced.ForceSafeExit OrElse (Core.Devices.InstrumentationWasUsed AndAlso
+       Common.Settings.Main.Advanced.SafeExitInterval > 0) Then
       ' The timer interval was set from SafeExitInterval during load.
       tmrSafeExit.Enabled = True
     Else
@@ -283,7 +283,7 @@ Partial Public Class Main : Inherits MetroForm
   Private Sub tbrMain_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles tbrMain.MouseLeave
     ' The hover toolbar hides only when the pointer has left the form's client area, not just the
     ' toolbar.
-    If Settings.Main.Gui.ShowAddressBookToolBar = False AndAlso Settings.Main.Gui.ShowAddressBookToolBarOnHover AndAlso Not RectangleToScreen(DisplayRectangle).Contains(MousePosition) Then
+    If Common.Settings.Main.Gui.ShowAddressBookToolBar = False AndAlso Common.Settings.Main.Gui.ShowAddressBookToolBarOnHover AndAlso Not RectangleToScreen(DisplayRectangle).Contains(MousePosition) Then
       tbrMain.Visible = False
     End If
   End Sub
@@ -322,7 +322,7 @@ Partial Public Class Main : Inherits MetroForm
 
     ' The importer is picked by the file's extension with its dot removed, so "book.csv" looks up
     ' "csv"; the filter chosen in the dialog is not used.
-    Dim imported As Core.ImportExport.Import.IImport = Core.ImportExport.Pools.GetImporterForExtension(IO.Path.GetExtension(dlgOpen.FileName).Replace(".", ""))
+    Dim imported As Core.ImportExport.Import.IImport = Core.ImportExport.Pools.GetImporterForExtension(System.IO.Path.GetExtension(dlgOpen.FileName).Replace(".", ""))
     If imported Is Nothing Then Messages.Import.NoImporterFoundForExtension() : Exit Sub
     Dim importResult As Core.ImportExport.Import.ImportResult = imported.Perform(dlgOpen.FileName)
 
@@ -354,7 +354,7 @@ Partial Public Class Main : Inherits MetroForm
 
     ' The exporter is picked by the extension typed or added to the file name, not by the filter
     ' index.
-    Dim exported As Core.ImportExport.Export.IExport = Core.ImportExport.Pools.GetExporterForExtension(IO.Path.GetExtension(dlgSave.FileName).Replace(".", ""))
+    Dim exported As Core.ImportExport.Export.IExport = Core.ImportExport.Pools.GetExporterForExtension(System.IO.Path.GetExtension(dlgSave.FileName).Replace(".", ""))
     If exported Is Nothing Then Messages.Export.NoExporterFoundForExtension() : Exit Sub
 
     Dim toExport As New List(Of Types.Device)
@@ -364,7 +364,7 @@ Partial Public Class Main : Inherits MetroForm
     Next
 
     Dim exportResult As Enumerations.ExportResult = exported.Perform(dlgSave.FileName, toExport.AsReadOnly())
-    If exportResult = Enumerations.ExportResult.Successful Then
+    If exportResult = Enumerations.ExportResult.OK Then
       Messages.Export.ExportSuccessful()
     Else
       Messages.Export.ExportFailed(exportResult)
@@ -396,7 +396,7 @@ Partial Public Class Main : Inherits MetroForm
                                                                                          If(dev.Network.MacID.IsNotEmpty, dev.Network.MacID, "<no mac>")) & vbNewLine
       End If
     Next
-    If Settings.Main.Advanced.ConfirmDeviceRemoval Then
+    If Common.Settings.Main.Advanced.ConfirmDeviceRemoval Then
       ' The plural wording follows SelectedItems.Count; answering No leaves every entry in place.
       If Startup.App.Message(String.Format("Are you sure you want to remove the following {0}?||{1}", If(lvwAddressBook.SelectedItems.Count > 1, "entries", "entry"), selections), "Remove Selected Entries", MessageBoxButtons.YesNo, MessageBoxIcon.Question, "\t\", "|") = DialogResult.No Then Exit Sub
     End If
@@ -435,7 +435,7 @@ Partial Public Class Main : Inherits MetroForm
     ' With no selection the active book becomes Nothing and an empty GUID is stored as the last
     ' selection.
     Core.AddressBooks.Active = If(tbrMain_AddressBooks.SelectedIndex > -1, DirectCast(tbrMain_AddressBooks.SelectedItem, Types.AddressBook), Nothing)
-    Settings.Main.Gui.LastSelectedAddressBook = If(Core.AddressBooks.Active IsNot Nothing, Core.AddressBooks.Active.Guid, "")
+    Common.Settings.Main.Gui.LastSelectedAddressBook = If(Core.AddressBooks.Active IsNot Nothing, Core.AddressBooks.Active.Guid, "")
   End Sub
 
   Private Sub tbrMain_AddressBooksManage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbrMain_AddressBooksManage.Click
@@ -457,7 +457,7 @@ Partial Public Class Main : Inherits MetroForm
   End Sub
 
   Private Sub tbrMain_Action_ButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles tbrMain_Action.ButtonClick
-    Select Case Settings.Main.Gui.DefaultAction
+    Select Case Common.Settings.Main.Gui.DefaultAction
 
       Case Enumerations.ActionType.WakeUp
         tbrMain_Action_WakeUp.PerformClick()

@@ -19,7 +19,7 @@ Partial Public Class Main
 
     Private Sub tbrMain_LanguageEditor_Click(sender As Object, e As EventArgs) Handles tbrMain_LanguageEditor.Click
 
-        App.Forms.ShowLanguageEditor(New LanguageEditor.LanguageOptions(New LanguageEditor.TranslatableForm(Me, ToolTip)),
+        Startup.App.Forms.ShowLanguageEditor(New LanguageEditor.LanguageOptions(New LanguageEditor.TranslatableForm(Me, ToolTip)),
                                             Me, New List(Of Object) From {
                                             labInstrumentation_CpuFreqValue,
                                             labInstrumentation_CpuUsageValue,
@@ -38,7 +38,7 @@ Partial Public Class Main
 
         ' Each click switches between portable and installed mode. The display is then refreshed
         ' to show the new mode.
-        If Not App.IsPortable Then
+        If Not Startup.App.IsPortable Then
             Locations.EnablePortableMode()
         Else
             Locations.DisablePortableMode()
@@ -63,19 +63,19 @@ Partial Public Class Main
     Private Sub lnkNoEntries_SyncNow_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNoEntries_SyncNow.LinkClicked
 
         If AddressBooks.Active Is Nothing Then
-            App.Message("An address book needs to be selected.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Hand, "\t\", "|")
+            Startup.App.Message("An address book needs to be selected.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Hand, "\t\", "|")
             Return
         End If
 
         ' The checks run in this order so that RemoteSource is read only for a selected, non-local
         ' address book.
-        If AddressBooks.Active.Source = AddressBooksSource.Local Then
-            App.Message("The selected address book is local, so no syncing is required.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, "\t\", "|")
+        If AddressBooks.Active.Source = Types.AddressBook.Sources.Local Then
+            Startup.App.Message("The selected address book is local, so no syncing is required.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, "\t\", "|")
             Return
         End If
 
-        If AddressBooks.Active.RemoteSource.SyncType = AddressBooksSyncType.Off Then
-            App.Message("Even though the address book is synchronisable with a remote server, it has been set to not allow synchronisation.||" _
+        If AddressBooks.Active.RemoteSource.SyncType = Types.AddressBook.RemoteSourceSyncTypes.None Then
+            Startup.App.Message("Even though the address book is synchronisable with a remote server, it has been set to not allow synchronisation.||" _
                         & "Use the Address Book Manager to either set its Sync Type to Manual or Auto, or set it to a Local Address Book.",
                         Nothing, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "\t\", "|")
             Return
@@ -102,7 +102,7 @@ Partial Public Class Main
     Private Sub lvwAddressBook_MouseEnter(sender As Object, e As EventArgs) Handles lvwAddressBook.MouseEnter
 
         ' Hover display applies only while the toolbar is not set to show permanently.
-        If Not Settings.Main.Gui.ShowAddressBookToolBar AndAlso Settings.Main.Gui.ShowAddressBookToolBarOnHover Then tbrMain.Visible = True
+        If Not Common.Settings.Main.Gui.ShowAddressBookToolBar AndAlso Common.Settings.Main.Gui.ShowAddressBookToolBarOnHover Then tbrMain.Visible = True
 
     End Sub
 
@@ -110,7 +110,7 @@ Partial Public Class Main
 
         ' Hide the toolbar only when the pointer has left the form's whole display area, so moving
         ' from the list onto the toolbar keeps it shown.
-        If Not Settings.Main.Gui.ShowAddressBookToolBar AndAlso Settings.Main.Gui.ShowAddressBookToolBarOnHover Then If Not RectangleToScreen(DisplayRectangle).Contains(MousePosition) Then tbrMain.Visible = False
+        If Not Common.Settings.Main.Gui.ShowAddressBookToolBar AndAlso Common.Settings.Main.Gui.ShowAddressBookToolBarOnHover Then If Not RectangleToScreen(DisplayRectangle).Contains(MousePosition) Then tbrMain.Visible = False
 
     End Sub
 
@@ -169,14 +169,14 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub lvwAddressBook_DoubleClick(sender As Object, e As MouseEventArgs) Handles lvwAddressBook.DoubleClick
+    Private Sub lvwAddressBook_DoubleClick(sender As Object, e As EventArgs) Handles lvwAddressBook.DoubleClick
 
         ' If empty space is double-clicked on, then display the ToolBar
         If lvwAddressBook.SelectedItems.Count = 0 Then
             ctxAddressBook_View_ToolBar_ShowToolBar.PerformClick()
         Else
 
-            Select Case Settings.Main.Gui.AddressBookListDoubleClickAction
+            Select Case Common.Settings.Main.Gui.AddressBookListDoubleClickAction
 
                 Case InputActions.ToggleEnabledState
                     ' Changing Checked raises ItemChecked, which updates the action button and the
@@ -190,7 +190,7 @@ Partial Public Class Main
                     ' Each action runs on a new one-item list that holds only the first selected
                     ' device.
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
-                    Actions.PerformAction(Settings.Main.Gui.DefaultAction, targetDevices, False)
+                    Actions.PerformAction(Common.Settings.Main.Gui.DefaultAction, targetDevices, False)
 
                 Case InputActions.WakeUp
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
@@ -341,7 +341,7 @@ Partial Public Class Main
         ' switches to None.
         lvwAddressBook.HeaderStyle = If(lvwAddressBook.HeaderStyle = ColumnHeaderStyle.Clickable, ColumnHeaderStyle.None, ColumnHeaderStyle.Clickable)
         ctxAddressBook_View_ShowHeaders.Checked = lvwAddressBook.HeaderStyle <> ColumnHeaderStyle.None
-        Settings.Main.Gui.ShowAddressBookHeaders = ctxAddressBook_View_ShowHeaders.Checked
+        Common.Settings.Main.Gui.ShowAddressBookHeaders = ctxAddressBook_View_ShowHeaders.Checked
 
         ' fix for sub-item text disappearing in lvwAddressBook. refreshing twice seems to fix it without calling .DoubleBuffered=True on the listview :-/
         Height += 1
@@ -352,7 +352,7 @@ Partial Public Class Main
     Private Sub ctxAddressBook_View_Window_Lock_Click(sender As Object, e As EventArgs) Handles ctxAddressBook_View_Window_Locked.Click
 
         ctxAddressBook_View_Window_Locked.Checked = Not ctxAddressBook_View_Window_Locked.Checked
-        Settings.Main.Gui.WindowLocked = ctxAddressBook_View_Window_Locked.Checked
+        Common.Settings.Main.Gui.WindowLocked = ctxAddressBook_View_Window_Locked.Checked
         Common.Gui.SetMainWindowLockState(ctxAddressBook_View_Window_Locked.Checked)
 
     End Sub
@@ -365,16 +365,16 @@ Partial Public Class Main
         ' Show-on-hover matters only while the toolbar is not always shown, so it is disabled
         ' while the toolbar is pinned.
         ctxAddressBook_View_ToolBar_ShowOnHover.Enabled = Not ctxAddressBook_View_ToolBar_ShowToolBar.Checked
-        Settings.Main.Gui.ShowAddressBookToolBar = ctxAddressBook_View_ToolBar_ShowToolBar.Checked
+        Common.Settings.Main.Gui.ShowAddressBookToolBar = ctxAddressBook_View_ToolBar_ShowToolBar.Checked
         ' With the toolbar hidden, the list moves up to Y = 0 and keeps its original X.
-        lvwAddressBook.Location = If(Settings.Main.Gui.ShowAddressBookToolBar, initialAddressBookLocation, New Point(initialAddressBookLocation.X, 0))
+        lvwAddressBook.Location = If(Common.Settings.Main.Gui.ShowAddressBookToolBar, initialAddressBookLocation, New Point(initialAddressBookLocation.X, 0))
 
     End Sub
 
     Private Sub ctxAddressBook_View_ToolBar_ShowOnHover_Click(sender As Object, e As EventArgs) Handles ctxAddressBook_View_ToolBar_ShowOnHover.Click
 
         ctxAddressBook_View_ToolBar_ShowOnHover.Checked = Not ctxAddressBook_View_ToolBar_ShowOnHover.Checked
-        Settings.Main.Gui.ShowAddressBookToolBarOnHover = ctxAddressBook_View_ToolBar_ShowOnHover.Checked
+        Common.Settings.Main.Gui.ShowAddressBookToolBarOnHover = ctxAddressBook_View_ToolBar_ShowOnHover.Checked
         ' Turning hover off also hides a toolbar that is currently shown by hover.
         If Not ctxAddressBook_View_ToolBar_ShowOnHover.Checked AndAlso tbrMain.Visible Then tbrMain.Visible = False
 
@@ -412,7 +412,7 @@ Partial Public Class Main
         tbrMain_Action.Text = If(sender Is ctxAddressBook_View_ToolBar_DockToBottom OrElse sender Is ctxAddressBook_View_ToolBar_DockToTop, "Send Action", "")
         tbrMain_Action.Image = If(sender Is ctxAddressBook_View_ToolBar_DockToBottom OrElse sender Is ctxAddressBook_View_ToolBar_DockToTop, Nothing, My.Resources.navigate_down)
 
-        Settings.Main.Gui.ToolbarDock = tbrMain.Dock
+        Common.Settings.Main.Gui.ToolbarDock = tbrMain.Dock
 
     End Sub
 
@@ -515,7 +515,7 @@ Partial Public Class Main
         Dim clickedMenuItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         ' Reject an item with blank display text before the CInt conversion below.
         If clickedMenuItem.ShortcutKeyDisplayString.IsEmpty(True) Then
-            App.Message("The selected interval doesn't appear to have an interval associated with it; please notify the author!", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, "\t\", "|")
+            Startup.App.Message("The selected interval doesn't appear to have an interval associated with it; please notify the author!", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, "\t\", "|")
             Return
         End If
 
@@ -525,7 +525,7 @@ Partial Public Class Main
         ' Anything below 16 ms is raised to 16, so a display string of "10" gives a 16 ms
         ' interval, while "500" is used unchanged.
         If interval < 16 Then interval = 16
-        Settings.Main.Network.InstrumentationInterval = interval
+        Common.Settings.Main.Network.InstrumentationInterval = interval
 
         ' Keep the timer's on/off state unchanged: it is paused only while the interval is
         ' replaced, and resumed only if it was running before.
@@ -623,7 +623,7 @@ Partial Public Class Main
 
         ' Turn the timer off first so the window is toggled to the tray only once.
         tmrMinimiseOnStartup.Enabled = False
-        App.Systray.ToggleWindow(0, 0)
+        Startup.App.Systray.ToggleWindow(0, 0)
 
     End Sub
 
@@ -632,7 +632,7 @@ Partial Public Class Main
         RemoveFormDragger(tbrMain, graInstrumentation, graNoEntries, labNoEntries_Body, picNoEntries_AddEntry)
 
         ' Plugins are disposed before settings and address books are saved below.
-        For Each plugin As FW.AppFramework.Plugins.Plugin In App.Plugins.List
+        For Each plugin As FW.AppFramework.Plugins.Plugin In Startup.App.Plugins.List
             plugin.IPlugin.Dispose()
         Next
 
@@ -641,12 +641,12 @@ Partial Public Class Main
         ' and now to save everything - do this here instead of the closing event 
         ' otherwise it WILL save the settings if any interception code prevents
         ' the application from being closed!
-        If Not Settings.DoNotSaveSettingsOnExit Then
+        If Not Common.Settings.DoNotSaveSettingsOnExit Then
             AddressBooks.Save()
         Else
             ' When saving is suppressed, address books are not saved and the app-wide settings
             ' save is also switched off.
-            App.Settings.SaveSettings = False
+            Startup.App.Settings.SaveSettings = False
         End If
 
         ' The global reference to this form is cleared before Close runs.
@@ -656,7 +656,7 @@ Partial Public Class Main
 
         ' The closing busy indicator is stopped and hidden only when forced safe exit is on, or
         ' when instrumentation was used and a safe-exit interval above zero is set.
-        If Settings.Main.Advanced.ForceSafeExit OrElse (Devices.InstrumentationWasUsed AndAlso Settings.Main.Advanced.SafeExitInterval > 0) Then
+        If Common.Settings.Main.Advanced.ForceSafeExit OrElse (Devices.InstrumentationWasUsed AndAlso Common.Settings.Main.Advanced.SafeExitInterval > 0) Then
 
             busyClosing.Stop(True)
             busyClosing.Visible = False

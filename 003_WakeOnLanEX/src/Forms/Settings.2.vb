@@ -38,7 +38,7 @@ Namespace Forms
 
                         ' The Home panel is locked only for the Free edition. The notice names the
                         ' current edition and links to the purchase page.
-                        If Edition = Editions.Free Then
+                        If Edition = Common.Features.Editions.Free Then
                             ToggleNotice(True, String.Format("Not available in the {0} Edition; click for upgrade info", Edition.ToString), Common.Help.OnlineDocumentation.DOMAIN_PRODUCT_PURCHASE)
                         Else
                             ToggleNotice(False)
@@ -48,7 +48,7 @@ Namespace Forms
                         newPanel = panelEnterpriseEdition
 
                         ' The Enterprise panel is locked for both the Free and Home editions.
-                        If Edition = Editions.Free OrElse Edition = Editions.Home Then
+                        If Edition = Common.Features.Editions.Free OrElse Edition = Common.Features.Editions.Home Then
                             ToggleNotice(True, String.Format("Not available in the {0} Edition; click for upgrade info", Edition.ToString), Common.Help.OnlineDocumentation.DOMAIN_PRODUCT_PURCHASE)
                         Else
                             ToggleNotice(False)
@@ -92,7 +92,7 @@ Namespace Forms
             ' handlers. Settings_FormClosed removes those handlers under the same condition, so
             ' the two checks must stay in step.
             Select Case Edition
-                Case Editions.Enterprise
+                Case Common.Features.Editions.Enterprise
                     'Licenced version
                     lnkNotice.Visible = False
 
@@ -105,12 +105,12 @@ Namespace Forms
                     cboProfessional_LogitechLcdStyle.Enabled = True
 
                     AddHandlersToStaggerTimes()
-                Case Editions.Home
+                Case Common.Features.Editions.Home
                     'Home version
                     lnkNotice.Visible = False
 
                     cboProfessional_LogitechLcdStyle.Enabled = True
-                Case Editions.Free
+                Case Common.Features.Editions.Free
                     'Free version
                     lnkNotice.Text = lnkNotice.Text.Replace("{edition}", "Free")
             End Select
@@ -154,7 +154,7 @@ Namespace Forms
 
             ' This must match the condition in Settings_Load, so handlers are removed only when
             ' they were added.
-            If Edition = Editions.Enterprise Then
+            If Edition = Common.Features.Editions.Enterprise Then
                 'Remove all the handlers
                 RemoveHandlersFromStaggerTimes()
             End If

@@ -71,7 +71,7 @@ Namespace Forms
 		''' Does nothing unless the toolbar style is Metro. Without an override colour, the theme
 		''' accent is used.
 		''' </summary>
-		Private Sub SetAccents(active As Boolean, Optional overrideColor As Color? = Nothing)
+		Private Sub SetAccents(Optional active As Boolean = True, Optional overrideColor As Color? = Nothing)
 			If Common.Settings.Main.Gui.ToolbarStyle <> Enumerations.ToolbarStyle.Metro Then Return
 
 			If Not overrideColor.HasValue Then overrideColor = FW.MetroBackend.ActiveTheme.Colors.Accent

@@ -1,10 +1,9 @@
 #Region " Imports "
 
 Imports System.ComponentModel
-Imports BiQubic.Framework.Utilities
+Imports FW.Utilities
 Imports WakeOnLanEX.Types.SettingsClasses.Gui
 Imports WakeOnLanEX.Types.SettingsClasses.Enterprise
-Imports FW = BiQubic.Framework
 
 #End Region
 

@@ -6,7 +6,7 @@ Namespace Helpers
 ''' Sends one-way text messages to the "messngr" mailslot on a remote machine through kernel32
 ''' calls.
 ''' </summary>
-Public Class Mailslots
+Partial Public Class Mailslots
 #Region "Constants"
     Const INVALID_HANDLE_VALUE = -1
     Const GENERIC_WRITE = &H40000000
@@ -18,6 +18,7 @@ Public Class Mailslots
 #End Region
 
 #Region "Imported Functions"
+#If WINDOWS Then
     Friend Declare Auto Function CreateMailslot Lib "kernel32" (ByVal lpName As String, ByVal nMaxMessageSize As Int32, ByVal lReadTimeout As Int32) As IntPtr
     Friend Declare Function GetMailslotInfo Lib "kernel32" (ByVal hMailslot As IntPtr, ByRef lpMaxMessageSize As Int32, _
                 ByRef lpNextSize As Int32, ByRef lpMessageCount As Int32, ByRef lpReadTimeout As Int32) As Boolean
@@ -34,6 +35,7 @@ Public Class Mailslots
       ByRef lpNumberOfBytesWritten As Int32, ByVal lpOverlapped As IntPtr) As Int32
     Private Declare Function CloseHandle Lib _
       "kernel32" (ByVal hHandle As IntPtr) As Int32
+#End If
 #End Region
 
 #Region "Structures"

@@ -226,6 +226,24 @@ Namespace Types
             End Set
         End Property
 
+        ''' <summary> This entry as a device of the active address book, the form entries now take. </summary>
+        Friend Function ToDevice() As Device
+            Dim device As New Device(Core.AddressBooks.Active)
+            device.General.Name = _name
+            device.General.Notes = _notes
+            device.General.IsChecked = _isChecked
+            device.Network.BroadcastAddress = _broadcastAddress
+            device.Network.MacID = _macID
+            device.Network.IP = _ip
+            device.Network.Port = _port
+            device.Network.AutoPing = _autoPing
+            device.Network.AutoPingShowNotification = _showNotificationOnStatusChange
+            device.Events.OnOnline = _onOnline
+            device.Events.OnOffline = _onOffline
+            device.Events.OnError = _onError
+            Return device
+        End Function
+
     End Class
 
 End Namespace

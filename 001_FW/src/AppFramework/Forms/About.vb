@@ -40,6 +40,7 @@ Public Class About : Inherits Form
         layout.Controls.AddRange(New Control() {labTitle, labVersion, txtScroll, flpLinks, btnOK})
         Me.Controls.Add(layout)
         Me.AcceptButton = btnOK
+        Me.ActiveControl = btnOK
         Me.CancelButton = btnOK
     End Sub
 

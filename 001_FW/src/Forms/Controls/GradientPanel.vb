@@ -39,26 +39,12 @@ Public Class GradientPanel
     Private _startColor As Color = SystemColors.Window
     Private _middleColor As Color = Color.Empty
     Private _endColor As Color = SystemColors.Control
-    Private _displayGradient As Boolean = True
-    Private _panelStyle As GradientStyleFlag = GradientStyleFlag.Vertical
     Private _borderColor As Color = SystemColors.ControlDark
-    Private _borderHighlight As Color = SystemColors.ControlDark
-    Private _borderLowlight As Color = SystemColors.ControlLightLight
-    Private _borders As Sides
-    Private _bordersStyle As Border3DStyle = Border3DStyle.Etched
-    Private _borderStyle As BorderKinds
     Private _highlightAlpha As Integer
-    Private _highlightBottom As Integer = -1
     Private _image As Image
-    Private _imageOffset As New Point(8, 8)
     Private _title As String = ""
     Private _titleColor As Color = SystemColors.ControlText
-    Private _titleFont As New Font("Arial", 12.0!, FontStyle.Bold)
-    Private _titleBodyOffset As New Point(8, 8)
-    Private _textString As String = ""
     Private _textColor As Color = SystemColors.ControlText
-    Private _watermark As Image
-    Private _watermarkAlignment As StructuresAlignment = StructuresAlignment.TopLeft
 
     Private Sub SetValue(Of T)(ByRef field As T, value As T)
         field = value
@@ -95,23 +81,9 @@ Public Class GradientPanel
 
     ''' <summary>False paints the plain BackColor.</summary>
     <DefaultValue(True)>
-    Public Property DisplayGradient As Boolean
-        Get
-            Return _displayGradient
-        End Get
-        Set(value As Boolean)
-            SetValue(_displayGradient, value)
-        End Set
-    End Property
+    Public Property DisplayGradient As Boolean = True
 
-    Public Property PanelStyle As GradientStyleFlag
-        Get
-            Return _panelStyle
-        End Get
-        Set(value As GradientStyleFlag)
-            SetValue(_panelStyle, value)
-        End Set
-    End Property
+    Public Property PanelStyle As GradientStyleFlag = GradientStyleFlag.Vertical
 
     ''' <summary>Colour of the outline (BorderStyle Flat) and of flat edge lines.</summary>
     Public Property BorderColor As Color
@@ -124,55 +96,20 @@ Public Class GradientPanel
     End Property
 
     ''' <summary>Outer colour of an etched edge line.</summary>
-    Public Property BorderHighlight As Color
-        Get
-            Return _borderHighlight
-        End Get
-        Set(value As Color)
-            SetValue(_borderHighlight, value)
-        End Set
-    End Property
+    Public Property BorderHighlight As Color = SystemColors.ControlDark
 
     ''' <summary>Inner colour of an etched edge line.</summary>
-    Public Property BorderLowlight As Color
-        Get
-            Return _borderLowlight
-        End Get
-        Set(value As Color)
-            SetValue(_borderLowlight, value)
-        End Set
-    End Property
+    Public Property BorderLowlight As Color = SystemColors.ControlLightLight
 
     ''' <summary>The sides that get an edge line.</summary>
     Public Property Borders As Sides
-        Get
-            Return _borders
-        End Get
-        Set(value As Sides)
-            SetValue(_borders, value)
-        End Set
-    End Property
 
     ''' <summary>Flat draws one line in BorderColor; any other style two (highlight, lowlight).</summary>
     <DefaultValue(GetType(Border3DStyle), "Etched")>
-    Public Property BordersStyle As Border3DStyle
-        Get
-            Return _bordersStyle
-        End Get
-        Set(value As Border3DStyle)
-            SetValue(_bordersStyle, value)
-        End Set
-    End Property
+    Public Property BordersStyle As Border3DStyle = Border3DStyle.Etched
 
     ''' <summary>Flat draws an outline in BorderColor round the panel.</summary>
     Public Shadows Property BorderStyle As BorderKinds
-        Get
-            Return _borderStyle
-        End Get
-        Set(value As BorderKinds)
-            SetValue(_borderStyle, value)
-        End Set
-    End Property
 
     ''' <summary>Opacity (0-255) of the white gloss over the upper part; 0 for none.</summary>
     Public Property HighlightAlpha As Integer
@@ -185,14 +122,7 @@ Public Class GradientPanel
     End Property
 
     ''' <summary>Bottom of the gloss in pixels; -1 for half the height.</summary>
-    Public Property HighlightBottom As Integer
-        Get
-            Return _highlightBottom
-        End Get
-        Set(value As Integer)
-            SetValue(_highlightBottom, value)
-        End Set
-    End Property
+    Public Property HighlightBottom As Integer = -1
 
     Public Property Image As Image
         Get
@@ -203,14 +133,7 @@ Public Class GradientPanel
         End Set
     End Property
 
-    Public Property ImageOffset As Point
-        Get
-            Return _imageOffset
-        End Get
-        Set(value As Point)
-            SetValue(_imageOffset, value)
-        End Set
-    End Property
+    Public Property ImageOffset As Point = New Point(8, 8)
 
     Public Property Title As String
         Get
@@ -230,35 +153,14 @@ Public Class GradientPanel
         End Set
     End Property
 
-    Public Property TitleFont As Font
-        Get
-            Return _titleFont
-        End Get
-        Set(value As Font)
-            SetValue(_titleFont, If(value, Me.Font))
-        End Set
-    End Property
+    Public Property TitleFont As Font = New Font("Arial", 12.0!, FontStyle.Bold)
 
     ''' <summary>Where the title starts; the body text follows below it.</summary>
-    Public Property TitleBodyOffset As Point
-        Get
-            Return _titleBodyOffset
-        End Get
-        Set(value As Point)
-            SetValue(_titleBodyOffset, value)
-        End Set
-    End Property
+    Public Property TitleBodyOffset As Point = New Point(8, 8)
 
     ''' <summary>The body text, drawn in Font and TextColor.</summary>
     <Localizable(True)>
-    Public Property TextString As String
-        Get
-            Return _textString
-        End Get
-        Set(value As String)
-            SetValue(_textString, If(value, ""))
-        End Set
-    End Property
+    Public Property TextString As String = ""
 
     Public Property TextColor As Color
         Get
@@ -270,22 +172,8 @@ Public Class GradientPanel
     End Property
 
     Public Property Watermark As Image
-        Get
-            Return _watermark
-        End Get
-        Set(value As Image)
-            SetValue(_watermark, value)
-        End Set
-    End Property
 
-    Public Property WatermarkAlignment As StructuresAlignment
-        Get
-            Return _watermarkAlignment
-        End Get
-        Set(value As StructuresAlignment)
-            SetValue(_watermarkAlignment, value)
-        End Set
-    End Property
+    Public Property WatermarkAlignment As StructuresAlignment = StructuresAlignment.TopLeft
 #End Region
 
 #Region "Footer buttons"
@@ -384,9 +272,9 @@ Public Class GradientPanel
         Dim g = e.Graphics
         Dim rect = Me.ClientRectangle
         If rect.Width <= 0 OrElse rect.Height <= 0 Then Return
-        If Not _displayGradient Then
+        If Not DisplayGradient Then
             MyBase.OnPaintBackground(e)
-        ElseIf _panelStyle = GradientStyleFlag.Radial Then
+        ElseIf PanelStyle = GradientStyleFlag.Radial Then
             Using path As New GraphicsPath()
                 path.AddEllipse(-rect.Width \ 4, -rect.Height \ 4, rect.Width * 3 \ 2, rect.Height * 3 \ 2)
                 Using b As New PathGradientBrush(path)
@@ -397,7 +285,7 @@ Public Class GradientPanel
                 End Using
             End Using
         Else
-            Dim mode = If(_panelStyle = GradientStyleFlag.Normal, LinearGradientMode.Horizontal, LinearGradientMode.Vertical)
+            Dim mode = If(PanelStyle = GradientStyleFlag.Normal, LinearGradientMode.Horizontal, LinearGradientMode.Vertical)
             Using b As New LinearGradientBrush(rect, _startColor, _endColor, mode)
                 If Not _middleColor.IsEmpty Then
                     b.InterpolationColors = New ColorBlend With {.Colors = {_startColor, _middleColor, _endColor}, .Positions = {0.0F, 0.5F, 1.0F}}
@@ -407,7 +295,7 @@ Public Class GradientPanel
         End If
 
         If _highlightAlpha > 0 Then
-            Dim bottom = If(_highlightBottom > 0, Math.Min(_highlightBottom, rect.Height), rect.Height \ 2)
+            Dim bottom = If(HighlightBottom > 0, Math.Min(HighlightBottom, rect.Height), rect.Height \ 2)
             If bottom > 0 Then
                 Dim gloss As New Rectangle(0, 0, rect.Width, bottom)
                 Using b As New LinearGradientBrush(gloss, Color.FromArgb(_highlightAlpha, Color.White), Color.FromArgb(_highlightAlpha \ 4, Color.White), LinearGradientMode.Vertical)
@@ -416,23 +304,23 @@ Public Class GradientPanel
             End If
         End If
 
-        If _watermark IsNot Nothing Then g.DrawImage(_watermark, New Rectangle(AlignIn(rect, _watermark.Size, _watermarkAlignment), _watermark.Size))
+        If Watermark IsNot Nothing Then g.DrawImage(Watermark, New Rectangle(AlignIn(rect, Watermark.Size, WatermarkAlignment), Watermark.Size))
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
         If _drawingSuspended Then Return
         Dim g = e.Graphics
-        If _image IsNot Nothing Then g.DrawImage(_image, New Rectangle(_imageOffset, _image.Size))
+        If _image IsNot Nothing Then g.DrawImage(_image, New Rectangle(ImageOffset, _image.Size))
 
-        Dim y = _titleBodyOffset.Y
-        Dim width = Math.Max(0, Me.ClientSize.Width - _titleBodyOffset.X - 4)
+        Dim y = TitleBodyOffset.Y
+        Dim width = Math.Max(0, Me.ClientSize.Width - TitleBodyOffset.X - 4)
         If _title <> "" Then
-            TextRenderer.DrawText(g, _title, _titleFont, New Point(_titleBodyOffset.X, y), _titleColor, TextFormatFlags.NoPrefix)
-            y += TextRenderer.MeasureText(_title, _titleFont).Height + 2
+            TextRenderer.DrawText(g, _title, TitleFont, New Point(TitleBodyOffset.X, y), _titleColor, TextFormatFlags.NoPrefix)
+            y += TextRenderer.MeasureText(_title, TitleFont).Height + 2
         End If
-        If _textString <> "" Then
-            TextRenderer.DrawText(g, _textString, Me.Font, New Rectangle(_titleBodyOffset.X, y, width, Math.Max(0, Me.ClientSize.Height - y)), _textColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
+        If TextString <> "" Then
+            TextRenderer.DrawText(g, TextString, Me.Font, New Rectangle(TitleBodyOffset.X, y, width, Math.Max(0, Me.ClientSize.Height - y)), _textColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
         End If
 
         DrawEdges(g)
@@ -440,17 +328,17 @@ Public Class GradientPanel
 
     Private Sub DrawEdges(g As Graphics)
         Dim w = Me.ClientSize.Width - 1, h = Me.ClientSize.Height - 1
-        If _borderStyle = BorderKinds.Flat Then
+        If BorderStyle = BorderKinds.Flat Then
             Using p As New Pen(_borderColor)
                 g.DrawRectangle(p, 0, 0, w, h)
             End Using
         End If
-        Dim flat = (_bordersStyle = Border3DStyle.Flat)
-        Using outer As New Pen(If(flat, _borderColor, _borderHighlight)), inner As New Pen(_borderLowlight)
-            If _borders.HasFlag(Sides.Top) Then g.DrawLine(outer, 0, 0, w, 0) : If Not flat Then g.DrawLine(inner, 0, 1, w, 1)
-            If _borders.HasFlag(Sides.Bottom) Then g.DrawLine(outer, 0, h, w, h) : If Not flat Then g.DrawLine(inner, 0, h - 1, w, h - 1)
-            If _borders.HasFlag(Sides.Left) Then g.DrawLine(outer, 0, 0, 0, h) : If Not flat Then g.DrawLine(inner, 1, 0, 1, h)
-            If _borders.HasFlag(Sides.Right) Then g.DrawLine(outer, w, 0, w, h) : If Not flat Then g.DrawLine(inner, w - 1, 0, w - 1, h)
+        Dim flat = (BordersStyle = Border3DStyle.Flat)
+        Using outer As New Pen(If(flat, _borderColor, BorderHighlight)), inner As New Pen(BorderLowlight)
+            If Borders.HasFlag(Sides.Top) Then g.DrawLine(outer, 0, 0, w, 0) : If Not flat Then g.DrawLine(inner, 0, 1, w, 1)
+            If Borders.HasFlag(Sides.Bottom) Then g.DrawLine(outer, 0, h, w, h) : If Not flat Then g.DrawLine(inner, 0, h - 1, w, h - 1)
+            If Borders.HasFlag(Sides.Left) Then g.DrawLine(outer, 0, 0, 0, h) : If Not flat Then g.DrawLine(inner, 1, 0, 1, h)
+            If Borders.HasFlag(Sides.Right) Then g.DrawLine(outer, w, 0, w, h) : If Not flat Then g.DrawLine(inner, w - 1, 0, w - 1, h)
         End Using
     End Sub
 

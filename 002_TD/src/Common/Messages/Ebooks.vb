@@ -4,7 +4,7 @@ Namespace Common.Messages
 		''' Tells the user the eBooks feature needs imported tweets and how to start an import.
 		''' </summary>
 		Friend Shared Sub NoImportedTweets()
-			Startup.App.Message("The eBooks feature requires that existing tweets have been imported into Twitter Delitter.||Either press F2 after dismissing this message or click on the Twitter - Import Twitter Data menu item and follow the prompts given.", "eBooks", MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
+			TD.Startup.App.Message("The eBooks feature requires that existing tweets have been imported into Twitter Delitter.||Either press F2 after dismissing this message or click on the Twitter - Import Twitter Data menu item and follow the prompts given.", "eBooks", MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
 		End Sub
 	End Class
 End Namespace

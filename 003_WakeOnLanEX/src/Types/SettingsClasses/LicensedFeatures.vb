@@ -5,6 +5,8 @@ Namespace Types.SettingsClasses
     <System.Xml.Serialization.XmlType("Types.SettingsClasses.LicensedFeatures")>
     Public Class LicensedFeatures
 
+        Private _Parent As Settings
+
         Public Sub New(ByVal parent As Settings)
             _Parent = parent
         End Sub

@@ -5,8 +5,8 @@ Namespace Core.ImportExport.Import
     Public Interface IImport
         Function Information() As Information
         ''' <summary>
-        ''' Failure comes back as ErrorNotValid or ErrorUnknown. No devices are returned here.
+        ''' Failure comes back in Result as ErrorNotValid or ErrorUnknown; Devices holds what was read.
         ''' </summary>
-        Function Perform(filename As String) As Enumerations.ImportResult
+        Function Perform(filename As String) As ImportResult
     End Interface
 End Namespace
