@@ -1,7 +1,6 @@
-' Stand-in for the Tweetinvi library (its v4 static API), written from Twitter Delitter's calls only.
-' The Twitter service can't be reached from here, so this is a plain sign-in/service stand-in: what needs no
-' service (holding credentials, creating a stream object) works; every call that needs the service answers
-' Nothing or False (a stream stops with an error) and sets what ExceptionHandler.GetLastException returns.
+' Stand-in for the Tweetinvi library (its v4 static API), written from Twitter Delitter's calls only. The calls
+' work on the stand-in service's one account (Account.vb). Like the library, a failed call records its error for
+' ExceptionHandler.GetLastException and answers Nothing or False; GetUserTimeline throws it, as its caller expects.
 Imports System.Net
 Imports Tweetinvi.Core.Exceptions
 Imports Tweetinvi.Models
@@ -19,9 +18,8 @@ Namespace Tweetinvi
             Return _lastException
         End Function
 
-        ''' <summary>Records that the service couldn't be reached and returns the exception.</summary>
-        Friend Shared Function ServiceUnavailable() As Exceptions.TwitterException
-            Dim ex As New Exceptions.TwitterException()
+        ''' <summary>Records the error of a failed call and returns it.</summary>
+        Friend Shared Function Fail(ex As Exceptions.TwitterException) As Exceptions.TwitterException
             _lastException = ex
             Return ex
         End Function
@@ -32,7 +30,7 @@ Namespace Tweetinvi
         Private Sub New()
         End Sub
 
-        ''' <summary>Holds the application's and the user's keys for later calls.</summary>
+        ''' <summary>The application's and the user's keys, used by every later call.</summary>
         Public Shared Property Credentials As ITwitterCredentials
 
         Public Shared Function SetUserCredentials(consumerKey As String, consumerSecret As String, userAccessToken As String, userAccessSecret As String) As ITwitterCredentials
@@ -45,14 +43,29 @@ Namespace Tweetinvi
         Private Sub New()
         End Sub
 
+        Private Class AuthenticationContext
+            Implements IAuthenticationContext
+            Public Property AuthorizationURL As String Implements IAuthenticationContext.AuthorizationURL
+            Public Property AppCredentials As ITwitterCredentials
+        End Class
+
         Public Shared Function InitAuthentication(appCredentials As ITwitterCredentials, Optional callbackURL As String = Nothing) As IAuthenticationContext
-            ExceptionHandler.ServiceUnavailable()
-            Return Nothing
+            If Account.Open(Nothing, False) Is Nothing Then Return Nothing
+            Return New AuthenticationContext With {.AppCredentials = appCredentials, .AuthorizationURL = "https://api.twitter.com/oauth/authorize?oauth_token=" & Guid.NewGuid().ToString("N")}
         End Function
 
+        ''' <summary>Accepts any PIN for a context it began, handing out the account's tokens (made on first use).</summary>
         Public Shared Function CreateCredentialsFromVerifierCode(verifierCode As String, authContext As IAuthenticationContext) As ITwitterCredentials
-            ExceptionHandler.ServiceUnavailable()
-            Return Nothing
+            Dim ctx = TryCast(authContext, AuthenticationContext)
+            SyncLock Account.Gate
+                Dim a = Account.Open(Nothing, False)
+                If a Is Nothing Then Return Nothing
+                If ctx Is Nothing OrElse String.IsNullOrWhiteSpace(verifierCode) Then ExceptionHandler.Fail(New Exceptions.TwitterException(401, 32, "Could not authenticate you.")) : Return Nothing
+                If String.IsNullOrEmpty(a.AccessToken) Then
+                    a.AccessToken = Guid.NewGuid().ToString("N") : a.AccessTokenSecret = Guid.NewGuid().ToString("N") : a.Save()
+                End If
+                Return New TwitterCredentials(ctx.AppCredentials?.ConsumerKey, ctx.AppCredentials?.ConsumerSecret, a.AccessToken, a.AccessTokenSecret)
+            End SyncLock
         End Function
     End Class
 
@@ -61,8 +74,7 @@ Namespace Tweetinvi
         End Sub
 
         Public Shared Function GetAuthenticatedUser() As IAuthenticatedUser
-            ExceptionHandler.ServiceUnavailable()
-            Return Nothing
+            Return Account.Open("AccountVerifyCredentialsLimit")?.User
         End Function
     End Class
 
@@ -70,9 +82,12 @@ Namespace Tweetinvi
         Private Sub New()
         End Sub
 
+        ''' <summary>The account's tweets newer than SinceId, newest first, at most MaximumNumberOfTweetsToRetrieve.</summary>
         Public Shared Function GetUserTimeline(user As IUserIdentifier, parameters As Parameters.UserTimelineParameters) As IEnumerable(Of ITweet)
-            ExceptionHandler.ServiceUnavailable()
-            Return Nothing
+            Dim a = Account.Open("StatusesUserTimelineLimit")
+            If a Is Nothing Then Throw DirectCast(ExceptionHandler.GetLastException(), Exceptions.TwitterException)
+            If user Is Nothing OrElse Not String.Equals(user.ScreenName, a.User.ScreenName, StringComparison.OrdinalIgnoreCase) Then Throw ExceptionHandler.Fail(New Exceptions.TwitterException(404, 34, "Sorry, that page does not exist."))
+            Return a.Tweets.Where(Function(t) t.Id > parameters.SinceId).OrderByDescending(Function(t) t.Id).Take(parameters.MaximumNumberOfTweetsToRetrieve).ToList()
         End Function
     End Class
 
@@ -80,14 +95,29 @@ Namespace Tweetinvi
         Private Sub New()
         End Sub
 
+        ''' <summary>Adds a tweet to the account, with an id above every earlier one.</summary>
         Public Shared Function PublishTweet(text As String, Optional parameters As Object = Nothing) As ITweet
-            ExceptionHandler.ServiceUnavailable()
-            Return Nothing
+            SyncLock Account.Gate
+                Dim a = Account.Open()
+                If a Is Nothing Then Return Nothing
+                If String.IsNullOrWhiteSpace(text) OrElse text.Length > 280 Then ExceptionHandler.Fail(New Exceptions.TwitterException(403, 186, "Tweet needs to be a bit shorter.")) : Return Nothing
+                Dim id = Math.Max(If(a.Tweets.Any(), a.Tweets.Max(Function(t) t.Id), 0) + 1, CLng((Date.UtcNow - New Date(2010, 11, 4, 1, 42, 54, DateTimeKind.Utc)).TotalMilliseconds) << 22)
+                Dim tweet As New TweetModel With {.Id = id, .FullText = text, .CreatedAt = Date.UtcNow, .Source = "<a href=""https://example.invalid/"" rel=""nofollow"">Stand-in client</a>", .ScreenName = a.User.ScreenName}
+                a.Tweets.Add(tweet)
+                a.Save()
+                Return tweet
+            End SyncLock
         End Function
 
+        ''' <summary>Removes the tweet from the account; False (404, code 144) when the account has no such tweet.</summary>
         Public Shared Function DestroyTweet(tweetId As Long) As Boolean
-            ExceptionHandler.ServiceUnavailable()
-            Return False
+            SyncLock Account.Gate
+                Dim a = Account.Open()
+                If a Is Nothing Then Return False
+                If a.Tweets.RemoveAll(Function(t) t.Id = tweetId) = 0 Then ExceptionHandler.Fail(New Exceptions.TwitterException(404, 144, "No status found with that ID.")) : Return False
+                a.Save()
+                Return True
+            End SyncLock
         End Function
     End Class
 
@@ -96,8 +126,8 @@ Namespace Tweetinvi
         End Sub
 
         Public Shared Function GetCurrentCredentialsRateLimits(Optional useOnlyCache As Boolean = False) As ICredentialsRateLimits
-            ExceptionHandler.ServiceUnavailable()
-            Return Nothing
+            If Account.Open("ApplicationRateLimitStatusLimit") Is Nothing Then Return Nothing
+            Return RateLimits.Current()
         End Function
     End Class
 
@@ -130,20 +160,28 @@ End Namespace
 
 Namespace Tweetinvi.Exceptions
 
-    ''' <summary>The error of a call that needs the Twitter service, which can't be reached from here.</summary>
+    ''' <summary>The error of a call: the service's HTTP status and its error code and message.</summary>
     Public Class TwitterException
         Inherits Exception
         Implements ITwitterException
 
         Private Const UNAVAILABLE As String = "The Twitter service can't be reached from this computer."
+        Private ReadOnly _code As Integer
 
+        ''' <summary>The service couldn't be reached: no HTTP answer (status -1).</summary>
         Public Sub New()
-            MyBase.New(UNAVAILABLE, New WebException(UNAVAILABLE, WebExceptionStatus.ConnectFailure))
+            Me.New(-1, -1, UNAVAILABLE)
+        End Sub
+
+        Public Sub New(statusCode As Integer, code As Integer, message As String)
+            MyBase.New(message, New WebException(message, If(statusCode < 0, WebExceptionStatus.ConnectFailure, WebExceptionStatus.ProtocolError)))
+            Me.StatusCode = statusCode
+            _code = code
         End Sub
 
         Public ReadOnly Property TwitterDescription As String Implements ITwitterException.TwitterDescription
             Get
-                Return UNAVAILABLE
+                Return Message
             End Get
         End Property
 
@@ -153,16 +191,11 @@ Namespace Tweetinvi.Exceptions
             End Get
         End Property
 
-        ''' <summary>-1: no HTTP answer was had.</summary>
         Public ReadOnly Property StatusCode As Integer Implements ITwitterException.StatusCode
-            Get
-                Return -1
-            End Get
-        End Property
 
         Public ReadOnly Property TwitterExceptionInfos As ITwitterExceptionInfo() Implements ITwitterException.TwitterExceptionInfos
             Get
-                Return New ITwitterExceptionInfo() {New ExceptionInfo With {.Message = UNAVAILABLE, .Code = -1}}
+                Return New ITwitterExceptionInfo() {New ExceptionInfo With {.Message = Message, .Code = _code}}
             End Get
         End Property
 

@@ -68,6 +68,7 @@ Friend Class Ebooks
         End If
 
         tbrMain_TweetsToGenerate.Value = Startup.AppSettings.Ebooks.TweetGenerationCount
+        AddHandler tbrMain_TweetsToGenerate.NumericUpDown.ValueChanged, AddressOf numTweetsToGenerate_ValueChanged
         ' Generate refuses to run while the state is still NotReady.
         If Twitter.Ebooks.State = Twitter.Ebooks.States.NotReady Then Twitter.Ebooks.Initialize()
 

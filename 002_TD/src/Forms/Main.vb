@@ -510,17 +510,8 @@ Partial Class Main
 #Region "Tweets"
 
   Private Sub tbrTweets_TweetScore_DropDownOpening(sender As Object, e As EventArgs) Handles tbrTweets_TweetScore.DropDownOpening
-    ' The loop stops at the first entry whose Tag is not a RuleSet, so rule-set items must come
-    ' before any other drop-down items.
-    For index = 0 To tbrTweets_TweetScore.DropDownItems.Count - 1
-      Dim tsi = CType(tbrTweets_TweetScore.DropDownItems(index), ToolStripMenuItem)
-
-      If tsi Is Nothing OrElse CType(tsi.Tag, RuleSet) Is Nothing Then
-        Exit For
-      End If
-
-      Scoring.PopulateToolTip(tsi)
-    Next
+    ' The rule-set items follow the fixed items; PopulateToolTips skips every entry without a RuleSet.
+    Scoring.PopulateToolTips()
   End Sub
 
   Private Sub tbrTweets_AddCheckmarkedToDeletionQueue_Click(sender As Object, e As EventArgs) Handles tbrTweets_AddCheckmarkedToDeletionQueue.Click

@@ -177,6 +177,8 @@ Friend Class TweetScoreEditor
             numRules_MatchScore.Enabled = activeRule
             numRules_UnmatchScore.Enabled = activeRule
             panelRules_Field_Text.Enabled = activeRule
+            ' The shown field panel writes into SelectedRule, so it is disabled too while there is none.
+            If lastSelectedRuleFieldPanel IsNot Nothing Then lastSelectedRuleFieldPanel.Enabled = activeRule
 
             ' Show the picture explaining that the user should click "Add New Rule"
             ' to begin ONLY when:
@@ -406,6 +408,9 @@ Friend Class TweetScoreEditor
                             Case DialogResult.No : Continue For
                         End Select
 
+                    Else ' A new RuleSet: add it to the list and the combo box
+                        Scoring.List.Add(importedRuleSet.RuleSet)
+                        Me.PopulateRuleSet(importedRuleSet.RuleSet)
                     End If
                     successImportedCount += 1
                 End If
@@ -610,7 +615,7 @@ Friend Class TweetScoreEditor
 #Region "Events (tabMain.Pages.Rules)"
     Private Sub cmdRules_Rules_Add_Click(sender As Object, e As EventArgs) Handles cmdRules_Rules_Add.Click
 
-        Dim newRule As New TD.Types.Rules.Rule
+        Dim newRule As New TD.Types.Rules.Rule With {.Parent = SelectedRuleSet}
         SelectedRuleSet.Rules.Add(newRule)
         ' The new rule is appended to Rules and to the list view alike, keeping both in the same
         ' order. SelectedRule follows through lvwRules_Rules_SelectedIndexChanged once the row is
@@ -746,14 +751,15 @@ Friend Class TweetScoreEditor
     Private Sub txtRules_Properties_Regex_TextChanged(sender As Object, e As EventArgs) Handles txtRules_Properties_Regex.TextChanged
         If userFired AndAlso _selectedRule IsNot Nothing Then
 
-            ' The pattern is kept even when it doesn't compile. TextRegex then keeps the last
-            ' pattern that did, until the text is valid again.
+            ' The pattern is kept even when it doesn't compile; TextRegex is then cleared, so the
+            ' rule scores nothing until the text is valid again.
             _selectedRule.TextRegexPattern = txtRules_Properties_Regex.Text
 
             Try
                 ' If it isn't a valid pattern this constructor will error out
-                _selectedRule.TextRegex = New System.Text.RegularExpressions.Regex(_selectedRule.TextRegexPattern)
+                _selectedRule.TextRegex = New System.Text.RegularExpressions.Regex(_selectedRule.TextRegexPattern, Startup.AppSettings.Advanced.TweetScoreRegexOptions)
             Catch ex As Exception
+                _selectedRule.TextRegex = Nothing
                 ' Shows the parse error in the footer. A valid pattern clears it below, which also
                 ' hides a shown run time.
                 Me.Status(ex.Message, True)
@@ -802,6 +808,11 @@ Friend Class TweetScoreEditor
         If userFired Then
             _selectedRule.RetweetCount = Convert.ToInt32(numRules_Field_RetweetCount_Total.Value)
         End If
+    End Sub
+    Private Sub numRules_Leave(sender As Object, e As EventArgs) Handles numRules_MatchScore.Leave, numRules_UnmatchScore.Leave, numRules_Field_LikeCount_Total.Leave, numRules_Field_RetweetCount_Total.Leave
+        ' Commits typed digits on leaving the box (Mono's NumericUpDown keeps them uncommitted until Enter).
+        Dim num = DirectCast(sender, NumericUpDown), value As Decimal
+        If Decimal.TryParse(num.Text, value) Then num.Value = Math.Max(num.Minimum, Math.Min(num.Maximum, value))
     End Sub
 #End Region ' Events (tabMain.Pages.Rules)
 

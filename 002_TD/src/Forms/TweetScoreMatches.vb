@@ -66,7 +66,8 @@ Friend Class TweetScoreMatches
                         With CType(Me.Tweet.MatchedRules(intCursor), TD.Types.Rules.Rule)
                             Dim item As New ListViewItem(.Parent.Name)
                             item.Tag = Me.Tweet.MatchedRules(intCursor)
-                            item.SubItems.Add(.TextRegexPattern)
+                            ' A rule of another field has no pattern; its field names it instead.
+                            item.SubItems.Add(If(.Field = TD.Types.Rules.Rule.MatchField.Text, .TextRegexPattern, .Field.ToString()))
 
                             ' - For the score value, we have to blend in the score and unmatched-score (to show a complete value)
                             Dim strScoreValue As String = .MatchedScore.ToString(System.Globalization.CultureInfo.CurrentCulture)

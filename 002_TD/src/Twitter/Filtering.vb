@@ -307,7 +307,7 @@ Namespace Twitter
 #Region "Model Filter"
 
   'We use this method for filtering - the Predicate(Of Object) does not match the standard ModelFilter.ModelDelegate sig that takes a ModelFilter!
-  Private Shared Function ModelFilter(obj As Object) As Boolean
+  Friend Shared Function ModelFilter(obj As Object) As Boolean
 
     'Get the tweet object
     Dim Tweet As Types.Tweet = CType(obj, Types.Tweet)

@@ -73,6 +73,8 @@ Friend Class Scoring
     Dim RuleSet As Types.RuleSet = LoadAsJson(Of Types.RuleSet)(fileName, FW.IO.File.Serializer.SerializerOptions.Normal)
 
     If RuleSet IsNot Nothing Then
+      ' Re-links each rule to its set, as Load does.
+      RuleSet.Rules.ForEach(Sub(r) r.Parent = RuleSet)
       Return (True, RuleSet, Nothing)
     Else
       Return (False, Nothing, "The file doesn't appear to be a RuleSet.")
@@ -265,7 +267,7 @@ Friend Class Scoring
                                  With Archive.List(tweetIndex)
 
                                    ' Without clearing, scores from earlier runs add to this one.
-                                   If Startup.AppSettings.TweetScore.ClearScoresBeforeRunning Then .Score = 0
+                                   If Startup.AppSettings.TweetScore.ClearScoresBeforeRunning Then .Score = 0 : .MatchedRules = Nothing
 
                                    For r As Integer = 0 To ruleSet.Rules.Count - 1
                                      With ruleSet.Rules(r)
@@ -288,7 +290,7 @@ Friend Class Scoring
       For i As Integer = 0 To Archive.List.Count - 1
         With Archive.List(i)
 
-          If Startup.AppSettings.TweetScore.ClearScoresBeforeRunning Then .Score = 0
+          If Startup.AppSettings.TweetScore.ClearScoresBeforeRunning Then .Score = 0 : .MatchedRules = Nothing
 
           For r As Integer = 0 To ruleSet.Rules.Count - 1
             With ruleSet.Rules(r)
@@ -336,18 +338,17 @@ Friend Class Scoring
       Select Case .CreatedDateComparison
 
         Case Types.Rules.Rule.Comparison.Equal
-          ' The rule's date is on the left, so GreaterThan matches tweets stamped before the rule
-          ' date and LessThan matches tweets after it.
-          ApplyRuleScore(tweet, rule, If(.CreatedDate = tweet.TimeStamp, .MatchedScore, .UnmatchedScore))
+          ' The tweet's date is on the left: LessThan matches tweets stamped before the rule date.
+          ApplyRuleScore(tweet, rule, If(tweet.TimeStamp = .CreatedDate, .MatchedScore, .UnmatchedScore))
 
         Case Types.Rules.Rule.Comparison.GreaterThan
-          ApplyRuleScore(tweet, rule, If(.CreatedDate > tweet.TimeStamp, .MatchedScore, .UnmatchedScore))
+          ApplyRuleScore(tweet, rule, If(tweet.TimeStamp > .CreatedDate, .MatchedScore, .UnmatchedScore))
 
         Case Types.Rules.Rule.Comparison.LessThan
-          ApplyRuleScore(tweet, rule, If(.CreatedDate < tweet.TimeStamp, .MatchedScore, .UnmatchedScore))
+          ApplyRuleScore(tweet, rule, If(tweet.TimeStamp < .CreatedDate, .MatchedScore, .UnmatchedScore))
 
         Case Types.Rules.Rule.Comparison.NotEqual
-          ApplyRuleScore(tweet, rule, If(.CreatedDate <> tweet.TimeStamp, .MatchedScore, .UnmatchedScore))
+          ApplyRuleScore(tweet, rule, If(tweet.TimeStamp <> .CreatedDate, .MatchedScore, .UnmatchedScore))
 
       End Select
 
@@ -389,18 +390,18 @@ Friend Class Scoring
     Select Case rule.LikesComparison
 
       Case Types.Rules.Rule.Comparison.Equal
-        ' The rule's count is on the left: with LikesCount 10, GreaterThan matches a tweet with 4
+        ' The tweet's count is on the left: with LikesCount 10, GreaterThan matches a tweet with 11
         ' likes.
-        ApplyRuleScore(tweet, rule, If(rule.LikesCount = tweet.FavouriteCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.FavouriteCount = rule.LikesCount, rule.MatchedScore, rule.UnmatchedScore))
 
       Case Types.Rules.Rule.Comparison.GreaterThan
-        ApplyRuleScore(tweet, rule, If(rule.LikesCount > tweet.FavouriteCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.FavouriteCount > rule.LikesCount, rule.MatchedScore, rule.UnmatchedScore))
 
       Case Types.Rules.Rule.Comparison.LessThan
-        ApplyRuleScore(tweet, rule, If(rule.LikesCount < tweet.FavouriteCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.FavouriteCount < rule.LikesCount, rule.MatchedScore, rule.UnmatchedScore))
 
       Case Types.Rules.Rule.Comparison.NotEqual
-        ApplyRuleScore(tweet, rule, If(rule.LikesCount <> tweet.FavouriteCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.FavouriteCount <> rule.LikesCount, rule.MatchedScore, rule.UnmatchedScore))
 
     End Select
 
@@ -411,16 +412,16 @@ Friend Class Scoring
     Select Case rule.RetweetsComparison
 
       Case Types.Rules.Rule.Comparison.Equal
-        ApplyRuleScore(tweet, rule, If(rule.RetweetCount = tweet.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.RetweetCount = rule.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
 
       Case Types.Rules.Rule.Comparison.GreaterThan
-        ApplyRuleScore(tweet, rule, If(rule.RetweetCount > tweet.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.RetweetCount > rule.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
 
       Case Types.Rules.Rule.Comparison.LessThan
-        ApplyRuleScore(tweet, rule, If(rule.RetweetCount < tweet.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.RetweetCount < rule.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
 
       Case Types.Rules.Rule.Comparison.NotEqual
-        ApplyRuleScore(tweet, rule, If(rule.RetweetCount <> tweet.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
+        ApplyRuleScore(tweet, rule, If(tweet.RetweetCount <> rule.RetweetCount, rule.MatchedScore, rule.UnmatchedScore))
 
     End Select
 

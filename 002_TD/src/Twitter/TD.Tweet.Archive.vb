@@ -121,7 +121,7 @@ Namespace Twitter
             Dim fileArchive As New FW.IO.File.Archive(Startup.App.Locations.File.Archiver)
             fileArchive.DecompressionDestination = extractToDirectory
             fileArchive.Filename = fileName
-            fileArchive.Filenames.Add("data\tweet.js")
+            fileArchive.Filenames.AddRange({"data\tweet.js", "tweet.js", "tweets.csv"})
             If fileArchive.Decompress() = False Then
                 Startup.App.Message("There was an error decompressing the selected archive.", , , Windows.Forms.MessageBoxIcon.Error)
                 Return False
@@ -279,21 +279,12 @@ Namespace Twitter
             End If
 
             Dim json As JArray
+            Dim parsed As New List(Of Tweet)
             Try
                 ' Skipping two characters assumes exactly one character between "=" and the array,
                 ' so "x = [..." starts parsing at "[". If "=" is the last character, Substring
                 ' throws and the Catch reports it.
                 json = JArray.Parse(jsonString.Substring(equals + 2))
-            Catch ex As Exception
-                Startup.App.Message(String.Format("The {0} file didn't seem to be in the format that was expected. Please report this on http://tracker.ixvemex.co.uk so I can fix this issue.{1}{2}    Error: {3}", System.IO.Path.GetFileName(fileName), vbNewLine, vbNewLine, ex.Message), "Tweets.js Import Whoopsy!", , Windows.Forms.MessageBoxIcon.Error)
-                IsLoading = False
-                Return False
-            End Try
-
-            ' Clearing happens only after the array parsed, so a malformed file leaves the current
-            ' archive untouched.
-            List.Clear()
-            Queue.List.Clear()
 
             For Each element As JToken In json
                 If element IsNot Nothing Then
@@ -387,9 +378,20 @@ Namespace Twitter
                         End If
                     End If
 
-                    List.Add(newTweet)
+                    parsed.Add(newTweet)
                 End If
             Next
+            Catch ex As Exception
+                Startup.App.Message(String.Format("The {0} file didn't seem to be in the format that was expected. Please report this on http://tracker.ixvemex.co.uk so I can fix this issue.{1}{2}    Error: {3}", System.IO.Path.GetFileName(fileName), vbNewLine, vbNewLine, ex.Message), "Tweets.js Import Whoopsy!", , Windows.Forms.MessageBoxIcon.Error)
+                IsLoading = False
+                Return False
+            End Try
+
+            ' Nothing is cleared until every element was read, so a malformed file leaves the
+            ' current archive untouched.
+            List.Clear()
+            Queue.List.Clear()
+            List.AddRange(parsed)
 
             Dim x As Integer
             ' Numbering runs from the end of the list starting at 1, so with 3 tweets the last
@@ -479,9 +481,9 @@ Namespace Twitter
             Next
 
             With TD.Common.Forms.Main
-                ' The filter delegate is only set when filtering is in use; otherwise whatever
-                ' ModelFilter was there already stays in place.
-                If .lvwTweets.UseFiltering() Then .lvwTweets.ModelFilter = New BrightIdeasSoftware.ModelFilter(AddressOf ModelFilter)
+                ' The filter delegate is only set when filtering is in use; it is the one the filter pane
+                ' and search box drive, so their choice stays applied.
+                If .lvwTweets.UseFiltering() Then .lvwTweets.ModelFilter = New BrightIdeasSoftware.ModelFilter(AddressOf TD.Twitter.Filtering.ModelFilter)
                 .lvwTweets.SetObjects(List)
             End With
 

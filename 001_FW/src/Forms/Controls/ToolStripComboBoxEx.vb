@@ -85,5 +85,11 @@ Public Class ToolStripComboBoxEx
     Public Sub SelectLastItem()
         ComboBox.SelectLastItem()
     End Sub
+
+    ''' <summary>Repaints the item and the hosted combo box (whose item text or image may have changed).</summary>
+    Public Shadows Sub Invalidate()
+        ComboBox.Invalidate()
+        MyBase.Invalidate()
+    End Sub
 End Class
 End Namespace

@@ -7,7 +7,13 @@ Public Class ToolStripNumericUpDown
 
     Public Sub New()
         MyBase.New(New NumericUpDown())
+        AutoSize = False
     End Sub
+
+    ''' <summary>Keeps the size the form gives (Mono otherwise shrinks the box to its spinner).</summary>
+    Public Overrides Function GetPreferredSize(constrainingSize As Size) As Size
+        Return If(AutoSize, MyBase.GetPreferredSize(constrainingSize), Size)
+    End Function
 
     <Browsable(False)>
     Public ReadOnly Property NumericUpDown As NumericUpDown

@@ -41,11 +41,14 @@ Namespace Forms.Controls.Metro
 
     End Class
 
-    ''' <summary>Check box with an optional grey description under its text.</summary>
+    ''' <summary>
+    ''' Check box with an optional grey description. With a description the box, the text on the
+    ''' first line and the description under it are painted here, from the top.
+    ''' </summary>
     Public Class MetroCheckBox
         Inherits CheckBox
 
-        Private Const DescriptionIndent As Integer = 18
+        Private Const TextIndent As Integer = 18
         Private _textDescription As String = ""
 
         <DefaultValue("")>
@@ -55,20 +58,24 @@ Namespace Forms.Controls.Metro
             End Get
             Set(value As String)
                 _textDescription = If(value, "")
-                If _textDescription <> "" Then
-                    CheckAlign = System.Drawing.ContentAlignment.TopLeft
-                    TextAlign = System.Drawing.ContentAlignment.TopLeft
-                End If
                 Invalidate()
             End Set
         End Property
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            MyBase.OnPaint(e)
-            If _textDescription = "" Then Return
-            Dim top = TextRenderer.MeasureText(e.Graphics, Text, Font).Height + 2
-            Dim area As New Rectangle(DescriptionIndent, top, Math.Max(0, ClientSize.Width - DescriptionIndent), Math.Max(0, ClientSize.Height - top))
-            TextRenderer.DrawText(e.Graphics, _textDescription, Font, area, SystemColors.GrayText, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
+            If _textDescription = "" Then
+                MyBase.OnPaint(e)
+                Return
+            End If
+            Dim g = e.Graphics
+            Dim state = If(CheckState = CheckState.Unchecked, ButtonState.Normal, ButtonState.Checked) Or If(Enabled, ButtonState.Normal, ButtonState.Inactive)
+            ControlPaint.DrawCheckBox(g, New Rectangle(0, 2, 13, 13), state)
+            Dim titleHeight = TextRenderer.MeasureText(g, Text, Font).Height
+            Dim width = Math.Max(0, ClientSize.Width - TextIndent)
+            TextRenderer.DrawText(g, Text, Font, New Rectangle(TextIndent, 0, width, titleHeight), If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis)
+            If Focused AndAlso ShowFocusCues Then ControlPaint.DrawFocusRectangle(g, New Rectangle(TextIndent - 1, 0, width, titleHeight))
+            TextRenderer.DrawText(g, _textDescription, Font, New Rectangle(TextIndent, titleHeight + 2, width, Math.Max(0, ClientSize.Height - titleHeight - 2)),
+                                  SystemColors.GrayText, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
         End Sub
 
     End Class
