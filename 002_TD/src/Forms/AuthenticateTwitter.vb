@@ -137,9 +137,10 @@ Friend Class AuthenticateTwitter
         ' settings are left untouched.
         If (Not TD.Twitter.Auth.SetCredentials(Me.userCredentials.AccessToken, Me.userCredentials.AccessTokenSecret).Item1) Then Startup.App.Message("Cannot seem to access your Twitter account.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|") : Return False
 
-        ' The tokens are kept as secure strings, and the Save below writes them out.
-        Startup.AppSettings.Credentials.AT = Me.userCredentials.AccessToken.ToSecureString(True)
-        Startup.AppSettings.Credentials.ATS = Me.userCredentials.AccessTokenSecret.ToSecureString(True)
+        ' The tokens are kept as secure strings, left writable so that Forget can clear them; the Save below
+        ' writes them out.
+        Startup.AppSettings.Credentials.AT = Me.userCredentials.AccessToken.ToSecureString(False)
+        Startup.AppSettings.Credentials.ATS = Me.userCredentials.AccessTokenSecret.ToSecureString(False)
         Startup.App.Settings.Save()
 
         Startup.App.Message("You have successfully granted access to Twitter Delitter!||You can now queue tweets for deletion by right-clicking on a tweet and adding it to the queue; press Ctrl+Q to display the Queue window.||Generated tweets can also be posted via the eBooks feature; press Ctrl+E to display it.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")

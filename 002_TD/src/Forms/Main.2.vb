@@ -249,6 +249,8 @@ Partial Public Class Main
         UserFired = False
         If Startup.AppSettings.Tweets.UncheckTweetsAddedToDeletionQueue Then lvwTweets.UncheckObjects(changedTweets)
         UserFired = True
+        ' The batch skipped the per-tweet refresh, so the rows are redrawn here to show their queue state.
+        lvwTweets.RefreshObjects(uncheckedTweets)
 
         If TD.Common.Forms.Queue.IsAvailable Then
             TD.Common.Forms.Queue.lvwTweets.RefreshObjects(uncheckedTweets)

@@ -14,6 +14,11 @@ Namespace Forms
         Public Sub New()
             InitializeComponent()
             Sequence = New FW.Forms.Controls.Sequence(components)
+            ' Mono takes a context-menu shortcut only from an item added with its shortcut already set.
+            For Each strip As ToolStrip In {ctxTweets, ctxTweets_Groups.DropDown}
+                Dim items = strip.Items.Cast(Of ToolStripItem)().ToArray()
+                strip.Items.Clear() : strip.Items.AddRange(items)
+            Next
             AddHandler Load, AddressOf Main_Load
             AddHandler KeyUp, AddressOf Main_KeyUp
             AddHandler FormClosing, AddressOf Main_FormClosing

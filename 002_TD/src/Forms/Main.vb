@@ -302,6 +302,7 @@ Partial Class Main
     ' The list is only redisplayed and the archive only saved when something was added.
     If totalAdded > 0 Then
       Archive.Display()
+      Filtering.ApplyFiltering()
       Archive.Save()
     End If
 
@@ -532,6 +533,7 @@ Partial Class Main
     UserFired = False
     If AppSettings.Tweets.UncheckTweetsAddedToDeletionQueue Then lvwTweets.UncheckObjects(checkedTweets)
     UserFired = True
+    lvwTweets.RefreshObjects(checkedTweets)
 
     lvwTweets.EndUpdate()
     ' The button stays enabled only while something is still checked, which happens when the

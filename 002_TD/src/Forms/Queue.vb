@@ -208,7 +208,7 @@ Public Class Queue
         Twitter.Queue.IsBatched = False
 
         ' Update controls
-        Common.Forms.Main.lvwTweets.RefreshObjects(batch)
+        Common.Forms.Main.lvwTweets.RefreshObjects(batch.Select(Function(qt) qt.Tweet).ToList())
         ' EndUpdate comes after every restore, so the list redraws once for the whole batch.
         lvwTweets.EndUpdate()
         Common.Gui.UpdateQueueSize()
@@ -287,6 +287,9 @@ Public Class Queue
             Twitter.Service.StopDeletion()
             Exit Sub
         End If
+
+        ' Start deleting the checkmarked tweets
+        Twitter.Service.PreDeleteTweetsFromServer()
 
     End Sub
 

@@ -141,7 +141,7 @@ Friend Class TweetScoreEditor
                     dtpRules_Field_CreatedDate.Value = _selectedRule.CreatedDate.Value
                 Else
                     ' With userFired False, showing the current time does not write it into the
-                    ' rule. CreatedDate stays empty until the user changes the picker.
+                    ' rule. CreatedDate stays empty until the user picks the field or changes the picker.
                     dtpRules_Field_CreatedDate.Value = Date.Now
                 End If
             Else
@@ -410,7 +410,7 @@ Friend Class TweetScoreEditor
 
                     Else ' A new RuleSet: add it to the list and the combo box
                         Scoring.List.Add(importedRuleSet.RuleSet)
-                        Me.PopulateRuleSet(importedRuleSet.RuleSet)
+                        tbrMain_RuleSet.SelectedItem = Me.PopulateRuleSet(importedRuleSet.RuleSet)
                     End If
                     successImportedCount += 1
                 End If
@@ -652,6 +652,8 @@ Friend Class TweetScoreEditor
                 ' leaves the rule's stored Field unchanged while the combo box shows the new
                 ' choice.
                 _selectedRule.Field = field
+                ' A date rule chosen by the user takes the date its picker shows.
+                If userFired AndAlso field = Rules.Rule.MatchField.CreatedDate AndAlso Not _selectedRule.CreatedDate.HasValue Then _selectedRule.CreatedDate = dtpRules_Field_CreatedDate.Value
 
             Else ' Panel for selected Field has yet to be implemented; show "not implemented" message instead!
                 panelRules_FieldNotImplemented.BringToFront()

@@ -131,7 +131,7 @@ Namespace Twitter
     'Remove the queued tweet item from the ListView
     If Common.Forms.Queue IsNot Nothing Then : Common.Forms.Queue.lvwTweets.RemoveObject(queuedTweet) : End If
     'Update the main ListView if we're not dealing with a batch
-    If Not Queue.IsBatched Then Common.Forms.Main.lvwTweets.RefreshObject(queuedTweet)
+    If Not Queue.IsBatched Then Common.Forms.Main.RefreshObject(queuedTweet)
     'Update queue size
     Common.Gui.UpdateQueueSize()
     'Save the data, if desired

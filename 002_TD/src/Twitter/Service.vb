@@ -124,6 +124,7 @@ Namespace Twitter
 
             Archive.List.Add(tweet)
             Archive.Display()
+            Filtering.ApplyFiltering()
             Executive.SaveArchive()
         End Sub
         Private Shared Sub filteredStream_TweetDeleted(sender As Object, e As Tweetinvi.Events.TweetDeletedEventArgs) Handles filteredStream.TweetDeleted

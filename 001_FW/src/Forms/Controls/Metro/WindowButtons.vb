@@ -70,7 +70,7 @@ Namespace Forms.Controls.Metro
                     btnMinimize.Visible = form.ControlBox AndAlso form.MinimizeBox
                 End If
                 Dim shown = New Button() {btnClose, btnMaximize, btnMinimize}.Concat(Buttons).Where(Function(b) b.IsShown).ToList()
-                Dim total = Math.Max(1, shown.Sum(Function(b) b.Width))
+                Dim total = shown.Sum(Function(b) b.Width)
                 Dim x = total
                 For Each b In shown
                     x -= b.Width

@@ -30,7 +30,7 @@ Namespace Forms.Controls.Metro
         <DefaultValue(GetType(SizingDirectionFlag), "Auto")>
         Public Property SizingDirection As SizingDirectionFlag
 
-        ''' <summary>Draws a size grip when the strip sizes a corner.</summary>
+        ''' <summary>Draws a size grip on a corner strip (Auto, sizing right and bottom).</summary>
         <DefaultValue(True)>
         Public Property ShowSizingGrip As Boolean
             Get
@@ -100,7 +100,7 @@ Namespace Forms.Controls.Metro
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            If _showSizingGrip AndAlso Edges() = (AnchorStyles.Right Or AnchorStyles.Bottom) Then
+            If _showSizingGrip AndAlso SizingDirection = SizingDirectionFlag.Auto AndAlso Edges() = (AnchorStyles.Right Or AnchorStyles.Bottom) Then
                 Dim back = If(BackColor.A = 0 AndAlso Parent IsNot Nothing, Parent.BackColor, BackColor)
                 ControlPaint.DrawSizeGrip(e.Graphics, back, ClientRectangle)
             End If
