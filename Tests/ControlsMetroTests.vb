@@ -9,15 +9,15 @@ Public Class ControlsMetroTests
     <Fact>
     Public Sub PulseTimesOutOnceAfterTheLastBeat()
         Dim count = 0
-        Using pulse As New Pulse() With {.Interval = 400}
+        Using pulse As New Pulse() With {.Interval = 1000}
             AddHandler pulse.TimedOut, Sub(s, e) Interlocked.Increment(count)
-            For i = 1 To 6
+            For i = 1 To 12
                 pulse.Beat()
                 Thread.Sleep(100)
             Next
-            ' 600 ms since the first Beat but only 100 since the last: no time-out yet.
+            ' 1200 ms since the first Beat, longer than Interval, but only 100 since the last: no time-out yet.
             Assert.Equal(0, Interlocked.CompareExchange(count, 0, 0))
-            Thread.Sleep(1000)
+            Thread.Sleep(2000)
             Assert.Equal(1, Interlocked.CompareExchange(count, 0, 0))
         End Using
     End Sub

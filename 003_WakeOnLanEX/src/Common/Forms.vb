@@ -67,8 +67,9 @@ Namespace Common
                 ' The flag is reset before the timer is restarted, so the next ping pass runs with
                 ' it set.
                 Network.Ping.SetFirstTimePingCheck(True)
-                If Common.Settings.Main.Network.PingAddressBookEntries Then Network.Ping.StartTimer()
             End If
+            ' The callers stop pinging before the editor opens; it resumes on OK and on cancel.
+            If Common.Settings.Main.Network.PingAddressBookEntries Then Network.Ping.StartTimer()
             ' When the toolbar is set to appear only on hover, hide it again once the dialog
             ' closes. A toolbar that is always shown, or never shown on hover, is left as it is.
             If Not Common.Settings.Main.Gui.ShowAddressBookToolBar AndAlso Common.Settings.Main.Gui.ShowAddressBookToolBarOnHover AndAlso Main.tbrMain.Visible Then Main.tbrMain.Visible = False
@@ -142,12 +143,9 @@ Namespace Common
 
         Friend Shared Sub ShowPopup(device As Types.Device, displayText As String, imageKey As String)
             ' While a popup is held, this overload drops the request and does not replace the
-            ' existing popup. Its position and styles are fixed and not taken from the settings.
+            ' existing popup. Its position and styles come from the settings.
             If Forms.Popup Is Nothing Then
-                Forms.Popup = New WakeOnLanEX.Forms.Popup(device, displayText, imageKey,
-                                              Types.SettingsClasses.Gui.NotificationPositions.BottomRight,
-                                              Types.SettingsClasses.Gui.NotificationBackgroundStyle.Glass,
-                                              Types.SettingsClasses.Gui.NotificationIconStyle.Glass)
+                Forms.Popup = New WakeOnLanEX.Forms.Popup(device, displayText, imageKey, Nothing, Nothing, Nothing)
                 Forms.Popup.Show()
             End If
         End Sub

@@ -500,11 +500,10 @@ Friend Class Actions
         If device.Network.WakeViaBroadcast <> FW.AutoBoolean.Auto Then
             wakeOptions.WakeViaBroadcast = (device.Network.WakeViaBroadcast = FW.AutoBoolean.[True])
         End If
-        Dim packetDevice As New FW.Network.MagicPacket.Device(device.Network.MacID) With {.Port = device.Network.Port, .TotalSends = device.Network.TotalSends}
+        Dim packetDevice As New FW.Network.MagicPacket.Device(device.Network.MacID) With {.Host = device.Network.IP, .Port = device.Network.Port, .TotalSends = device.Network.TotalSends}
         If device.Network.WakeMethod = DeviceClasses.Network.WakeMethods.NetworkAccess Then
             wakeOptions.WakeMethod = FW.Network.MagicPacket.WakeMethod.NetworkAccess
             wakeOptions.SambaSharePath = device.Network.SambaNetworkShare
-            packetDevice.Host = device.Network.IP
             packetDevice.SambaUserName = device.Network.SambaUsername.ToUnsecureString()
             packetDevice.SambaPassword = device.Network.SambaPassword.ToUnsecureString()
         End If

@@ -60,9 +60,9 @@ Namespace Core
 
         With Common.Forms.Main
           Dim hasSelection As Boolean = _selectedDevice IsNot Nothing
-          ' Editing commands need both a selection and a writable active address book; export,
-          ' instrumentation and custom actions need only a selection.
-          .tbrMain_AddEntry.Enabled = hasSelection AndAlso Not AddressBooks.Active.IsReadOnly
+          ' Adding needs a writable active address book, the other editing commands a selection
+          ' too; export, instrumentation and custom actions need only a selection.
+          .tbrMain_AddEntry.Enabled = Not AddressBooks.Active.IsReadOnly
           .tbrMain_EditEntry.Enabled = hasSelection AndAlso Not AddressBooks.Active.IsReadOnly
           .tbrMain_RemoveEntry.Enabled = hasSelection AndAlso Not AddressBooks.Active.IsReadOnly
           .tbrMain_AddEntry_Export.Enabled = hasSelection
@@ -103,8 +103,13 @@ Namespace Core
 
     ''' <summary>
     ''' Parent is set to the active book, so the device refers back to the book that holds it.
+    ''' Sections an imported file left out are created empty.
     ''' </summary>
     Friend Shared Sub Add(device As Device)
+      If device.Advanced Is Nothing Then device.Advanced = New DeviceClasses.Advanced(device)
+      If device.Instrumentation Is Nothing Then device.Instrumentation = New DeviceClasses.Instrumentation(device)
+      If device.Events Is Nothing Then device.Events = New DeviceClasses.Events(device)
+      If device.History Is Nothing Then device.History = New DeviceClasses.History(device)
       device.Parent = AddressBooks.Active
       AddressBooks.Active.Entries.Add(device)
     End Sub
@@ -215,6 +220,8 @@ Namespace Core
       Next
 
       listView.EndUpdate()
+      ' Items added already checked raise no ItemChecked under Mono, so the action button is set here.
+      Common.Forms.Main.tbrMain_Action.Enabled = listView.CheckedItems.Count > 0
 
       listView.SetGroupState(FW.Win32.Constants.ListViewGroupState.LVGS_COLLAPSIBLE)
 

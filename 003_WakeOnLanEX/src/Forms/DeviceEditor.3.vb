@@ -330,9 +330,9 @@ Namespace Forms
 			Me.Device.Network.AutoPing = Me.chkNetwork_AutoPing.Checked
 			Me.Device.Network.AutoPingShowNotification = Me.chkNetwork_AutoPing_ShowNotification.Checked
 
-			' The null-conditional Clear tolerates a missing SecureString, but AppendChar below
-			' does not, so a non-empty password needs an existing instance.
-			Me.Device.Network.SecureOnPassword?.Clear()
+			' Each secure string is rebuilt in a fresh instance: a stored one may be Nothing or shared
+			' with the device this one was duplicated from.
+			Me.Device.Network.SecureOnPassword = New System.Security.SecureString()
 
 			' With SecureOn unavailable the password is cleared and stays empty.
 			If Common.Features.SecureOn Then
@@ -343,13 +343,13 @@ Namespace Forms
 
 			' Username and password are rebuilt one character at a time from the text boxes; an
 			' empty box leaves them empty.
-			Me.Device.Network.Username?.Clear()
+			Me.Device.Network.Username = New System.Security.SecureString()
 
 			For Each c As Char In Me.txtInstrumentation_Username.Text
 				Me.Device.Network.Username.AppendChar(c)
 			Next
 
-			Me.Device.Network.Password?.Clear()
+			Me.Device.Network.Password = New System.Security.SecureString()
 
 			For Each c As Char In Me.txtInstrumentation_Password.Text
 				Me.Device.Network.Password.AppendChar(c)

@@ -43,8 +43,8 @@ Friend Partial Class DeviceEditor
     ''' Network interfaces are kept in two separate lists, one per enabled state. Code that fills
     ''' one list must keep an interface out of the other for the split to hold.
     ''' </summary>
-    Private enabledNICs As List(Of System.Net.NetworkInformation.NetworkInterface)
-    Private disabledNICs As List(Of System.Net.NetworkInformation.NetworkInterface)
+    Private enabledNICs As New List(Of System.Net.NetworkInformation.NetworkInterface)
+    Private disabledNICs As New List(Of System.Net.NetworkInformation.NetworkInterface)
     Private activateControl_control As System.Windows.Forms.Control
 #End Region
 

@@ -228,6 +228,9 @@ Partial Public Class Main
 
         If Devices.SelectedDevice IsNot Nothing Then
 
+            ' A copy is a new device, so the edition's device limit applies as it does to Add.
+            If AddressBooks.Active.Entries.Count >= Features.TotalDevices Then Messages.Feat.TotalDevicesLimitReached() : Return
+
             ' The ping timer is stopped before the editor opens. This handler never restarts it.
             Ping.StopTimer()
 

@@ -117,6 +117,8 @@ Namespace Network
 				' list does not affect them.
 				pingListItems.Clear()
 			End If
+			' With nothing to ping no worker restarts the timer, so it is restarted here.
+			If pingItemsToCheck = 0 Then StartTimer()
 		End Sub
 
 		Private Shared bailOut As Boolean
@@ -129,9 +131,6 @@ Namespace Network
 			Dim status As Enumerations.ConnectionStatus = Enumerations.ConnectionStatus.Unknown
 			For Each lvItem As ListViewItem In items
 				If bailOut Then Exit Sub
-				' Counted before the ping, so the total matches pingItemsToCheck once every
-				' assigned item has been reached.
-				Threading.Interlocked.Add(pingItemsChecked, 1)
 
 				If lvItem.Tag IsNot Nothing AndAlso TypeOf lvItem.Tag Is Device Then
 					Dim theDevice As Device = DirectCast(lvItem.Tag, Device)
@@ -180,6 +179,8 @@ Namespace Network
 
 					If theDevice.InternalState.FirstPingCheck Then theDevice.InternalState.FirstPingCheck = False
 				End If
+				' Counted once the item is done, so the timer restarts only after the last ping.
+				Threading.Interlocked.Add(pingItemsChecked, 1)
 			Next
 
 			If Threading.Interlocked.Read(pingItemsChecked) >= Threading.Interlocked.Read(pingItemsToCheck) Then
@@ -188,7 +189,7 @@ Namespace Network
 		End Sub
 
 		''' <summary>
-		''' Any exception from Send gives FatalError. The timeout is in milliseconds, and the pinger
+		''' Any exception from Send gives FatalError. The timeout setting is in seconds, and the pinger
 		''' is disposed either way.
 		''' </summary>
 		<DebuggerStepThrough()> Friend Shared Function AddressBookEntryConnectionStatus(ByRef addressBookEntry As Device) As Enumerations.ConnectionStatus
@@ -197,7 +198,7 @@ Namespace Network
 
 			Dim pingReply As PingReply = Nothing
 			Try
-				pingReply = pinger.Send(addressBookEntry.Network.IP, Common.Settings.Main.Network.PingAddressBookEntriesTimeOut)
+				pingReply = pinger.Send(addressBookEntry.Network.IP, Common.Settings.Main.Network.PingAddressBookEntriesTimeOut * 1000)
 			Catch ex As Exception
 				Return Enumerations.ConnectionStatus.FatalError
 			Finally
@@ -262,17 +263,18 @@ Namespace Network
 					device.InternalState.ListViewItem.ImageKey = "state_fatalerror"
 			End Select
 
+			device.History.AddItem(notificationText, If(status = Enumerations.ConnectionStatus.Online OrElse status = Enumerations.ConnectionStatus.Offline, Types.DeviceClasses.History.Severities.Information, Types.DeviceClasses.History.Severities.Warning))
+
 			' The first status after FirstPingCheck is set updates the icon silently and clears
 			' the flag.
 			If device.InternalState.FirstPingCheck = False Then
-				If device.Network.AutoPingShowNotification Then
+				If Common.Settings.Main.Gui.ShowNotificationWindow AndAlso device.Network.AutoPingShowNotification Then
 					If status = Enumerations.ConnectionStatus.Error Then notificationText = String.Format("Error pinging {0}", label)
 					If status = Enumerations.ConnectionStatus.FatalError Then notificationText = String.Format("Fatal error pinging {0}", label)
 
 					Dim icon As String = device.InternalState.ListViewItem.ImageKey
-					' Matt background uses alternate icon keys, so "state_online" becomes
-					' "state_matt_online".
-					If Common.Settings.Main.Gui.NotificationVisualBackgroundStyle = Types.SettingsClasses.Gui.NotificationBackgroundStyle.Matt Then icon = icon.Replace("state_", "state_matt_")
+					' Matt icons use alternate keys, so "state_online" becomes "state_matt_online".
+					If Common.Settings.Main.Gui.NotificationVisualIconStyle = Types.SettingsClasses.Gui.NotificationIconStyle.Matt Then icon = icon.Replace("state_", "state_matt_")
 					Common.Forms.ShowPopup(device, notificationText, icon)
 				End If
 			Else

@@ -222,6 +222,11 @@ Namespace Types
                 .Port = Network.Port
                 .TotalSends = Network.TotalSends
                 .Username = Network.Username
+                .WakeMethod = Network.WakeMethod
+                .SambaNetworkShare = Network.SambaNetworkShare
+                .SambaUsername = Network.SambaUsername
+                .SambaPassword = Network.SambaPassword
+                .SecureOnPassword = Network.SecureOnPassword
             End With
             Return output
         End Function

@@ -26,7 +26,7 @@ Namespace Types.DeviceClasses
 
 			Dim item As New HistoryItem(text, severity)
 
-			If _items.Count >= _maximumItems Then _items.RemoveAt(_items.Count - 1)
+			If _items.Count >= _maximumItems Then _items.RemoveAt(0)
 
 			_items.Add(item)
 		End Sub
