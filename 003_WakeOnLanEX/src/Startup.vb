@@ -193,8 +193,9 @@ Imports FW.Network
 		Dim macAddress As String = App.Parameters.GetParameter(0)
 		Dim ip As String = App.Parameters.GetParameter(1)
 		Dim mask As String = App.Parameters.GetParameter(2)
-		' CInt throws on a non-numeric port, and nothing in this function catches it.
-		Dim port As Integer = CInt(App.Parameters.GetParameter(3))
+		' A port that is not a number leaves the app open, as a failed send does.
+		Dim port As Integer
+		If Not Integer.TryParse(App.Parameters.GetParameter(3), port) Then Return False
 
 		' True only when the magic packet reports Success, so a failed send keeps the app open.
 		Return (New MagicPacket.Device(macAddress) With {
@@ -211,6 +212,9 @@ Imports FW.Network
 	Private Shared Function HandleParameters_Action() As Boolean
 
 		Dim result As Boolean
+
+		' The named devices are looked up in the book the window would show.
+		If Core.AddressBooks.Active Is Nothing Then Core.AddressBooks.Active = If(Core.AddressBooks.GetAddressBookByGuid(Common.Settings.Main.AddressBooks.LastSelected), Core.AddressBooks.List(0))
 
 		' Each parameter that is present overwrites result, so when several are given, the last
 		' one handled decides.
@@ -363,7 +367,8 @@ Imports FW.Network
 			Select Case action
 				Case Enumerations.ActionType.WakeUp
 					flag = True
-					Core.Actions.SendWakeUp(dv)
+					' Waited for on a pool thread, so the packet is sent before the app closes.
+					Task.Run(Function() Core.Actions.SendWakeUp(dv)).Wait()
 				' LogOff, Restart and Shutdown all go through ExecuteShutdownCmd with the action
 				' passed on.
 				Case Else

@@ -386,6 +386,7 @@ Namespace Forms
 
         Protected Overrides Sub OnLoad(e As EventArgs)
             WindowButtons.Arrange()
+            WindowButtons.BringToFront()
             ApplyTheme()
             MyBase.OnLoad(e)
         End Sub

@@ -40,10 +40,11 @@ Namespace IO
             Private Function Run(arguments As String) As Boolean
                 Dim exe = If(String.IsNullOrEmpty(_archiverPath) OrElse Not System.IO.File.Exists(_archiverPath), "7z", _archiverPath)
                 Dim info As New ProcessStartInfo(exe, arguments) With {.UseShellExecute = False, .CreateNoWindow = True,
-                                                                       .RedirectStandardOutput = True, .RedirectStandardError = True}
+                                                                       .RedirectStandardOutput = True, .RedirectStandardError = True, .RedirectStandardInput = True}
                 Try
                     Using p = Process.Start(info)
-                        Dim errorText = p.StandardError.ReadToEndAsync()
+                        p.StandardInput.Close()
+                        Dim errorText = Task.Run(Function() p.StandardError.ReadToEnd())
                         Dim output = p.StandardOutput.ReadToEnd() & errorText.Result
                         p.WaitForExit()
                         _OutputStandardAsLine = String.Join(" ", output.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)).Trim

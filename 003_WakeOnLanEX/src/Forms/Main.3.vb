@@ -188,25 +188,25 @@ Partial Public Class Main
 
                 Case InputActions.PerformDefaultAction
                     ' Each action runs on a new one-item list that holds only the first selected
-                    ' device.
+                    ' device, taken as selected: the double-click has just toggled its tick.
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
-                    Actions.PerformAction(Common.Settings.Main.Gui.DefaultAction, targetDevices, False)
+                    Actions.PerformAction(Common.Settings.Main.Gui.DefaultAction, targetDevices, True)
 
                 Case InputActions.WakeUp
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
-                    Actions.PerformAction(ActionType.WakeUp, targetDevices, False)
+                    Actions.PerformAction(ActionType.WakeUp, targetDevices, True)
 
                 Case InputActions.LogOff
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
-                    Actions.PerformAction(ActionType.LogOff, targetDevices, False)
+                    Actions.PerformAction(ActionType.LogOff, targetDevices, True)
 
                 Case InputActions.Restart
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
-                    Actions.PerformAction(ActionType.Restart, targetDevices, False)
+                    Actions.PerformAction(ActionType.Restart, targetDevices, True)
 
                 Case InputActions.Shutdown
                     Dim targetDevices As New List(Of Device) From {CType(lvwAddressBook.SelectedItems(0).Tag, Device)}
-                    Actions.PerformAction(ActionType.Shutdown, targetDevices, False)
+                    Actions.PerformAction(ActionType.Shutdown, targetDevices, True)
 
             End Select
 

@@ -163,11 +163,12 @@ Namespace Types
 
         Public Function Duplicate(Optional newName As String = Nothing) As Device
             Dim output As New Device
-            ' MemberwiseClone copies every field as it stands, including Guid and Parent, and the
-            ' copy shares the source's sub-objects. Events, General, History, Instrumentation,
-            ' InternalState and Network are rebuilt below with the copy as parent, so edits to
-            ' those sections of the copy do not reach the source.
+            ' MemberwiseClone copies every field as it stands, including Parent, and the copy
+            ' shares the source's sub-objects. The copy gets its own Guid; Events, General, History,
+            ' Instrumentation, InternalState and Network are rebuilt below with the copy as parent,
+            ' so edits to those sections of the copy do not reach the source.
             output = CType(MemberwiseClone(), Device)
+            output.Guid = System.Guid.NewGuid().ToString()
 
             'Overwrite object with the same object
             output.Events = New DeviceClasses.Events(output)
