@@ -181,6 +181,9 @@ Public Class TDMiscTests
             Dim account = JObject.Parse(File.ReadAllText(Path.Combine(s.AccountFolder, "account.json")))
             Assert.Equal({"written in the eBooks window"}, account("Tweets").Select(Function(t) CStr(t("FullText"))))
             Assert.Equal("Posted OK.", window.lvwTweets.Items(0).SubItems(2).Text)
+            ' A posted row offers View on Twitter.
+            window.lvwTweets.Items(0).Selected = True
+            Assert.True(window.lnkTweetDetails_ViewOnTwitter.Enabled)
             Assert.Contains(Archive.List, Function(t) t.Text = "written in the eBooks window" AndAlso t.TweetId = CLng(account("Tweets")(0)("Id")))
         End Using
     End Sub

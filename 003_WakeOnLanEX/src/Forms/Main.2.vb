@@ -338,6 +338,7 @@ Partial Public Class Main : Inherits MetroForm
     ' Redisplay keeps the first selected device selected, or passes Nothing when there is no
     ' selection.
     Core.Devices.Display(lvwAddressBook, If(lvwAddressBook.SelectedItems.Count > 0, DirectCast(lvwAddressBook.SelectedItems(0).Tag, Types.Device), Nothing))
+    Core.AddressBooks.Save()
   End Sub
 
   Private Sub tbrMain_AddEntry_Export_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbrMain_AddEntry_Export.Click

@@ -225,6 +225,16 @@ Public Class ListView
         If _doubleClicking AndAlso DoubleClickAction = DoubleClickActionFlag.None Then ice.NewValue = ice.CurrentValue
         MyBase.OnItemCheck(ice)
     End Sub
+
+    ''' <summary>Lays the column headers out again: Mono drops them from a list shown after being hidden.</summary>
+    Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+        MyBase.OnVisibleChanged(e)
+        If Visible AndAlso HeaderStyle <> ColumnHeaderStyle.None Then
+            Dim style = HeaderStyle
+            HeaderStyle = ColumnHeaderStyle.None
+            HeaderStyle = style
+        End If
+    End Sub
 #End Region
 
 #Region "Sorting"

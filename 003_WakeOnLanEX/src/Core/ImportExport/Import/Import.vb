@@ -58,7 +58,7 @@ Namespace Core.ImportExport.Import
 
                 ' Read header.
                 Dim header As String() = parser.ReadFields()
-                If header.Length = 0 Then
+                If header Is Nothing OrElse header.Length = 0 Then
                     Result._result = Enumerations.ImportResult.ErrorNotValid
                     Return Result
                 End If
@@ -231,8 +231,9 @@ Namespace Core.ImportExport.Import
                 ' Data rows are split on tabs only.
                 parser.SetDelimiters(New String() {vbTab})
 
-                ' Read header.
-                Dim fields As String() = parser.ReadFields()(0).Split(","c)
+                ' Read header; an empty file has none.
+                Dim headerFields As String() = parser.ReadFields()
+                Dim fields As String() = If(headerFields Is Nothing, New String() {}, headerFields(0).Split(","c))
                 If fields.Length = 0 Then
                     result._result = Enumerations.ImportResult.ErrorNotValid
                     Return result
