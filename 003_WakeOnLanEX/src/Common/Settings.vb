@@ -48,8 +48,8 @@ Namespace Common
 
             ' Apply the active accent colour to UI elements
             MetroBackend.ActiveTheme.Apply(Forms.Main.tbrMain, Forms.Main.ctxAddressBook, Forms.Main.ctxInstrumentation, Forms.Main.ctxSendAction)
-            ' Read after ActiveTheme.Apply, so it takes whatever accent that call leaves active.
-            Forms.Main.graNoEntries.StartColor = MetroBackend.ActiveTheme.Colors.Accent
+            ' The accent animation above may still be running, so the banner takes its target colour.
+            Forms.Main.graNoEntries.StartColor = If(Main.Gui.EnableOverrideAccentColour, Main.Gui.OverrideAccentColour, MetroBackend.ActiveTheme.Colors.Accent)
 
             ' Now for the toolbar style
             Select Case Main.Gui.ToolbarStyle

@@ -59,6 +59,7 @@ Partial Friend Class Settings
         ' Control values are copied into the settings first so that Save writes the new values,
         ' and Apply only runs on what was saved.
         Me.GuiToSettings()
+        saved = True
         Startup.App.Settings.Save()
         ' Apply runs before Close so the new settings take effect while the dialog is still open.
         Common.Settings.Apply(True)

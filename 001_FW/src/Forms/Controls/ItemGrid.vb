@@ -1,7 +1,7 @@
 Namespace Forms.Controls
-''' <summary>A table whose cells are outlined in GridColor; one column and/or row can be highlighted.</summary>
+''' <summary>A panel drawn as ColumnCount x RowCount equal cells outlined in GridColor (children keep their Location); one column and/or row can be highlighted.</summary>
 Public Class ItemGrid
-    Inherits TableLayoutPanel
+    Inherits Panel
 
     Private _gridColor As Color = SystemColors.ControlDark
     Private _highlightColor As Color = SystemColors.Info
@@ -10,7 +10,11 @@ Public Class ItemGrid
 
     Public Sub New()
         Me.DoubleBuffered = True
+        Me.ResizeRedraw = True
     End Sub
+
+    Public Property ColumnCount As Integer = 1
+    Public Property RowCount As Integer = 1
 
     Public Property GridColor As Color
         Get
@@ -54,16 +58,23 @@ Public Class ItemGrid
         End Set
     End Property
 
-    Protected Overrides Sub OnCellPaint(e As TableLayoutCellPaintEventArgs)
-        If (_highlightColumn.HasValue AndAlso _highlightColumn.Value = e.Column) OrElse (_highlightRow.HasValue AndAlso _highlightRow.Value = e.Row) Then
-            Using b As New SolidBrush(_highlightColor)
-                e.Graphics.FillRectangle(b, e.CellBounds)
-            End Using
-        End If
-        Using p As New Pen(_gridColor)
-            e.Graphics.DrawRectangle(p, e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width - 1, e.CellBounds.Height - 1)
-        End Using
-        MyBase.OnCellPaint(e)
+    Protected Overrides Sub OnPaint(e As PaintEventArgs)
+        MyBase.OnPaint(e)
+        Dim cols = Math.Max(1, ColumnCount), rows = Math.Max(1, RowCount)
+        For c = 0 To cols - 1
+            For r = 0 To rows - 1
+                Dim x = c * Me.ClientSize.Width \ cols, y = r * Me.ClientSize.Height \ rows
+                Dim cell As New Rectangle(x, y, (c + 1) * Me.ClientSize.Width \ cols - x, (r + 1) * Me.ClientSize.Height \ rows - y)
+                If (_highlightColumn.HasValue AndAlso _highlightColumn.Value = c) OrElse (_highlightRow.HasValue AndAlso _highlightRow.Value = r) Then
+                    Using b As New SolidBrush(_highlightColor)
+                        e.Graphics.FillRectangle(b, cell)
+                    End Using
+                End If
+                Using p As New Pen(_gridColor)
+                    e.Graphics.DrawRectangle(p, cell.X, cell.Y, cell.Width - 1, cell.Height - 1)
+                End Using
+            Next
+        Next
     End Sub
 End Class
 End Namespace
