@@ -144,7 +144,12 @@ Namespace ExtensionMethods
             Try
                 Process.Start(url)
             Catch ex As Exception
-                Return (False, ex.Message)
+                ' Mono's shell execute opens no address or folder; the desktop's opener (xdg-open) does.
+                Try
+                    Process.Start(New ProcessStartInfo("xdg-open", Chr(34) & url & Chr(34)) With {.UseShellExecute = False})
+                Catch
+                    Return (False, ex.Message)
+                End Try
             End Try
             Return (True, Nothing)
         End Function

@@ -1387,7 +1387,8 @@ Namespace IO
                     Process.Start("explorer.exe", $"/select, {Chr(34)}{path}{Chr(34)}")
                 End If
             Catch ex As Exception
-                Return (False, ex.Message)
+                ' Where the shell can't open it (Mono), the desktop's opener shows the folder.
+                Return If(path.LaunchInBrowser().Result, (True, Nothing), (False, ex.Message))
             End Try
 
             Return (True, Nothing)

@@ -112,6 +112,8 @@ Namespace Twitter
             End If
         End Sub
         Private Shared Sub filteredStream_MatchingTweetReceived(sender As Object, e As Tweetinvi.Events.MatchedTweetReceivedEventArgs) Handles filteredStream.MatchingTweetReceived
+            ' The stream raises its events on its own thread; the archive and its list are changed on the UI thread.
+            If Common.Forms.Main.InvokeRequired Then Common.Forms.Main.Invoke(Sub() filteredStream_MatchingTweetReceived(sender, e)) : Exit Sub
             ' Tweets already in the archive are skipped, so a tweet received again is not added
             ' twice.
             If e.Tweet Is Nothing OrElse Archive.GetTweetBySafeId(e.Tweet.IdStr) IsNot Nothing Then Exit Sub
@@ -128,6 +130,7 @@ Namespace Twitter
             Executive.SaveArchive()
         End Sub
         Private Shared Sub filteredStream_TweetDeleted(sender As Object, e As Tweetinvi.Events.TweetDeletedEventArgs) Handles filteredStream.TweetDeleted
+            If Common.Forms.Main.InvokeRequired Then Common.Forms.Main.Invoke(Sub() filteredStream_TweetDeleted(sender, e)) : Exit Sub
             ' Deletion notices with an id of zero or below cannot match an archived tweet, so they
             ' are only logged.
             If e.TweetId <= 0 Then
@@ -238,12 +241,13 @@ Namespace Twitter
                 Archive.List.Remove(queuedTweet.Tweet)
 
                 Try
-                    If Common.Forms.Queue IsNot Nothing AndAlso Not Common.Forms.Queue.IsDisposed Then Common.Forms.Queue.RemoveObject(queuedTweet)
+                    ' The list views are changed on the UI thread, which may be drawing them.
+                    If Common.Forms.Queue IsNot Nothing AndAlso Not Common.Forms.Queue.IsDisposed Then Common.Forms.Queue.Invoke(Sub() Common.Forms.Queue.RemoveObject(queuedTweet))
                 Catch ex As Exception
                     App.Logging.Add($"Error removing tweet from Queue ListView: {ex.Message}", FW.AppFramework.Logging.LogLevel.Error, "Twitter.Service")
                 End Try
                 Try
-                    If Common.Forms.Main IsNot Nothing AndAlso Not Common.Forms.Main.IsDisposed Then Common.Forms.Main.RemoveObject(queuedTweet.Tweet)
+                    If Common.Forms.Main IsNot Nothing AndAlso Not Common.Forms.Main.IsDisposed Then Common.Forms.Main.Invoke(Sub() Common.Forms.Main.RemoveObject(queuedTweet.Tweet))
                 Catch ex As Exception
                     App.Logging.Add($"Error removing tweet from Tweets ListView: {ex.Message}", FW.AppFramework.Logging.LogLevel.Error, "Twitter.Service")
                 End Try
@@ -251,7 +255,8 @@ Namespace Twitter
             ' Purging happens after the deleted tweets have been removed. It covers tweets that
             ' the server reported as no longer existing.
             For i = 0 To toBePurged.Count - 1
-                Queue.Purge(toBePurged(i), True, False)
+                Dim purged As Types.QueuedTweet = toBePurged(i)
+                Common.Forms.Main.Invoke(Sub() Queue.Purge(purged, True, False))
             Next
             Gui.UpdateQueueSize()
 
