@@ -32,10 +32,14 @@ Public Class WoLBookTests
         Common.Plugins._host = New WakeOnLanEX.Plugins.PluginHost(_app)
         Common.Settings.Main = _app.Initialize(Of WakeOnLanEX.Types.Settings)(Common.Plugins.Host)
         Common.Settings.Main.Network.PingAddressBookEntries = False
+        For Each setup In {"Setup_Locations", "Setup_Systray"}
+            GetType(WakeOnLanEX.Startup).GetMethod(setup, StaticMembers).Invoke(Nothing, Nothing)
+        Next
         Directory.CreateDirectory(_app.Locations.Path.Custom("AppData-AddressBooks"))
         Core.ImportExport.Pools.Initialize()
         _main = New WakeOnLanEX.Forms.Main()
         Common.Forms.Main = _main
+        Core.Actions.Load()
         GetType(Core.AddressBooks).GetField("_active", StaticMembers).SetValue(Nothing, Nothing)
         Core.AddressBooks.Scan()
         _main.Show()
