@@ -136,6 +136,8 @@ Imports FW.Network
 		Common.Settings.RemoveFeaturesNotAvailableWithinEdition()
 
 		Core.Actions.Load()
+		' The instrument pool (Instruments.jso) that the Instrumentation windows list.
+		Core.Instrumentation.Load()
 
 		'Setup About and load actions.
 		Setup_About()

@@ -45,7 +45,8 @@ Namespace Core
 				Common.Forms.Main.tbrMain_AddEntry.Enabled = Not locked
 				Common.Forms.Main.ctxAddressBook_Entries_Add.Enabled = Common.Forms.Main.tbrMain_AddEntry.Enabled
 				Common.Gui.ShowAddressBookIndicator()
-				Devices.Display(Common.Forms.Main.lvwAddressBook, Nothing)
+				' With no active book (a selection cleared in the toolbar list) there is nothing to list.
+				If _active IsNot Nothing Then Devices.Display(Common.Forms.Main.lvwAddressBook, Nothing) Else Common.Forms.Main.lvwAddressBook.Items.Clear()
 			End Set
         End Property
         Friend Shared ReadOnly Property IsSynchronising As Boolean
@@ -273,7 +274,8 @@ Namespace Core
             ' The lock serialises overlapping runs over the list. UI updates are posted with
             ' BeginInvoke, so the lock is never held while waiting on the UI thread.
             SyncLock _list
-            For Each book In _list
+            ' A copy is walked: a finished sync puts the new book in the list's place (on the UI thread).
+            For Each book In _list.ToList()
                 If book.RemoteSource.SyncType = AddressBook.RemoteSourceSyncTypes.Auto Then
                     ' A SyncInterval of 1 means manual only and 0 means never. Any other value is
                     ' a number of minutes.

@@ -176,6 +176,8 @@ Namespace Forms
         End Sub
 
         Private Sub lvwBooks_ItemChecked(sender As Object, e As ItemCheckedEventArgs) Handles lvwBooks.ItemChecked
+            ' Mono's ListView ignores the NewValue that ItemCheck sets, so the last book is ticked again here.
+            If Not e.Item.Checked AndAlso lvwBooks.CheckedItems.Count = 0 Then e.Item.Checked = True
             ' Without this guard, items added with Checked set during Display or Add would write
             ' their own state back to the book.
             If userFired Then CType(e.Item.Tag, AddressBook).IsEnabled = e.Item.Checked
@@ -243,8 +245,9 @@ Namespace Forms
             dlgOpen.Title = "Import Address Book..."
             dlgOpen.Filter = "Address Books (*.jso)|*.jso|All Files (*.*)|*.*"
             If dlgOpen.ShowDialog(Me) = DialogResult.OK Then
-                ' A Nothing result is treated as a file that is not an address book.
-                Dim book As AddressBook = File.Serializer.LoadJson(Of AddressBook)(dlgOpen.FileName(), File.Serializer.SerializerOptions.None)
+                ' A Nothing result is treated as a file that is not an address book. Loaded as a scan
+                ' loads a book, so its devices know their book and the edition's limits apply.
+                Dim book As AddressBook = AddressBooks.Load(dlgOpen.FileName())
                 If book Is Nothing Then
                     Startup.App.Message("There was an error loading the selected file; is it a valid WoLEX3 Address Book?", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
                 Else
@@ -611,6 +614,9 @@ Namespace Forms
                             ' object.
                             lvw.Tag = synced
                         End If
+                        ' The book now lives in the downloaded file; its old one (such as the file Add made)
+                        ' would come back as a second book on the next scan.
+                        If Not book.FileName.IsEmpty(True) AndAlso book.FileName <> destFile AndAlso book.FileName.ExistsOnDisk.Item1 Then book.FileName.DeleteFromDisk(False)
                     End If
 
                     Return synced

@@ -222,9 +222,10 @@ Public Class InstrumentationCounters : Inherits MetroForm
     ''' controls. The list view is filled later by PopulateCategories once the worker completes.
     ''' </summary>
     Private Sub doEnumeratePerformanceCounterCategories()
-        ' An empty device IP reads the categories of the local machine; otherwise the device's IP
-        ' is used as the machine name.
-        For Each category As PerformanceCounterCategory In If(Me._device.Network.IP.IsNotEmpty, PerformanceCounterCategory.GetCategories(Me._device.Network.IP), PerformanceCounterCategory.GetCategories)
+        ' An empty device IP, or one of this machine's own (Mono reads its counters only under
+        ' the local name), reads the categories of the local machine; otherwise the device's IP is
+        ' used as the machine name.
+        For Each category As PerformanceCounterCategory In If(Me._device.Network.IP.IsNotEmpty AndAlso Not Stubs.LocalMachine.IsThisMachine(Me._device.Network.IP), PerformanceCounterCategory.GetCategories(Me._device.Network.IP), PerformanceCounterCategory.GetCategories)
             Dim counterCategory As New PerfCounterCategory(category)
             Dim counterList As New List(Of PerformanceCounter)
 

@@ -68,6 +68,9 @@ Partial Public Class Main : Inherits MetroForm
     ' Set safe exit timer to user-defined interval
     tmrSafeExit.Interval = Common.Settings.Main.Advanced.SafeExitInterval
 
+    ' The per-device Instrumentation windows come with the licensed instrumentation.
+    tbrMain_Instrumentation.Visible = Features.Instrumentation
+
     ' Load multiple address book stuff
     If Features.MultipleAddressBooks Then
       ' Display only once everything is loaded
@@ -440,7 +443,8 @@ Partial Public Class Main : Inherits MetroForm
   End Sub
 
   Private Sub tbrMain_AddressBooksManage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbrMain_AddressBooksManage.Click
-
+    ' Opens the manager as the read-only label does.
+    If Features.MultipleAddressBooks Then Common.Forms.ShowAddressBookManager()
   End Sub
 
   Private Sub tbrMain_CustomActions_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbrMain_CustomActions.Click

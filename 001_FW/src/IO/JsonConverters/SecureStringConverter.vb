@@ -4,7 +4,7 @@ Imports Newtonsoft.Json
 
 Namespace IO.JsonConverters
 
-    ''' <summary> Writes a SecureString as a JSON string and reads it back into a new SecureString. </summary>
+    ''' <summary> Writes a SecureString as a JSON string and reads it back into a new SecureString (a String property stays a String). </summary>
     Public Class SecureStringConverter
         Inherits JsonConverter
 
@@ -13,6 +13,8 @@ Namespace IO.JsonConverters
         End Function
 
         Public Overrides Sub WriteJson(writer As JsonWriter, value As Object, serializer As JsonSerializer)
+            ' A plain String property with this converter is written as it is.
+            If TypeOf value Is String Then writer.WriteValue(value) : Return
             Dim secure = TryCast(value, SecureString)
             If secure Is Nothing Then writer.WriteNull() : Return
             Dim ptr = Marshal.SecureStringToGlobalAllocUnicode(secure)
@@ -25,6 +27,7 @@ Namespace IO.JsonConverters
 
         Public Overrides Function ReadJson(reader As JsonReader, objectType As Type, existingValue As Object, serializer As JsonSerializer) As Object
             If reader.TokenType = JsonToken.Null Then Return Nothing
+            If objectType Is GetType(String) Then Return CStr(reader.Value)
             ' Left writable: callers Clear and AppendChar on loaded values.
             Dim result As New SecureString
             For Each c As Char In CStr(reader.Value)

@@ -79,6 +79,8 @@ Namespace Types.DeviceClasses
 			Sub New()
 			End Sub
 
+			''' <summary> Also the one JSON reads an instrument through, its values being read-only. </summary>
+			<Newtonsoft.Json.JsonConstructor>
 			Sub New(category As String, name As String, guid As String, description As String, className As String, propertyName As String)
 				_category = category
 				_name = name

@@ -271,7 +271,7 @@ Namespace Types.DeviceClasses
 
 			' Credentials are sent only to remote hosts that have a username, because WMI rejects
 			' explicit credentials on local connections.
-			If (Parent.Network.IP.ToLower <> "localhost" AndAlso Parent.Network.IP.ToLower <> "127.0.0.1" AndAlso Parent.Network.Username.Length > 0) Then
+			If (Parent.Network.IP.ToLower <> "localhost" AndAlso Parent.Network.IP.ToLower <> "127.0.0.1" AndAlso Parent.Network.Username IsNot Nothing AndAlso Parent.Network.Username.Length > 0) Then
 				connectionOptions.Authority = "ntlmdomain:DOMAIN"
 				connectionOptions.Username = Parent.Network.Username.ToUnsecureString()
 				connectionOptions.Password = Parent.Network.Password.ToUnsecureString()

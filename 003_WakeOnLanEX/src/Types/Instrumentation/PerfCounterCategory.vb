@@ -10,7 +10,12 @@ Public Class PerfCounterCategory
     ''' </summary>
     Public Sub New(ByVal category As PerformanceCounterCategory)
         Me.Category = category.CategoryName
-        Me.Help = category.CategoryHelp
+        Try
+            Me.Help = category.CategoryHelp
+        Catch ex As MissingMethodException
+            ' Mono lacks the call behind CategoryHelp; the category then has no help text.
+            Me.Help = ""
+        End Try
         Me.Type = category.CategoryType
         Me.Counters = New List(Of PerfCounter)
     End Sub
