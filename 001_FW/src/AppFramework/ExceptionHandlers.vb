@@ -69,7 +69,7 @@ Namespace AppFramework.ExceptionHandlers.Handlers
     End Class
 
     ''' <summary> Logs exceptions and shows them to the user (HandlingMode.CaptureWithNoReporting). </summary>
-    Public NotInheritable Class Viewer
+    Public Class Viewer
         Public Shared Sub CatchException(ByVal sender As Object, ByVal e As ThreadExceptionEventArgs)
             Core.Show(e.Exception, False)
         End Sub
@@ -82,13 +82,7 @@ Namespace AppFramework.ExceptionHandlers.Handlers
     ''' HandlingMode.MantisBT: logs exceptions and shows the report for the user to file on the project's
     ''' tracker; no tracker connection is made.
     ''' </summary>
-    Public NotInheritable Class MantisBT
-        Public Shared Sub CatchException(ByVal sender As Object, ByVal e As ThreadExceptionEventArgs)
-            Core.Show(e.Exception, False)
-        End Sub
-        Public Shared Sub CatchDomainException(ByVal sender As Object, ByVal e As UnhandledExceptionEventArgs)
-            Core.Show(TryCast(e.ExceptionObject, Exception), e.IsTerminating)
-        End Sub
+    Public NotInheritable Class MantisBT : Inherits Viewer
     End Class
 
 End Namespace
