@@ -1,4 +1,4 @@
-Imports FW, TD.Common, TD.Compression, TD.SandDock, TD.ThemeManager, TD.Info, TD.Types, TD.Types.SettingsClasses.UserInformation, TD.Twitter, TD.Twitter.Auth
+Imports FW, TD.Common, TD.Compression, TD.SandDock, TD.ThemeManager, TD.Info, TD.Types, TD.Types.SettingsClasses.UserInformation, TD.Twitter
 Imports FW.ExtensionMethods.StringExtensions, FW.MetroBackend
 Imports Tweetinvi
 Imports Tweetinvi.Models

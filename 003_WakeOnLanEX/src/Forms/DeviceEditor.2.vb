@@ -2,7 +2,6 @@ Imports FW
 Imports FW.ExtensionMethods
 Imports System.Net
 Imports System.Net.NetworkInformation
-Imports FW.MetroBackend
 Imports WakeOnLanEX.Common
 Imports WakeOnLanEX.Core
 Imports WakeOnLanEX.Enumerations
