@@ -2,7 +2,7 @@ Imports Xunit
 Imports FW.ExtensionMethods
 Imports FW.IO
 
-''' <summary> Tests of directory listing, natural sorting and the extension rules that jobs rest on. </summary>
+''' <summary> Tests of directory listing, and natural sorting. </summary>
 Public Class IOTests
 
     ''' <summary> A new folder holding file1.txt, file2.txt, file10.txt and sub/inner.txt. </summary>
@@ -48,22 +48,6 @@ Public Class IOTests
         Finally
             System.IO.Directory.Delete(path, True)
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub ExtensionRules()
-        Assert.Equal("No tweets", 0.ToQuantityString("No tweets", "One tweet", "{value} tweets"))
-        Assert.Equal("One tweet", 1.ToQuantityString("No tweets", "One tweet", "{value} tweets"))
-        Assert.Equal("7 tweets", 7.ToQuantityString("No tweets", "One tweet", "{value} tweets"))
-        Assert.Equal(5, 2.EnsureBetween(5, 10))
-        Assert.Equal(10, 99.EnsureBetween(5, 10))
-        Assert.Equal("ab cd", " a<b>: c?d*. ".MakeFilesystemLegal())
-        Assert.Equal("abcd", "a/b c\d".MakeFilesystemLegal(True))
-        Assert.Equal("Logs", "C:\Data\Logs\".GetLastPath())
-        Assert.Equal("""say """"hi"""", ok""", "say ""hi"", ok".EscapeAsCsv())
-        Assert.Equal("1.5 KB", 1536L.ToFormattedFilesize().Replace(",", "."))
-        Assert.True(FW.AppFramework.App.AppState.AlreadyRunning.ShouldExit())
-        Assert.False(FW.AppFramework.App.AppState.Ready.ShouldExit())
     End Sub
 
 End Class

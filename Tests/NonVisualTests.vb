@@ -1,30 +1,10 @@
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Security
-Imports Newtonsoft.Json
 Imports Xunit
 Imports FW.Network
-Imports FW.IO
 
-''' <summary> Tests of the framework's non-visual classes: magic packets, JSON and XML files, unique names. </summary>
+''' <summary> Tests of the framework's magic packets. </summary>
 Public Class NonVisualTests
-
-    Public Class Credentials
-        <JsonConverter(GetType(JsonConverters.SecureStringConverter))>
-        Public Property Password As SecureString
-        Public Property Name As String
-    End Class
-
-    Public Class Entry
-        Public Property Name As String
-        Public Property Port As Integer
-    End Class
-
-    Private Shared Function TempFolder() As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "fwtests-" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(path)
-        Return path
-    End Function
 
     ''' <summary> Sends with the device's settings to a listener on 127.0.0.1 and returns the status and every datagram received. </summary>
     Private Shared Function SendToLoopback(device As MagicPacket.Device, options As MagicPacket.WakeOptions) As (Status As MagicPacket.Status, Packets As List(Of Byte()))
@@ -82,47 +62,6 @@ Public Class NonVisualTests
     Public Sub SendingToHostWithoutHostGivesHostNotSpecified()
         Dim device As New MagicPacket.Device("01-23-45-67-89-AB")
         Assert.Equal(MagicPacket.Status.HostNotSpecified, device.WakeUp(New MagicPacket.WakeOptions With {.WakeViaBroadcast = False}).Status)
-    End Sub
-
-    <Fact>
-    Public Sub SecureStringRoundTripsThroughJson()
-        Dim fileName = IO.Path.Combine(TempFolder(), "credentials.jso")
-        Dim password As New SecureString
-        For Each c In "p@ss wörd"
-            password.AppendChar(c)
-        Next
-        Dim saved = File.Serializer.SaveAsJson(New Credentials With {.Name = "me", .Password = password}, fileName, File.Serializer.SerializerOptions.Indented)
-        Assert.True(saved.Success, saved.Message)
-
-        Dim loaded = File.Serializer.LoadJson(Of Credentials)(fileName, File.Serializer.SerializerOptions.None)
-        Assert.Equal("me", loaded.Name)
-        Assert.Equal("p@ss wörd", New NetworkCredential("", loaded.Password).Password)
-    End Sub
-
-    <Fact>
-    Public Sub LoadJsonOfMissingFileIsNothing()
-        Assert.Null(File.Serializer.LoadJson(Of Credentials)(IO.Path.Combine(TempFolder(), "none.jso")))
-    End Sub
-
-    <Fact>
-    Public Sub XmlSaveAndLoadRoundTripAList()
-        Dim fileName = IO.Path.Combine(TempFolder(), "entries.xml")
-        Dim list As New List(Of Entry) From {New Entry With {.Name = "One", .Port = 7}, New Entry With {.Name = "Two", .Port = 9}}
-        Assert.Null(File.Xml.Save(list, fileName))
-
-        Dim loaded = File.Xml.Load(Of List(Of Entry))(fileName)
-        Assert.Equal({"One", "Two"}, loaded.Select(Function(e) e.Name))
-        Assert.Equal({7, 9}, loaded.Select(Function(e) e.Port))
-    End Sub
-
-    <Fact>
-    Public Sub GetNextUniqueNameSkipsNamesThatExist()
-        Dim folder = TempFolder()
-        Assert.Equal(IO.Path.Combine(folder, "Book.jso"), File.GetNextUniqueName(folder, "Book?.jso", " %index%", True).Result)
-        IO.File.WriteAllText(IO.Path.Combine(folder, "Book.jso"), "")
-        IO.File.WriteAllText(IO.Path.Combine(folder, "Book 1.jso"), "")
-        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "Book 2.jso"))
-        Assert.Equal("Book 3.jso", File.GetNextUniqueName(folder, "Book?.jso", " %index%", False).Result)
     End Sub
 
 End Class

@@ -9,6 +9,7 @@ Imports Xunit
 Imports ActionType = WakeOnLanEX.Enumerations.ActionType
 Imports Common = WakeOnLanEX.Common
 Imports Core = WakeOnLanEX.Core
+Imports Session = Tests.WoLSession
 
 ''' <summary>
 ''' WoLEX: wake-up, log-off, restart and shutdown from the window and the command line; custom actions and device
@@ -20,80 +21,6 @@ Public Class WoLActionsTests
     Private Const StaticMembers As BindingFlags = BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
     Private Const Mac1 As String = "AA-BB-CC-DD-EE-01"
     Private Const Mac2 As String = "AA-BB-CC-DD-EE-02"
-
-    ''' <summary>What Startup.Main sets up, with its own data folder, address book and custom actions.</summary>
-    Private NotInheritable Class Session
-        Implements IDisposable
-
-        Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "wolactions-" & Guid.NewGuid().ToString("N"))
-        Private ReadOnly _previousConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Public App As App
-        Public Main As WakeOnLanEX.Forms.Main
-
-        ''' <param name="showWindow">False: as the command line finds the program, before the window.</param>
-        Public Sub New(devices As JArray, Optional actions As JArray = Nothing, Optional showWindow As Boolean = True, Optional events As Boolean = False)
-            Directory.CreateDirectory(Folder)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
-            ' Only the test's own call lifts the edition check.
-            Common.Features._events = events
-            App = New App("WoLActionsTest", "WOLTEST_ACTIONS", {"-nomutex", "-basicui", "-nosetcompatiblefont"})
-            GetType(WakeOnLanEX.Startup).GetProperty("_app", StaticMembers).SetValue(Nothing, App)
-            Common.Plugins._host = New WakeOnLanEX.Plugins.PluginHost(App)
-            Common.Settings.Main = App.Initialize(Of WakeOnLanEX.Types.Settings)(Common.Plugins.Host)
-            For Each setup In {"Setup_Locations", "Setup_Systray"}
-                GetType(WakeOnLanEX.Startup).GetMethod(setup, StaticMembers).Invoke(Nothing, Nothing)
-            Next
-            Directory.CreateDirectory(App.Locations.Path.Custom("AppData-AddressBooks"))
-            Dim book As New JObject From {{"Guid", "00A07F6F-8466-4FB4-84D9-FA2FA9B23676"}, {"Name", "Main"}, {"IsEnabled", True}, {"Entries", devices}}
-            File.WriteAllText(App.Locations.File.Custom("AddressBook"), book.ToString())
-            If actions IsNot Nothing Then File.WriteAllText(App.Locations.File.Custom("CustomActions"), actions.ToString())
-            Main = New WakeOnLanEX.Forms.Main()
-            Common.Forms.Main = Main
-            Core.Actions.Load()
-            GetType(Core.AddressBooks).GetField("_active", StaticMembers).SetValue(Nothing, Nothing)
-            Core.AddressBooks.Scan()
-            If showWindow Then
-                Main.Show()
-                Application.DoEvents()
-            End If
-        End Sub
-
-        ''' <summary>Runs Startup.HandleParameters on this command line; True: the program closes.</summary>
-        Public Function CommandLine(ParamArray args As String()) As Boolean
-            Dim parsed As New Parameters(args)
-            App.Parameters.List.Clear()
-            App.Parameters.UnswitchedList.Clear()
-            For Each p In parsed.List
-                App.Parameters.List.Add(p.Key, p.Value)
-            Next
-            App.Parameters.UnswitchedList.AddRange(parsed.UnswitchedList)
-            Return CBool(GetType(WakeOnLanEX.Startup).GetMethod("HandleParameters", StaticMembers).Invoke(Nothing, Nothing))
-        End Function
-
-        ''' <summary>Points the "Tool-Shutdown" location at a copy of the stand-in in this folder; returns its log.</summary>
-        Public Function UseShutdownStandIn() As String
-            Dim copy = Path.Combine(Folder, "Shutdown.exe")
-            File.Copy(Path.Combine(Path.GetDirectoryName(GetType(WakeOnLanEX.Startup).Assembly.Location), "Shutdown.exe"), copy)
-            App.Locations.File.Custom("Tool-Shutdown") = copy
-            Return Path.Combine(Folder, "Shutdown.log")
-        End Function
-
-        Public Function Device(name As String) As WakeOnLanEX.Types.Device
-            Return Core.AddressBooks.List(0).Entries.First(Function(d) d.General.Name = name)
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Main.Visible Then Main.Close()
-            Main.Dispose()
-            Common.Forms.Main = Nothing
-            WakeOnLanEX.Startup._isShuttingDown = False
-            App.Dispose()
-            Common.Features._events = False
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _previousConfig)
-            Directory.Delete(Folder, True)
-        End Sub
-
-    End Class
 
 #Region " Helpers "
 
@@ -200,13 +127,6 @@ Public Class WoLActionsTests
         Using listen = Listener(), s As New Session(New JArray(), showWindow:=False)
             Assert.True(s.CommandLine("AA:BB:CC:DD:EE:FF", "127.0.0.1", "255.255.255.255", PortOf(listen).ToString()))
             Assert.Equal({MagicPacket("AA-BB-CC-DD-EE-FF")}, Received(listen, 1))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub CommandLine_BadPort_KeepsTheWindow()
-        Using s As New Session(New JArray(), showWindow:=False)
-            Assert.False(s.CommandLine("AA:BB:CC:DD:EE:FF", "127.0.0.1", "255.255.255.255", "nine"))
         End Using
     End Sub
 

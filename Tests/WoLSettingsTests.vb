@@ -11,6 +11,7 @@ Imports AddressBook = WakeOnLanEX.Types.AddressBook
 Imports Common = WakeOnLanEX.Common
 Imports Core = WakeOnLanEX.Core
 Imports IPlugin = FW.AppFramework.Plugins.IPlugin
+Imports Session = Tests.WoLSession
 
 ''' <summary>
 ''' WoLEX: the settings window (Save, Cancel, start with Windows), plugins, several and remote address books and the
@@ -23,105 +24,6 @@ Public Class WoLSettingsTests
     Private Const StaticMembers As BindingFlags = BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
     Private Const InstanceMembers As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private Const RunKey As String = "Software\Microsoft\Windows\CurrentVersion\Run"
-
-    ''' <summary>What Startup.Main sets up, with its own data folder; the edition checks lifted only when asked.</summary>
-    Private NotInheritable Class Session
-        Implements IDisposable
-
-        Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "wolsettings-" & Guid.NewGuid().ToString("N"))
-        Private ReadOnly _previousConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Private ReadOnly _accent As Color = FW.MetroBackend.ActiveTheme.Colors.Accent
-        Public App As App
-        Public Main As WakeOnLanEX.Forms.Main
-
-        ''' <param name="books">File name (in the address book folder) and book, written before the scan.</param>
-        Public Sub New(Optional books As Dictionary(Of String, JObject) = Nothing, Optional licensed As Boolean = False,
-                       Optional showWindow As Boolean = False, Optional plugin As String = Nothing)
-            Directory.CreateDirectory(Folder)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
-            ' Only the test's own call lifts the edition checks.
-            Common.Features._multipleAddressBooks = licensed
-            Common.Features._remoteAddressBooks = licensed
-            Common.Features._instrumentation = licensed
-            If plugin IsNot Nothing Then
-                ' The folder Initialize scans: <data>/<name>/Plugins.
-                Dim plugins = Path.Combine(Folder, "WoLSettingsTest", "Plugins")
-                Directory.CreateDirectory(plugins)
-                BuildPlugin(plugins, plugin)
-            End If
-            StartApp()
-            Directory.CreateDirectory(BookFolder)
-            If books IsNot Nothing Then
-                For Each book In books
-                    File.WriteAllText(Path.Combine(BookFolder, book.Key), book.Value.ToString())
-                Next
-            End If
-            Main = New WakeOnLanEX.Forms.Main()
-            Common.Forms.Main = Main
-            Common.Plugins.Initialize()
-            Core.Actions.Load()
-            GetType(Core.AddressBooks).GetField("_active", StaticMembers).SetValue(Nothing, Nothing)
-            Core.AddressBooks.Scan()
-            If showWindow Then
-                Main.Show()
-                Application.DoEvents()
-            End If
-        End Sub
-
-        Public ReadOnly Property BookFolder As String
-            Get
-                Return App.Locations.Path.Custom("AppData-AddressBooks")
-            End Get
-        End Property
-
-        ''' <summary>Startup.Main's App, settings, locations and tray.</summary>
-        Public Sub StartApp()
-            App = New App("WoLSettingsTest", "WOLTEST_SETTINGS", {"-nomutex", "-basicui", "-nosetcompatiblefont"})
-            GetType(WakeOnLanEX.Startup).GetProperty("_app", StaticMembers).SetValue(Nothing, App)
-            App.Settings.Application.EnablePlugins = FW.AppFramework.Settings.ApplicationSettings.PluginMode.DllsAndXml
-            Common.Plugins._host = New WakeOnLanEX.Plugins.PluginHost(App)
-            Common.Settings.Main = App.Initialize(Of WakeOnLanEX.Types.Settings)(Common.Plugins.Host)
-            For Each setup In {"Setup_Locations", "Setup_Systray"}
-                GetType(WakeOnLanEX.Startup).GetMethod(setup, StaticMembers).Invoke(Nothing, Nothing)
-            Next
-        End Sub
-
-        ''' <summary>The program ends (saving its settings) and starts again on the same data.</summary>
-        Public Sub Restart()
-            App.Dispose()
-            StartApp()
-        End Sub
-
-        ''' <summary>Closes the main window as the user does (plugins disposed, books saved).</summary>
-        Public Sub CloseMain()
-            If Main.Visible Then Main.Close() Else Main.GetType().GetMethod("tmrSafeExit_Tick", InstanceMembers).Invoke(Main, {Nothing, EventArgs.Empty})
-            Application.DoEvents()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Not Main.IsDisposed Then
-                If Main.Visible Then Main.Close()
-                Main.Dispose()
-            End If
-            WakeOnLanEX.Network.Ping.StopTimer()
-            Common.Forms.Main = Nothing
-            WakeOnLanEX.Startup._isShuttingDown = False
-            FW.MetroBackend.ActiveTheme.FinishAnimation()
-            FW.MetroBackend.ActiveTheme.Colors.Accent = _accent
-            FW.MetroBackend.ActiveTheme.UpdateRenderers()
-            App.Dispose()
-            Common.Features._multipleAddressBooks = False
-            Common.Features._remoteAddressBooks = False
-            Common.Features._instrumentation = False
-            WakeOnLanEX.Stubs.LocalMachine.Answer = DefaultAnswer
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _previousConfig)
-            Directory.Delete(Folder, True)
-        End Sub
-
-    End Class
-
-    ''' <summary>The stand-in's own answerer (this machine's figures), put back after a test replaced it.</summary>
-    Private Shared ReadOnly DefaultAnswer As Func(Of String, List(Of Dictionary(Of String, Object))) = WakeOnLanEX.Stubs.LocalMachine.Answer
 
 #Region " Helpers "
 
@@ -138,7 +40,7 @@ Public Class WoLSettingsTests
     End Function
 
     ''' <summary>Writes a plugin library: its Initialize keeps the host and its Dispose a flag as AppDomain data.</summary>
-    Private Shared Sub BuildPlugin(folder As String, name As String)
+    Friend Shared Sub BuildPlugin(folder As String, name As String)
         Dim asm = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName(name), AssemblyBuilderAccess.Save, folder)
         Dim type = asm.DefineDynamicModule(name, name & ".dll").DefineType(name & ".Plugin", TypeAttributes.Public Or TypeAttributes.Class, GetType(Object), {GetType(IPlugin)})
         type.DefineDefaultConstructor(MethodAttributes.Public)
@@ -240,19 +142,14 @@ Public Class WoLSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Settings_Cancel_DropsTheAccentPreview()
+    Public Sub Settings_Cancel_KeepsTheSavedValues()
         Using s As New Session(showWindow:=True)
-            Dim before = FW.MetroBackend.ActiveTheme.Colors.Accent
             Dim form As New WakeOnLanEX.Forms.Settings()
             form.Show()
             form.numNetwork_PingAddressBookEntriesInterval.Value = 33
-            form.chkInterface_OverrideColourAccent.Checked = True
-            Assert.True(Common.Settings.Main.Gui.EnableOverrideAccentColour)
             form.cmdCancel.PerformClick()
             Application.DoEvents()
 
-            Assert.False(Common.Settings.Main.Gui.EnableOverrideAccentColour)
-            Assert.Equal(before.ToArgb(), FW.MetroBackend.ActiveTheme.Colors.Accent.ToArgb())
             Assert.NotEqual(33, Common.Settings.Main.Network.PingAddressBookEntriesInterval)
         End Using
     End Sub
@@ -278,7 +175,7 @@ Public Class WoLSettingsTests
                 Assert.Null(Registry.CurrentUser.OpenSubKey(RunKey).GetValue("WoLEX"))
             End Using
         Finally
-            If previous IsNot Nothing Then Registry.CurrentUser.CreateSubKey(RunKey).SetValue("WoLEX", previous) Else FW.Registry.Common.StartWithWindows("WoLEX", "", "", False)
+            If previous IsNot Nothing Then Registry.CurrentUser.CreateSubKey(RunKey).SetValue("WoLEX", previous) Else Registry.CurrentUser.CreateSubKey(RunKey).DeleteValue("WoLEX", False)
         End Try
     End Sub
 

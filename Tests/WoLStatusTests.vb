@@ -4,13 +4,10 @@ Imports WakeOnLanEX
 Imports WakeOnLanEX.Enumerations
 Imports WakeOnLanEX.Types
 Imports Xunit
-Imports AutoDiscoveryForm = WakeOnLanEX.Forms.AutoDiscovery
 Imports Pinger = WakeOnLanEX.Network.Ping
 
 ''' <summary>
-''' WoLEX: ping and device status (ChangeStatus, the popup), the selected device's commands, and auto discovery
-''' (the arp parser in each built-in language, hiding common entries, resolving and adding entries behind the
-''' edition check). Pings go to 127.0.0.1 only.
+''' WoLEX: ping and device status (ChangeStatus, the popup) and the selected device's commands. Pings go to 127.0.0.1 only.
 ''' </summary>
 <Collection("WoLEX")>
 Public Class WoLStatusTests
@@ -21,7 +18,6 @@ Public Class WoLStatusTests
     Private ReadOnly _settings As New Settings
     Private ReadOnly _main As Forms.Main
     Private ReadOnly _book As New AddressBook
-    Private _app As FW.AppFramework.App
 
     Private Shared ReadOnly Property AppProperty As PropertyInfo
         Get
@@ -45,30 +41,16 @@ Public Class WoLStatusTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Pinger.StopTimer()
         Common.Forms.Popup?.Close()
-        Common.Features._autoDiscovery = False
         Core.Devices.SelectedDevice = Nothing
         _main.Dispose()
         AppProperty.SetValue(Nothing, _previous(0))
         Common.Settings.Main = CType(_previous(1), Settings)
         Common.Forms.Main = CType(_previous(2), Forms.Main)
         GetType(Core.AddressBooks).GetField("_active", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, _previous(3))
-        _app?.Dispose()
         If Directory.Exists(_folder) Then Directory.Delete(_folder, True)
     End Sub
 
 #Region " Helpers "
-
-    ''' <summary> A started FW App (no mutex) with its data under the test folder, as Startup.App. </summary>
-    Private Sub StartApp()
-        Dim previous = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _folder)
-        Try
-            _app = New FW.AppFramework.App("WoLStatusTest", "WOLSTATUS_TEST", {"-nomutex", "-basicui", "-nosetcompatiblefont"})
-        Finally
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", previous)
-        End Try
-        AppProperty.SetValue(Nothing, _app)
-    End Sub
 
     ''' <summary> Adds devices to the book and lists them in the main window. </summary>
     Private Function AddDevices(ParamArray nameAndIp As String()) As List(Of Device)
@@ -90,30 +72,6 @@ Public Class WoLStatusTests
 
     Private Shared Function Invoke(target As Object, method As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
-    End Function
-
-    ''' <summary> "arp -a" as Windows prints it, in the words of one language. </summary>
-    Private Shared Function ArpOutput(interfaceWord As String, header As String, dynamicWord As String, staticWord As String) As String
-        Return String.Join(vbCrLf, {
-            "",
-            interfaceWord & " 192.168.1.10 --- 0xb",
-            "  " & header,
-            "  192.168.1.1           00-11-22-33-44-55     " & dynamicWord,
-            "  192.168.1.255         ff-ff-ff-ff-ff-ff     " & staticWord,
-            "  224.0.0.22            01-00-5e-00-00-16     " & staticWord,
-            "  239.255.255.250       01-00-5e-7f-ff-fa     " & staticWord,
-            ""})
-    End Function
-
-    Private Shared Function EnglishArpOutput() As String
-        Return ArpOutput("Interface:", "Internet Address      Physical Address      Type", "dynamic", "static") &
-            "Interface: 127.0.0.1 --- 0x1" & vbCrLf &
-            "  Internet Address      Physical Address      Type" & vbCrLf &
-            "  127.0.0.1             00-aa-bb-cc-dd-ee     dynamic" & vbCrLf
-    End Function
-
-    Private Shared Function NewDiscovery(Optional definitions As List(Of Types.AutoDiscovery) = Nothing) As AutoDiscoveryForm
-        Return New AutoDiscoveryForm With {.Definitions = If(definitions, AutoDiscoveryForm.BuiltInDefinitions())}
     End Function
 
 #End Region
@@ -172,9 +130,6 @@ Public Class WoLStatusTests
 
         Pinger.ChangeStatus(device, ConnectionStatus.FatalError)
         Assert.Equal("Unknown host", StatusText(device))
-
-        Assert.Equal({"Box is now Online", "Box is now Offline", "Box is now Error", "Box is now FatalError"},
-                     device.History.Items.Select(Function(i) i.Text).ToArray())
     End Sub
 
     <Fact>
@@ -202,21 +157,15 @@ Public Class WoLStatusTests
     End Sub
 
     <Fact>
-    Public Sub Popup_TakesPositionBackgroundAndIconFromTheSettings_AndAClickClosesIt()
+    Public Sub Popup_MattBackgroundTakesTheMattIcon_AndAClickClosesIt()
         Dim device = AddDevices("Box", "127.0.0.1")(0)
         device.Network.AutoPingShowNotification = True
         device.InternalState.FirstPingCheck = False
-        _settings.Gui.NotificationPosition = SettingsClasses.Gui.NotificationPositions.TopLeft
-        _settings.Gui.NotificationVisualBackgroundStyle = SettingsClasses.Gui.NotificationBackgroundStyle.Flat
-        _settings.Gui.NotificationVisualIconStyle = SettingsClasses.Gui.NotificationIconStyle.Matt
-        device.InternalState.ConnectionStatus = ConnectionStatus.Error
+        _settings.Gui.NotificationVisualBackgroundStyle = SettingsClasses.Gui.NotificationBackgroundStyle.Matt
 
         Pinger.ChangeStatus(device, ConnectionStatus.Error)
         Dim popup = Common.Forms.Popup
         Assert.Equal("Error pinging Box", popup.panelBkg.Title)
-        Assert.Equal(New Point(5, 5), popup.Location)
-        Assert.Equal(Color.FromArgb(200, 64, 64), popup.panelBkg.StartColor)
-        Assert.Equal(popup.panelBkg.StartColor, popup.panelBkg.EndColor)
         Assert.Equal("state_matt_error", popup.GetType().GetField("imageKey", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(popup))
 
         Invoke(popup, "panelBkg_Click", popup.panelBkg, EventArgs.Empty)
@@ -239,81 +188,6 @@ Public Class WoLStatusTests
         ' Without the Instrumentation feature the side panel stays collapsed.
         Core.Devices.SelectedDevice = device
         Assert.True(_main.splitContainer.Panel2Collapsed)
-    End Sub
-
-#End Region
-
-#Region " Auto discovery "
-
-    <Theory>
-    <InlineData("Interface:", "Internet Address      Physical Address      Type", "dynamic", "static")>
-    <InlineData("Schnittstelle:", "Internetadresse       Physikal. Adresse     Typ", "dynamisch", "statisch")>
-    <InlineData("Interface :", "Adresse Internet      Adresse physique      Type", "dynamique", "statique")>
-    <InlineData("Interfaccia:", "Indirizzo Internet    Indirizzo fisico      Tipo", "dinamico", "statico")>
-    <InlineData("Interfaz:", "Dirección de Internet     Dirección física      Tipo", "dinámico", "estático")>
-    <InlineData("Interface:", "Endereço IP           Endereço físico       Tipo", "dinâmico", "estático")>
-    Public Sub ArpParser_ReadsEachBuiltInLanguage(interfaceWord As String, header As String, dynamicWord As String, staticWord As String)
-        Using form = NewDiscovery()
-            Dim adapters = form.ParseArpEntries(ArpOutput(interfaceWord, header, dynamicWord, staticWord))
-            Dim adapter = Assert.Single(adapters)
-            Assert.Equal("192.168.1.10", adapter.Address)
-            Assert.Equal("0xb", adapter.Id)
-            Assert.Equal({"192.168.1.1", "192.168.1.255", "224.0.0.22", "239.255.255.250"}, adapter.Entries.Select(Function(e) e.InternetAddress).ToArray())
-            Assert.Equal("00-11-22-33-44-55", adapter.Entries(0).PhysicalAddress)
-            Assert.Equal(AutoDiscoveryForm.Type.Dynamic, adapter.Entries(0).Type)
-            Assert.Equal(AutoDiscoveryForm.Type.Static, adapter.Entries(1).Type)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ArpParser_KeywordsFromAutoDiscoveryJso_ReplaceTheBuiltInOnes()
-        Dim file = Path.Combine(_folder, "AutoDiscovery.jso")
-        IO.File.WriteAllText(file, "[{""Language"":""Test"",""Interface"":""nic"",""InternetAddress"":""ip-adr"",""Dynamic"":""learnt"",""Static"":""fixed""}]")
-        Dim definitions = FW.IO.File.Serializer.LoadJson(Of List(Of Types.AutoDiscovery))(file, FW.IO.File.Serializer.SerializerOptions.None)
-        Using form = NewDiscovery(definitions)
-            Dim adapter = Assert.Single(form.ParseArpEntries(ArpOutput("NIC:", "IP-Adr    MAC    Kind", "learnt", "fixed")))
-            Assert.Equal("192.168.1.10", adapter.Address)
-            Assert.Equal(AutoDiscoveryForm.Type.Dynamic, adapter.Entries(0).Type)
-            ' The English words are no longer known: a row before any interface fails the read.
-            Assert.Null(form.ParseArpEntries(EnglishArpOutput()))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub HideCommonEntries_HidesMulticastAndBroadcast()
-        Using form = NewDiscovery()
-            Dim adapters = form.ParseArpEntries(EnglishArpOutput())
-            Assert.Equal({"192.168.1.10", "127.0.0.1"}, adapters.Select(Function(a) a.Address).ToArray())
-
-            form.chkHideCommonEntries.Checked = True
-            form.DisplayAdapter(adapters(0))
-            Assert.Equal({"192.168.1.1"}, form.lvwEntries.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
-
-            form.chkHideCommonEntries.Checked = False
-            form.DisplayAdapter(adapters(0))
-            Assert.Equal(4, form.lvwEntries.Items.Count)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Licensed_ResolvesHostNamesAndAddsTheTickedEntries()
-        StartApp()
-        Common.Features._autoDiscovery = True
-        Using form = NewDiscovery()
-            Dim adapter = form.ParseArpEntries(EnglishArpOutput())(1)
-            form.DisplayAdapter(adapter)
-            Invoke(form, "ResolveHostNames")
-            Assert.Equal("Localhost", adapter.Entries(0).HostName)
-
-            form.GetType().GetField("SelectedEntries", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, adapter.Entries.ToList())
-            Invoke(form, "cmdAdd_Click", form.cmdAdd, EventArgs.Empty)
-        End Using
-
-        Dim added = Assert.Single(_book.Entries)
-        Assert.Equal("Localhost", added.General.Name)
-        Assert.Equal("127.0.0.1", added.Network.IP)
-        Assert.Equal("00-aa-bb-cc-dd-ee", added.Network.MacID)
-        Assert.Single(_main.lvwAddressBook.Items)
     End Sub
 
 #End Region

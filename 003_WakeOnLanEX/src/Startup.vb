@@ -195,9 +195,8 @@ Imports FW.Network
 		Dim macAddress As String = App.Parameters.GetParameter(0)
 		Dim ip As String = App.Parameters.GetParameter(1)
 		Dim mask As String = App.Parameters.GetParameter(2)
-		' A port that is not a number leaves the app open, as a failed send does.
-		Dim port As Integer
-		If Not Integer.TryParse(App.Parameters.GetParameter(3), port) Then Return False
+		' CInt throws on a non-numeric port, and nothing in this function catches it.
+		Dim port As Integer = CInt(App.Parameters.GetParameter(3))
 
 		' True only when the magic packet reports Success, so a failed send keeps the app open.
 		Return (New MagicPacket.Device(macAddress) With {

@@ -1,5 +1,5 @@
-' Stand-in for the kernel32 mailslot calls that WoLEX's Helpers/Mailslots.vb declares (CreateMailslot,
-' GetMailslotInfo, CreateFile, WriteFile, CloseHandle), with the callers' names and signatures, done with
+' Stand-in for the kernel32 mailslot calls that WoLEX's Helpers/Mailslots.vb makes (CreateFile, WriteFile,
+' CloseHandle), with the callers' names and signatures, done with
 ' .NET UDP sockets: mailslot "\\host\mailslot\name" is a UDP port on host derived from the name ("." is this
 ' machine, "*" the local broadcast); a handle indexes a table of open sockets. Compiled into WoLEX when the
 ' build does not define WINDOWS (Helpers/Mailslots.vb keeps its Declares for a Windows build).
@@ -52,32 +52,6 @@ Namespace Helpers
                 _sockets.TryGetValue(handle.ToInt32(), client)
             End SyncLock
             Return client
-        End Function
-
-        ''' <summary> Opens a local mailslot (a UDP port on this machine) for reading. </summary>
-        Friend Shared Function CreateMailslot(ByVal lpName As String, ByVal nMaxMessageSize As Int32, ByVal lReadTimeout As Int32) As IntPtr
-            Dim target = EndPointOf(lpName)
-            If target Is Nothing Then Return New IntPtr(INVALID_HANDLE_VALUE)
-            Try
-                Dim client As New UdpClient(New IPEndPoint(IPAddress.Any, target.Port))
-                client.Client.ReceiveTimeout = Math.Max(lReadTimeout, 0)
-                Return AddHandle(client)
-            Catch ex As SocketException
-                Return New IntPtr(INVALID_HANDLE_VALUE)
-            End Try
-        End Function
-
-        ''' <summary> Reports whether a message waits in the mailslot (its size, or -1 when none). </summary>
-        Friend Shared Function GetMailslotInfo(ByVal hMailslot As IntPtr, ByRef lpMaxMessageSize As Int32,
-                ByRef lpNextSize As Int32, ByRef lpMessageCount As Int32, ByRef lpReadTimeout As Int32) As Boolean
-            Dim client = SocketOf(hMailslot)
-            If client Is Nothing Then Return False
-            Dim waiting = client.Available
-            lpMaxMessageSize = 0
-            lpNextSize = If(waiting > 0, waiting, -1)
-            lpMessageCount = If(waiting > 0, 1, 0)
-            lpReadTimeout = client.Client.ReceiveTimeout
-            Return True
         End Function
 
         ''' <summary> Opens a mailslot on a host for writing. </summary>

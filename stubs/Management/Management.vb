@@ -20,13 +20,9 @@ Namespace Global.System.Management
         Private ReadOnly _host As String
 
         Public Sub New(path As String, options As ConnectionOptions)
-            Me.Path = path
-            Me.Options = options
             _host = path.TrimStart("\"c).Split("\"c)(0)
         End Sub
 
-        Public ReadOnly Property Path As String
-        Public ReadOnly Property Options As ConnectionOptions
         Public ReadOnly Property IsConnected As Boolean
 
         Public Sub Connect()
@@ -74,12 +70,6 @@ Namespace Global.System.Management
         Friend Sub New(items As List(Of ManagementObject))
             _items = items
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _items.GetEnumerator()

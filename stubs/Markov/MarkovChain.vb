@@ -19,12 +19,6 @@ Namespace Markov
             _order = order
         End Sub
 
-        Public ReadOnly Property Order As Integer
-            Get
-                Return _order
-            End Get
-        End Property
-
         ''' <summary>Learns one sequence.</summary>
         Public Sub Add(items As IEnumerable(Of T))
             Dim state As New List(Of T)

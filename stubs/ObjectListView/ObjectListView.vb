@@ -9,12 +9,10 @@ Namespace BrightIdeasSoftware
     Public Class ItemsChangedEventArgs
         Inherits EventArgs
 
-        Public Sub New(oldObjectCount As Integer, newObjectCount As Integer)
-            Me.OldObjectCount = oldObjectCount
+        Public Sub New(newObjectCount As Integer)
             Me.NewObjectCount = newObjectCount
         End Sub
 
-        Public ReadOnly Property OldObjectCount As Integer
         Public ReadOnly Property NewObjectCount As Integer
     End Class
 
@@ -208,7 +206,6 @@ Namespace BrightIdeasSoftware
 
         Public Sub RemoveObject(modelObject As Object)
             If modelObject Is Nothing OrElse Not _objects.Contains(modelObject) Then Return
-            Dim oldCount = _filtered.Count
             _objects.Remove(modelObject)
             _filtered.Remove(modelObject)
             _checked.Remove(modelObject)
@@ -222,7 +219,7 @@ Namespace BrightIdeasSoftware
                     Next
                 End If
             End If
-            RaiseEvent ItemsChanged(Me, New ItemsChangedEventArgs(oldCount, _filtered.Count))
+            RaiseEvent ItemsChanged(Me, New ItemsChangedEventArgs(_filtered.Count))
         End Sub
 
         Public Sub RefreshObject(modelObject As Object)
@@ -314,7 +311,6 @@ Namespace BrightIdeasSoftware
 
         Protected Sub BuildList()
             If _initializing Then Return
-            Dim oldCount = _filtered.Count
             Dim selected = SelectedObjects
             Dim models As IEnumerable(Of Object) = _objects.Cast(Of Object)()
             If _useFiltering AndAlso _modelFilter IsNot Nothing Then models = models.Where(Function(m) _modelFilter.Filter(m))
@@ -372,7 +368,7 @@ Namespace BrightIdeasSoftware
                 _building -= 1
             End Try
             FitFreeSpace()
-            RaiseEvent ItemsChanged(Me, New ItemsChangedEventArgs(oldCount, _filtered.Count))
+            RaiseEvent ItemsChanged(Me, New ItemsChangedEventArgs(_filtered.Count))
         End Sub
 
         Private Sub FillItem(item As ListViewItem, model As Object, level As Integer)

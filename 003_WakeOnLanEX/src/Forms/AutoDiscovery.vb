@@ -10,7 +10,7 @@ Namespace Forms
         Private ArpEntries As List(Of Adapter)
         Private SelectedEntries As List(Of AdapterEntry)
         Private CommonEntries As String() = {"224.*.*.*", "*.255.255.*", "*.*.255.255"}
-        Friend Definitions As List(Of Types.AutoDiscovery)
+        Private Definitions As List(Of Types.AutoDiscovery)
         Private gettingArpEntries As Boolean
         Private getArpEntriesFailure As Boolean
         Private getArpEntriesFailureDueToTimeout As Boolean
@@ -108,66 +108,61 @@ Namespace Forms
             ' below is used only when it returns Nothing. Definitions must be set before BeginArp,
             ' because the arp thread parses with it.
             Definitions = Startup.App.Locations.File.Custom("App-AutoDiscovery").LoadAsJson(Of List(Of Types.AutoDiscovery))(FW.IO.File.Serializer.SerializerOptions.None)
-            If Definitions Is Nothing Then Definitions = BuiltInDefinitions()
+            If Definitions Is Nothing Then
+                Definitions = New List(Of Types.AutoDiscovery)()
+                Definitions.Add(New Types.AutoDiscovery() With { _
+                    .Language = "English" _
+                , .[Interface] = "interface" _
+                , .InternetAddress = "internet address" _
+                , .Dynamic = "dynamic" _
+                , .[Static] = "static" _
+                })
+                'GERMAN
+                Definitions.Add(New Types.AutoDiscovery() With { _
+                    .Language = "Deutsch (German)" _
+                , .[Interface] = "schnittstelle" _
+                , .InternetAddress = "internetadresse" _
+                , .Dynamic = "dynamisch" _
+                , .[Static] = "statisch" _
+                })
+                'FRENCH
+                Definitions.Add(New Types.AutoDiscovery() With { _
+                    .Language = "French" _
+                , .[Interface] = "interface" _
+                , .InternetAddress = "Adresse Internet" _
+                , .Dynamic = "dynamique" _
+                , .[Static] = "statique" _
+                })
+                'ITALIAN
+                Definitions.Add(New Types.AutoDiscovery() With { _
+                    .Language = "Italian" _
+                , .[Interface] = "Interfaccia" _
+                , .InternetAddress = "indirizzo internet" _
+                , .Dynamic = "dinamico" _
+                , .[Static] = "statico" _
+                })
+                'SPANISH
+                Definitions.Add(New Types.AutoDiscovery() With { _
+                    .Language = "Spanish" _
+                , .[Interface] = "Interfaz" _
+                , .InternetAddress = "Dirección de Internet" _
+                , .Dynamic = "dinámico" _
+                , .[Static] = "estático" _
+                })
+                'PORTUGUESE (Brazil)
+                Definitions.Add(New Types.AutoDiscovery() With { _
+                    .Language = "Portuguese (Brazil)" _
+                , .[Interface] = "interface" _
+                , .InternetAddress = "Endereço IP" _
+                , .Dynamic = "dinâmico" _
+                , .[Static] = "estático" _
+                })
+            End If
             ' Created before the arp thread starts, because ItemChecked adds to it as soon as rows
             ' appear.
             SelectedEntries = New List(Of AdapterEntry)()
             BeginArp()
         End Sub
-        ''' <summary>
-        ''' The keywords of the Windows languages known without AutoDiscovery.jso.
-        ''' </summary>
-        Friend Shared Function BuiltInDefinitions() As List(Of Types.AutoDiscovery)
-            Dim definitions As New List(Of Types.AutoDiscovery)()
-            definitions.Add(New Types.AutoDiscovery() With { _
-                .Language = "English" _
-            , .[Interface] = "interface" _
-            , .InternetAddress = "internet address" _
-            , .Dynamic = "dynamic" _
-            , .[Static] = "static" _
-            })
-            'GERMAN
-            definitions.Add(New Types.AutoDiscovery() With { _
-                .Language = "Deutsch (German)" _
-            , .[Interface] = "schnittstelle" _
-            , .InternetAddress = "internetadresse" _
-            , .Dynamic = "dynamisch" _
-            , .[Static] = "statisch" _
-            })
-            'FRENCH
-            definitions.Add(New Types.AutoDiscovery() With { _
-                .Language = "French" _
-            , .[Interface] = "interface" _
-            , .InternetAddress = "Adresse Internet" _
-            , .Dynamic = "dynamique" _
-            , .[Static] = "statique" _
-            })
-            'ITALIAN
-            definitions.Add(New Types.AutoDiscovery() With { _
-                .Language = "Italian" _
-            , .[Interface] = "Interfaccia" _
-            , .InternetAddress = "indirizzo internet" _
-            , .Dynamic = "dinamico" _
-            , .[Static] = "statico" _
-            })
-            'SPANISH
-            definitions.Add(New Types.AutoDiscovery() With { _
-                .Language = "Spanish" _
-            , .[Interface] = "Interfaz" _
-            , .InternetAddress = "Dirección de Internet" _
-            , .Dynamic = "dinámico" _
-            , .[Static] = "estático" _
-            })
-            'PORTUGUESE (Brazil)
-            definitions.Add(New Types.AutoDiscovery() With { _
-                .Language = "Portuguese (Brazil)" _
-            , .[Interface] = "interface" _
-            , .InternetAddress = "Endereço IP" _
-            , .Dynamic = "dinâmico" _
-            , .[Static] = "estático" _
-            })
-            Return definitions
-        End Function
         Private Sub EditEntry_Activated( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs) _
@@ -341,7 +336,7 @@ Namespace Forms
             End If
             If SelectedEntries.Count > 0 Then
                 ' Pinging is paused while devices are added and the address book is redrawn, then
-                ' resumed.
+                ' resumed where the settings ping the address book.
                 Network.Ping.StopTimer()
                 For Each entry As AdapterEntry In SelectedEntries
                     Dim device As New Types.Device(AddressBooks.Active)
@@ -355,7 +350,7 @@ Namespace Forms
                     Devices.Add(device)
                 Next
                 Devices.Display(Common.Forms.Main.lvwAddressBook, Nothing)
-                Network.Ping.StartTimer()
+                If Common.Settings.Main.Network.PingAddressBookEntries Then Network.Ping.StartTimer()
             End If
             Me.DialogResult = DialogResult.OK
             Me.Close()
@@ -414,16 +409,10 @@ Namespace Forms
                 getArpEntriesFailureMessage = "Error was: Arp.exe timed out. Maybe increase interval in Settings>Advanced?"
                 Return Nothing
             End If
-            Return ParseArpEntries(process.StandardOutput.ReadToEnd())
-        End Function
-        ''' <summary>
-        ''' Reads the interfaces and their entries from the text of "arp -a", using Definitions.
-        ''' </summary>
-        Friend Function ParseArpEntries(ByVal arpOutput As String) As List(Of Adapter)
             ' arp output is split on CR after folding CRLF into CR, so each table row becomes one
             ' element; rows of four characters or fewer, including blank ones, are skipped by the
             ' length check below.
-            Dim lines As String() = arpOutput.Replace(vbNewLine, vbCr).Split(vbCr)
+            Dim lines As String() = process.StandardOutput.ReadToEnd().Replace(vbNewLine, vbCr).Split(vbCr)
             Dim output As New List(Of Adapter)()
             Dim currentAdapter As Adapter = Nothing
             If lines.Length > 1 Then

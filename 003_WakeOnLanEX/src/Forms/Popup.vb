@@ -163,8 +163,6 @@ Namespace Forms
 				Select Case Me.device.InternalState.ConnectionStatus
 					Case ConnectionStatus.Online
 						backColor = Color.FromArgb(64, 200, 64)
-					Case ConnectionStatus.Offline
-						backColor = Color.FromArgb(160, 160, 160)
 					Case ConnectionStatus.Error
 						backColor = Color.FromArgb(200, 64, 64)
 					Case ConnectionStatus.FatalError
@@ -176,7 +174,6 @@ Namespace Forms
 				If Me.imageKey.Contains("_online") Then
 					backColor = Color.FromArgb(64, 200, 64)
 				ElseIf Me.imageKey.Contains("_offline") Then
-					backColor = Color.FromArgb(160, 160, 160)
 				ElseIf Me.imageKey.Contains("_error") Then
 					backColor = Color.FromArgb(200, 64, 64)
 				ElseIf Me.imageKey.Contains("_fatalerror") Then

@@ -80,13 +80,8 @@ Namespace Forms
             End Set
         End Property
 
-        ''' <summary> The accent override and colour as they were on opening; closing without Save restores them. </summary>
-        Private openingAccent As (Enabled As Boolean, Accent As Color)
-        Private saved As Boolean
-
         ''' <summary> Prepare the form to be displayed </summary>
         Private Sub Settings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-            openingAccent = (Common.Settings.Main.Gui.EnableOverrideAccentColour, FW.MetroBackend.ActiveTheme.Colors.Accent)
 
             'Apply the theme
             graBottom.SetupDefaultButtons()
@@ -162,13 +157,6 @@ Namespace Forms
             If Edition = Common.Features.Editions.Enterprise Then
                 'Remove all the handlers
                 RemoveHandlersFromStaggerTimes()
-            End If
-
-            ' The accent checkbox and swatch preview live; without Save that preview is dropped.
-            If Not saved Then
-                Common.Settings.Main.Gui.EnableOverrideAccentColour = openingAccent.Enabled
-                FW.MetroBackend.ActiveTheme.Colors.Accent = openingAccent.Accent
-                FW.MetroBackend.ActiveTheme.UpdateRenderers()
             End If
 
             'Make the form not draggable

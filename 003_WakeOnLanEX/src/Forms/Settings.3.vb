@@ -59,7 +59,6 @@ Partial Friend Class Settings
         ' Control values are copied into the settings first so that Save writes the new values,
         ' and Apply only runs on what was saved.
         Me.GuiToSettings()
-        saved = True
         Startup.App.Settings.Save()
         ' Apply runs before Close so the new settings take effect while the dialog is still open.
         Common.Settings.Apply(True)
@@ -189,7 +188,7 @@ Partial Friend Class Settings
         ' Startup
         Me.chkStartup_StartMinimised.Checked = Common.Settings.Main.Startup.StartMinimised
         ' Start-with-Windows is read from the registry entry, not from the saved settings.
-        Me.chkStartup_StartWithWindows.Checked = FW.Registry.Common.DoesStartWithWindows("WoLEX")
+        Me.chkStartup_StartWithWindows.Checked = Helpers.Registry.DoesStartWithWindows("WoLEX")
         ' The checkbox is derived from the update interval: for example 0 days leaves it unchecked
         ' and 7 days checks it.
         Me.chkStartup_CheckForUpdates.Checked = Common.Settings.Main.Startup.CheckForUpdateIntervalInDays > 0

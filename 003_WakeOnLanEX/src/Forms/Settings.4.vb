@@ -13,7 +13,7 @@ Namespace Forms
 			With Common.Settings.Main
 				.Startup.StartMinimised = chkStartup_StartMinimised.Checked
 				If chkStartup_StartWithWindows.Checked <> .Startup.StartWithWindows Then
-					FW.Registry.Common.StartWithWindows("WoLEX", Startup.App.Locations.File.Application, "-minimise", chkStartup_StartWithWindows.Checked)
+					Helpers.Registry.StartWithWindows("WoLEX", Startup.App.Locations.File.Application, "-minimise", chkStartup_StartWithWindows.Checked)
 				End If
 				.Startup.StartWithWindows = chkStartup_StartWithWindows.Checked
 				' A checked box stores a check every 7 days; an unchecked box stores 0.

@@ -1,5 +1,8 @@
 Imports System.Drawing
 Imports System.IO
+Imports System.Text
+Imports System.Xml
+Imports System.Xml.Serialization
 
 Namespace Helpers
 
@@ -98,14 +101,82 @@ Namespace Helpers
 
         End Function
 
-        ''' <summary> XML load of FW.IO.File.Xml: Nothing when the file is missing or unreadable. </summary>
+        ''' <summary>
+        ''' Returns Nothing (the default of T) when the file is missing or cannot be deserialized.
+        ''' Only a failure to build the serializer propagates.
+        ''' </summary>
         Friend Shared Function [Load](Of T)(fileName As String) As T
-            Return FW.IO.File.Xml.Load(Of T)(fileName)
+
+            If System.IO.File.Exists(fileName) = False Then Return Nothing
+
+            Dim serializer As XmlSerializer
+
+            Try
+                serializer = New XmlSerializer(GetType(T))
+            Catch ex As Exception
+                Throw New Exception(ex.Message, ex)
+            End Try
+
+            Try
+
+                Using reader As New XmlTextReader(fileName)
+
+                    ' External DTDs and entities referenced by the file are not fetched.
+                    reader.XmlResolver = Nothing
+                    [Load] = CType(serializer.Deserialize(reader), T)
+
+                End Using
+
+            Catch ex As Exception
+                Return Nothing
+            End Try
+
         End Function
 
-        ''' <summary> XML save of FW.IO.File.Xml: Nothing on success, else the error message. </summary>
+        ''' <summary>
+        ''' Returns Nothing on success or the exception message on failure. It throws for an empty
+        ''' fileName or when no serializer can be built for the object's type.
+        ''' </summary>
         Friend Shared Function Save(objectToSave As Object, fileName As String) As String
-            Return FW.IO.File.Xml.Save(objectToSave, fileName)
+
+            If fileName Is Nothing OrElse fileName.Length = 0 Then Throw New Exception("fileName does not contain a valid path and file.")
+
+            Dim serializer As XmlSerializer
+            ' The XML goes to a sibling temp file first, e.g. "settings.xml" becomes
+            ' "settings.bqsxmltemp". The existing file is only replaced after serialization has
+            ' fully succeeded.
+            Dim tempFile As String = System.IO.Path.ChangeExtension(fileName, ".bqsxmltemp")
+
+            Try
+                serializer = New XmlSerializer(objectToSave.GetType)
+            Catch ex As Exception
+                Throw New Exception(ex.Message, ex)
+            End Try
+
+            Try
+
+                Using writer As New XmlTextWriter(tempFile, Encoding.UTF8)
+
+                    writer.Formatting = Formatting.Indented
+                    ' Indents one tab per nesting level.
+                    writer.Indentation = 1
+                    writer.IndentChar = ControlChars.Tab
+                    serializer.Serialize(writer, objectToSave)
+
+                End Using
+
+                If System.IO.File.Exists(fileName) = True Then
+                    Delete(fileName, False)
+                End If
+
+                System.IO.File.Move(tempFile, fileName)
+
+            Catch ex As Exception
+                Return ex.Message
+            End Try
+
+            Return Nothing
+
         End Function
 
     End Class

@@ -263,8 +263,6 @@ Namespace Network
 					device.InternalState.ListViewItem.ImageKey = "state_fatalerror"
 			End Select
 
-			device.History.AddItem(notificationText, If(status = Enumerations.ConnectionStatus.Online OrElse status = Enumerations.ConnectionStatus.Offline, Types.DeviceClasses.History.Severities.Information, Types.DeviceClasses.History.Severities.Warning))
-
 			' The first status after FirstPingCheck is set updates the icon silently and clears
 			' the flag.
 			If device.InternalState.FirstPingCheck = False Then
@@ -273,8 +271,9 @@ Namespace Network
 					If status = Enumerations.ConnectionStatus.FatalError Then notificationText = String.Format("Fatal error pinging {0}", label)
 
 					Dim icon As String = device.InternalState.ListViewItem.ImageKey
-					' Matt icons use alternate keys, so "state_online" becomes "state_matt_online".
-					If Common.Settings.Main.Gui.NotificationVisualIconStyle = Types.SettingsClasses.Gui.NotificationIconStyle.Matt Then icon = icon.Replace("state_", "state_matt_")
+					' Matt background uses alternate icon keys, so "state_online" becomes
+					' "state_matt_online".
+					If Common.Settings.Main.Gui.NotificationVisualBackgroundStyle = Types.SettingsClasses.Gui.NotificationBackgroundStyle.Matt Then icon = icon.Replace("state_", "state_matt_")
 					Common.Forms.ShowPopup(device, notificationText, icon)
 				End If
 			Else

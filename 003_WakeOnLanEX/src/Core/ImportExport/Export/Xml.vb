@@ -45,7 +45,7 @@ Namespace Core.ImportExport.Export
       Next
 
       ' Save returns empty text on success; any other result is treated as failure.
-      If File.Xml.Save(list, filename).IsEmpty(True) Then
+      If Helpers.File.Save(list, filename).IsEmpty(True) Then
         Return ExportResult.OK
       Else
         Return ExportResult.ErrorUnknown

@@ -353,7 +353,7 @@ Namespace Core.ImportExport.Import
             Dim result As New ImportResult()
 
             ' Deserialize xml.
-            Dim loaded As List(Of Types.Device) = FW.IO.File.Xml.Load(Of List(Of Types.Device))(filename)
+            Dim loaded As List(Of Types.Device) = Helpers.File.Load(Of List(Of Types.Device))(filename)
             If loaded Is Nothing Then
                 result._result = Enumerations.ImportResult.ErrorNotValid
                 Return result
