@@ -97,6 +97,39 @@ Public Class WoLActionsTests
     End Sub
 
     <Fact>
+    Public Sub RemoveSelected_SeveralGroupedDevices_LeavesTheListAndTheBook()
+        Dim devices As New JArray
+        For i = 1 To 5
+            Dim device = DeviceJson("PC" & i, Mac1, 9)
+            device("General")("Group") = If(i Mod 2 = 0, "A", "B")
+            devices.Add(device)
+        Next
+        ' Mono lays the groups out only with visual styles, which the program (without -basicui) has on.
+        Dim visualStyles = GetType(Application).GetField("visual_styles_enabled", StaticMembers)
+        visualStyles.SetValue(Nothing, True)
+        Try
+            Using s As New Session(devices)
+                Common.Settings.Main.Advanced.ConfirmDeviceRemoval = False
+                s.Main.Refresh()
+                ' As a click on PC1 and a shift-click on PC2 leave them: four rows selected, the focus on PC2.
+                For Each name In {"PC1", "PC3", "PC5", "PC2"}
+                    s.Device(name).InternalState.ListViewItem.Selected = True
+                Next
+                s.Main.lvwAddressBook.FocusedItem = s.Device("PC2").InternalState.ListViewItem
+                s.Main.tbrMain_RemoveEntry.PerformClick()
+                s.Main.Refresh()
+
+                Assert.Equal({"PC4"}, s.Main.lvwAddressBook.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                Dim book = File.ReadAllText(s.App.Locations.File.Custom("AddressBook"))
+                Assert.Contains("PC4", book)
+                Assert.DoesNotContain("PC2", book)
+            End Using
+        Finally
+            visualStyles.SetValue(Nothing, False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DoubleClick_ActsOnTheClickedDevice()
         Using listen = Listener()
             Using s As New Session(New JArray(DeviceJson("PC1", Mac1, PortOf(listen), ticked:=False)))

@@ -404,6 +404,9 @@ Partial Public Class Main : Inherits MetroForm
 
     ' Redraw is suspended until EndUpdate so removing many rows repaints once.
     lvwAddressBook.BeginUpdate()
+    ' No item keeps the focus while rows go: Mono's list view looks the focused row up by its grouped
+    ' display position and fails once rows before it are removed.
+    If lvwAddressBook.FocusedItem IsNot Nothing Then lvwAddressBook.FocusedItem.Focused = False
     ' Walk backwards because removing an item shifts the indexes of those after it.
     For i As Integer = lvwAddressBook.Items.Count - 1 To 0 Step -1
       If lvwAddressBook.Items(i).Selected Then
