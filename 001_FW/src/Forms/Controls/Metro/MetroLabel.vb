@@ -66,6 +66,14 @@ Namespace Forms.Controls.Metro
             MyBase.OnHandleCreated(e)
         End Sub
 
+        ''' <summary>
+        ''' Mono's label draws no line taller than itself (Windows draws it clipped), so a label that
+        ''' the form's font scaling makes shorter than its font stays one line high.
+        ''' </summary>
+        Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
+            MyBase.SetBoundsCore(x, y, width, Math.Max(height, Font.Height), specified)
+        End Sub
+
     End Class
 
     ''' <summary>A heading label; like MetroLabel.</summary>
