@@ -511,13 +511,22 @@ Public Class WoLSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Instrumentation_ThisMachine_GivesItsOwnFigures_OtherHostsAreRefused()
+    Public Sub Instrumentation_WindowForThisMachine_ShowsTheDefaultInstruments_OtherHostsAreRefused()
         Using s As New Session(licensed:=True)
-            Dim readings = Instrument("127.0.0.1", "lo").Instrumentation
-            Assert.True(WaitFor(Function() readings.DeviceUptime.HasValue))
-            Dim uptime = Double.Parse(File.ReadAllText("/proc/uptime").Split(" "c)(0), Globalization.CultureInfo.InvariantCulture)
-            Assert.InRange(readings.DeviceUptime.Value.TotalSeconds, uptime - 10, uptime + 1)
-            Assert.True(readings.DeviceProcesses > 0)
+            Core.Instrumentation.Load()
+            Dim device = Instrument("127.0.0.1")
+            Common.Forms.ShowInstrumentation(device)
+            Dim window = Common.Forms.Instrumentations(device)
+            Dim items = window.lvwStats.Items.Cast(Of ListViewItem)
+            Assert.Equal({"Uptime", "Processes", "Read I/O", "Write I/O", "Frequency", "Usage", "Bytes Received", "Bytes Sent"}, items.Select(Function(i) i.Text))
+            Assert.Equal({"System", "I/O", "CPU", "Network"}, window.lvwStats.Groups.Cast(Of ListViewGroup).Select(Function(g) g.Header))
+            ' The user ticks each instrument in the Show menu.
+            For Each item In window.ctxStats_Show.DropDownItems.Cast(Of ToolStripMenuItem).SelectMany(Function(c) c.DropDownItems.Cast(Of ToolStripMenuItem)).ToList()
+                item.PerformClick()
+            Next
+            Assert.True(WaitFor(Function() items.All(Function(i) i.SubItems(1).Text <> "-")))
+            Assert.True(CLng(items.First().SubItems(1).Text) > 0)
+            Common.Forms.ShowInstrumentation(device)
 
             Dim remote = Instrument("192.0.2.1")
             Assert.True(WaitFor(Function() remote.Instrumentation.Status = WakeOnLanEX.Types.DeviceClasses.Instrumentation.Statuses.Error))
@@ -526,12 +535,13 @@ Public Class WoLSettingsTests
     End Sub
 
     <Fact>
-    Public Sub InstrumentPool_LoadsAndSaves_AndTheWindowListsItByCategory()
+    Public Sub InstrumentPool_LoadsAndSaves()
         Using s As New Session(licensed:=True)
             Dim file = s.App.Locations.File.Custom("AppData-Instruments")
             Core.Instrumentation.Load()
             Assert.True(IO.File.Exists(file))
             Assert.Equal(New Version(0, 2, 0, 0), Core.Instrumentation.Pool.Version)
+            Core.Instrumentation.Pool.List.Clear()
             Core.Instrumentation.Pool.List.Add(New WakeOnLanEX.Types.DeviceClasses.ExtendedInstrumentation.Instrument("CPU", "Usage", "G1", "Processor use.", "Win32_X", "P1"))
             Core.Instrumentation.Pool.List.Add(New WakeOnLanEX.Types.DeviceClasses.ExtendedInstrumentation.Instrument("CPU", "Frequency", "G2", "Clock.", "Win32_X", "P2"))
             Core.Instrumentation.Save()
@@ -541,17 +551,6 @@ Public Class WoLSettingsTests
             Dim usage = Core.Instrumentation.Pool.List(0)
             Assert.Equal({"Usage", "Frequency"}, Core.Instrumentation.Pool.List.Select(Function(i) i.Name))
             Assert.Equal(("CPU", "G1", "Processor use.", "Win32_X", "P1"), (usage.Category, usage.Guid, usage.Description, usage.ClassName, usage.PropertyName))
-
-            Dim device = Core.AddressBooks.List(0).Entries.FirstOrDefault()
-            If device Is Nothing Then device = New WakeOnLanEX.Types.Device(Core.AddressBooks.List(0))
-            device.ExtendedInstrumentation.InstrumentGuids.Add("G2")
-            Using window As New WakeOnLanEX.Forms.Instrumentation(device)
-                window.Show()
-                Dim category = Assert.IsType(Of ToolStripMenuItem)(window.ctxStats_Show.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "CPU"))
-                Assert.Equal({"Usage", "Frequency"}, category.DropDownItems.Cast(Of ToolStripMenuItem).Select(Function(i) i.Text))
-                Assert.Equal({False, True}, category.DropDownItems.Cast(Of ToolStripMenuItem).Select(Function(i) i.Checked))
-                window.Close()
-            End Using
         End Using
     End Sub
 

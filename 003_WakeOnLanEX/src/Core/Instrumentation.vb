@@ -50,7 +50,21 @@ Friend Class Instrumentation
 #End Region
 
 #Region "Private (Shared) Functions: Instruments"
+    ''' <summary>
+    ''' The side panel's readings, each the property of the WMI class it is read from. The Guids are
+    ''' fixed, as devices keep the ones they show.
+    ''' </summary>
     Private Shared Sub CreateDefaults()
+        With Pool.List
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("System", "Uptime", "E0B42A3A-E25F-4562-8ADA-987E291D3973", "Seconds since the device started.", "Win32_PerfFormattedData_PerfOS_System", "SystemUptime"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("System", "Processes", "9F65C9AA-A839-4881-ABDC-DEB2628CB3B1", "Processes running on the device.", "Win32_PerfFormattedData_PerfOS_System", "Processes"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("I/O", "Read I/O", "5FA398E9-3147-413B-9354-B6848477D8C7", "Bytes read from files per second.", "Win32_PerfFormattedData_PerfOS_System", "FileReadBytesPerSec"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("I/O", "Write I/O", "2DCE759D-BCB2-46B5-A3B8-42443C48A605", "Bytes written to files per second.", "Win32_PerfFormattedData_PerfOS_System", "FileWriteBytesPerSec"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("CPU", "Frequency", "56971821-216D-4EAB-A792-517244DD37EA", "Processor clock in MHz.", "Win32_PerfFormattedData_Counters_ProcessorInformation", "ProcessorFrequency"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("CPU", "Usage", "5B7316A4-E73F-405F-897F-AB67361B3960", "Processor time in use, in percent.", "Win32_PerfFormattedData_Counters_ProcessorInformation", "PercentProcessorTime"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("Network", "Bytes Received", "824EA9EC-EFDE-4F7D-9EB4-20FF611460EF", "Bytes received per second by the network interface.", "Win32_PerfFormattedData_Tcpip_NetworkInterface", "BytesReceivedPersec"))
+            .Add(New Types.DeviceClasses.ExtendedInstrumentation.Instrument("Network", "Bytes Sent", "AE826FCC-14C3-4DCC-8764-36A891BF815F", "Bytes sent per second by the network interface.", "Win32_PerfFormattedData_Tcpip_NetworkInterface", "BytesSentPersec"))
+        End With
     End Sub
 
 #End Region

@@ -18,6 +18,7 @@ Namespace Forms
 
         Private WithEvents countersMenuButton As FW.Forms.Controls.Metro.WindowButtons.TextButton
         Private userFired As Boolean
+        Private wmi As DeviceInstrumentation
 
 #Region "Constructor"
 
@@ -78,6 +79,10 @@ Namespace Forms
             ' Runs after the device is set, so each menu check matches the device's current
             ' InstrumentGuids.
             PopulateCounters()
+
+            wmi = New DeviceInstrumentation(_device)
+            wmi.Initialize()
+            tmrRefresh.Enabled = True
 
             userFired = True
         End Sub
@@ -156,6 +161,7 @@ Namespace Forms
 #Region "Timer Events"
 
         Private Sub tmrRefresh_Tick(sender As Object, e As System.EventArgs) Handles tmrRefresh.Tick
+            RefreshInstrumentation()
         End Sub
 
 #End Region
@@ -166,6 +172,9 @@ Namespace Forms
             With lvwStats
                 .BeginUpdate()
                 .Items.Clear()
+                For Each instrument As Instrument In Core.Instrumentation.Pool.List
+                    AddItem(instrument)
+                Next
                 .EndUpdate()
 
                 .SetGroupState(Win32.Constants.ListViewGroupState.Collapsible)
@@ -182,8 +191,8 @@ Namespace Forms
             End With
         End Sub
 
-        Private Sub AddItem(ByVal group As String, ByVal label As String)
-            lvwStats.Items.Add(New ListViewItem(label) With {.Group = lvwStats.GetOrCreateGroup(group)})
+        Private Sub AddItem(ByVal instrument As Instrument)
+            lvwStats.Items.Add(New ListViewItem({instrument.Name, "-"}) With {.Group = lvwStats.GetOrCreateGroup(instrument.Category), .Tag = instrument})
         End Sub
 
         Private Sub PopulateCounters()
@@ -226,8 +235,22 @@ Namespace Forms
             If SplitContainer.Panel2Collapsed <> Not expand Then SplitContainer.Panel2Collapsed = Not expand
         End Sub
 
+        ''' <summary>
+        ''' The instruments ticked in the Show menu take the values last read and are read again; the
+        ''' others show "-".
+        ''' </summary>
         Private Sub RefreshInstrumentation()
-
+            Dim shown As New List(Of Instrument)
+            Dim value As String = Nothing
+            For Each item As ListViewItem In lvwStats.Items
+                Dim instrument As Instrument = item.Tag
+                item.Checked = _device.ExtendedInstrumentation.InstrumentGuids.Contains(instrument.Guid)
+                If Not item.Checked Then Continue For
+                shown.Add(instrument)
+                If wmi.Values.TryGetValue(instrument.Guid, value) Then item.SubItems(1).Text = value
+            Next
+            UpdateItems()
+            wmi.Update(shown)
         End Sub
 
 #End Region
@@ -237,9 +260,12 @@ Namespace Forms
         Friend Class DeviceInstrumentation
             Private connectionOptions As ConnectionOptions
             Private managementScope As ManagementScope
+            Private ReadOnly device As Device
+            ''' <summary> The last value read for each instrument, by Guid. </summary>
+            Friend ReadOnly Values As New Concurrent.ConcurrentDictionary(Of String, String)
 
-            Public Sub New()
-
+            Public Sub New(ByVal device As Device)
+                Me.device = device
             End Sub
 
             Friend Sub Initialize()
@@ -248,8 +274,39 @@ Namespace Forms
                 If managementScope Is Nothing OrElse Not managementScope.IsConnected Then ThreadPool.QueueUserWorkItem(New System.Threading.WaitCallback(AddressOf doInitialize))
             End Sub
 
+            ''' <summary> A host that refuses the connection leaves the scope unset, so nothing is read. </summary>
             Private Sub doInitialize(ByVal state As Object)
+                connectionOptions = New ConnectionOptions() With {.EnablePrivileges = True}
+                ' Credentials go only to remote hosts, as for the device's own readings.
+                If (device.Network.IP.ToLower <> "localhost" AndAlso device.Network.IP.ToLower <> "127.0.0.1" AndAlso device.Network.Username IsNot Nothing AndAlso device.Network.Username.Length > 0) Then
+                    connectionOptions.Authority = "ntlmdomain:DOMAIN"
+                    connectionOptions.Username = device.Network.Username.ToUnsecureString()
+                    connectionOptions.Password = device.Network.Password.ToUnsecureString()
+                End If
+                Try
+                    Dim scope As New ManagementScope($"\\{device.Network.IP}\root\CIMV2", connectionOptions)
+                    scope.Connect()
+                    managementScope = scope
+                Catch ex As Exception
+                End Try
+            End Sub
 
+            Friend Sub Update(ByVal instruments As List(Of Instrument))
+                If managementScope IsNot Nothing AndAlso managementScope.IsConnected Then ThreadPool.QueueUserWorkItem(Sub() doUpdate(instruments))
+            End Sub
+
+            ''' <summary> One query per WMI class; where it returns several instances, the last one's value is kept. </summary>
+            Private Sub doUpdate(ByVal instruments As List(Of Instrument))
+                For Each query In instruments.GroupBy(Function(i) i.ClassName)
+                    Try
+                        For Each objItem As ManagementObject In New ManagementObjectSearcher(managementScope, New SelectQuery(query.Key)).Get()
+                            For Each instrument As Instrument In query
+                                Values(instrument.Guid) = CStr(objItem(instrument.PropertyName))
+                            Next
+                        Next
+                    Catch ex As Exception
+                    End Try
+                Next
             End Sub
 
         End Class
