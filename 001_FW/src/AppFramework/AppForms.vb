@@ -25,7 +25,7 @@ Public Class AppForms
         RememberPosition = &H10
         ''' <summary>The form moves when dragged by itself, its labels, panels and pictures.</summary>
         DragEveryControlOnTheForm = &H100
-        ''' <summary>Ctrl+W closes the form.</summary>
+        ''' <summary>Ctrl+W closes the form; the program's main form is left to the program.</summary>
         CtrlW = &H1000
         ''' <summary>The active theme is applied to the form's tool strips.</summary>
         ApplyTheme = &H10000
@@ -265,7 +265,7 @@ Public Class AppForms
 #Region " Events "
 
     Private Sub Form_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-        If e.KeyData <> (Keys.Control Or Keys.W) Then Return
+        If e.KeyData <> (Keys.Control Or Keys.W) OrElse sender Is Me.parent.MainForm Then Return
         e.Handled = True
         e.SuppressKeyPress = True
         DirectCast(sender, Form).Close()
