@@ -11,7 +11,7 @@ Imports ImportResultCode = WakeOnLanEX.Enumerations.ImportResult
 
 ''' <summary>
 ''' WoLEX: the address book's devices (add, edit, duplicate, remove; the editor; the book's save and load; the
-''' Free edition's device limit; the list's ticks and sort) and import/export in each format.
+''' Free edition's device limit; the list's ticks and sort), import/export in each format and the language editor's texts.
 ''' </summary>
 <Collection("WoLEX")>
 Public Class WoLBookTests
@@ -107,6 +107,22 @@ Public Class WoLBookTests
 
     Private Function Rows() As String()
         Return _main.lvwAddressBook.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+    End Function
+
+    ''' <summary>Runs <paramref name="action"/>, answering each message box it shows with OK; returns their texts.</summary>
+    Private Shared Function MessagesShownBy(action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Using timer As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToArray()
+                                           texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                                           box.Close()
+                                       Next
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return texts
     End Function
 
 #End Region
@@ -289,6 +305,27 @@ Public Class WoLBookTests
         _main.ctxAddressBook_View_ShowHeaders.PerformClick()
         Assert.Equal(ColumnHeaderStyle.Clickable, _main.lvwAddressBook.HeaderStyle)
         Assert.True(Common.Settings.Main.Gui.ShowAddressBookHeaders)
+    End Sub
+
+#End Region
+
+#Region " The language editor "
+
+    <Fact>
+    Public Sub LanguageEditor_ListsTheToolbarAndMenuTexts_AndShowsASavedTranslationAgain()
+        Dim row = Function(key As String) _app.LanguageEditorForm.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = key)
+        Dim strip = Function() _app.LanguageEditorForm.Controls.OfType(Of FlowLayoutPanel)().SelectMany(Function(p) p.Controls.Cast(Of Control)())
+        _main.tbrMain_LanguageEditor.PerformClick()
+        Assert.Equal("Language Editor...", row("Main.tbrMain_LanguageEditor.Text").Cells(1).Value)
+        row("Main.tbrMain_Help.Text").Cells(2).Value = "Hilfe"
+        strip().OfType(Of ComboBox)().Single().Text = "Deutsch"
+        MessagesShownBy(Sub() strip().OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick())
+
+        _main.tbrMain_LanguageEditor.PerformClick()
+        strip().OfType(Of ComboBox)().Single().SelectedItem = "Deutsch"
+
+        Assert.Equal("Hilfe", row("Main.tbrMain_Help.Text").Cells(2).Value)
+        _app.LanguageEditorForm.Close()
     End Sub
 
 #End Region

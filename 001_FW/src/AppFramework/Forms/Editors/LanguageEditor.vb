@@ -91,7 +91,8 @@ Public Class LanguageEditor : Inherits Form
 #Region " Texts "
 
     ''' <summary>
-    ''' Returns "form.control[.property]" keys with their current texts, less the excluded objects and their children.
+    ''' Returns "form.control[.property]" keys with their current texts, less the excluded objects and their children
+    ''' (a control without a name gives no text of its own, but its children and items are visited).
     ''' </summary>
     Friend Shared Function CollectTexts(ByVal options As LanguageOptions, ByVal excluded As List(Of Object)) As List(Of KeyValuePair(Of String, String))
         Dim texts As New List(Of KeyValuePair(Of String, String))
@@ -104,12 +105,13 @@ Public Class LanguageEditor : Inherits Form
 
     Private Shared Sub CollectControl(ByVal control As Control, ByVal formName As String, ByVal toolTip As ToolTip,
                                       ByVal excluded As List(Of Object), ByVal texts As List(Of KeyValuePair(Of String, String)))
-        If excluded.Contains(control) OrElse String.IsNullOrEmpty(control.Name) Then Return
+        If excluded.Contains(control) Then Return
+        Dim named As Boolean = Not String.IsNullOrEmpty(control.Name)
         Dim key As String = If(TypeOf control Is Form, formName, formName & "." & control.Name)
-        If TypeOf control Is Form OrElse TypeOf control Is Label OrElse TypeOf control Is ButtonBase OrElse
-           TypeOf control Is GroupBox OrElse TypeOf control Is TabPage Then Add(texts, key & ".Text", control.Text)
-        If toolTip IsNot Nothing Then Add(texts, key & ".ToolTip", toolTip.GetToolTip(control))
-        If TypeOf control Is ListView Then
+        If named AndAlso (TypeOf control Is Form OrElse TypeOf control Is Label OrElse TypeOf control Is ButtonBase OrElse
+           TypeOf control Is GroupBox OrElse TypeOf control Is TabPage) Then Add(texts, key & ".Text", control.Text)
+        If named AndAlso toolTip IsNot Nothing Then Add(texts, key & ".ToolTip", toolTip.GetToolTip(control))
+        If named AndAlso TypeOf control Is ListView Then
             For Each column As ColumnHeader In DirectCast(control, ListView).Columns
                 If Not excluded.Contains(column) Then Add(texts, String.Format("{0}.Column{1}.Text", key, column.Index), column.Text)
             Next
