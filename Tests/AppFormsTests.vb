@@ -78,7 +78,7 @@ Public Class AppFormsTests
     ''' <summary>
     ''' An HttpListener on a free local port that answers every request with one body.
     ''' </summary>
-    Private NotInheritable Class OneFileServer : Implements IDisposable
+    Friend NotInheritable Class OneFileServer : Implements IDisposable
         Private ReadOnly listener As New HttpListener
         Public ReadOnly Address As String
 

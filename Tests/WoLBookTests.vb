@@ -11,7 +11,8 @@ Imports ImportResultCode = WakeOnLanEX.Enumerations.ImportResult
 
 ''' <summary>
 ''' WoLEX: the address book's devices (add, edit, duplicate, remove; the editor; the book's save and load; the
-''' Free edition's device limit; the list's ticks and sort), import/export in each format and the language editor's texts.
+''' Free edition's device limit; the list's ticks and sort), import/export in each format, the language editor's texts and the
+''' Address Book Manager's URL test.
 ''' </summary>
 <Collection("WoLEX")>
 Public Class WoLBookTests
@@ -309,7 +310,7 @@ Public Class WoLBookTests
 
 #End Region
 
-#Region " The language editor "
+#Region " The language editor and the Address Book Manager "
 
     <Fact>
     Public Sub LanguageEditor_ListsTheToolbarAndMenuTexts_AndShowsASavedTranslationAgain()
@@ -326,6 +327,30 @@ Public Class WoLBookTests
 
         Assert.Equal("Hilfe", row("Main.tbrMain_Help.Text").Cells(2).Value)
         _app.LanguageEditorForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AddressBookManager_Test_DownloadsTheBookFromItsUrl_AndReportsItValid()
+        Core.AddressBooks.Save()
+        ' Only the test's own call lifts the edition checks.
+        Common.Features._multipleAddressBooks = True
+        Common.Features._remoteAddressBooks = True
+        Try
+            Using server As New AppFormsTests.OneFileServer(System.IO.File.ReadAllText(Book.FileName)),
+                  manager As New WakeOnLanEX.Forms.AddressBookManager()
+                manager.Show()
+                manager.tbrMain_Add.PerformClick()
+                manager.cboProperty_Source.SelectedIndex = 1
+                manager.txtProperties_SourceRemote_HttpUrl.Text = server.Address & "book.jso"
+
+                Dim shown = MessagesShownBy(Sub() manager.cmdProperties_SourceRemote_HttpUrlTest.PerformClick())
+
+                Assert.StartsWith("The URL and Address Book both appear to be valid.", Assert.Single(shown))
+            End Using
+        Finally
+            Common.Features._multipleAddressBooks = False
+            Common.Features._remoteAddressBooks = False
+        End Try
     End Sub
 
 #End Region

@@ -172,8 +172,9 @@ Namespace AppFramework.Settings
         End Sub
 
         ''' <summary>
-        ''' Returns the name of a new file in the system's temp folder ("prefix-guid.extension"), created empty
-        ''' when <paramref name="create"/> is True; "" when it cannot be created.
+        ''' Returns the name of a new file in the system's temp folder ("prefix-guid.extension"), free for the caller to
+        ''' write; when <paramref name="create"/> is True the file is first created and removed again to check that it
+        ''' can be, and "" is returned when it cannot.
         ''' </summary>
         Public Function GetTempFile(ByVal extension As String, ByVal prefix As String, ByVal create As Boolean) As String
             Dim name As String = Global.System.IO.Path.Combine(Global.System.IO.Path.GetTempPath(),
@@ -181,6 +182,7 @@ Namespace AppFramework.Settings
             If create Then
                 Try
                     Global.System.IO.File.WriteAllBytes(name, New Byte() {})
+                    Global.System.IO.File.Delete(name)
                 Catch ex As Exception
                     Return ""
                 End Try
