@@ -31,23 +31,3 @@ Namespace Forms.Common.Structures
     End Enum
 
 End Namespace
-
-Namespace Forms.Common.Common
-
-    ''' <summary>Marks the FW.Forms.Common.Common namespace, which the programs import.</summary>
-    Public NotInheritable Class NamespaceDoc
-        Private Sub New()
-        End Sub
-    End Class
-
-End Namespace
-
-Namespace Forms.Extensions
-
-    ''' <summary>Marks the FW.Forms.Extensions namespace, which the programs import.</summary>
-    Public NotInheritable Class NamespaceDoc
-        Private Sub New()
-        End Sub
-    End Class
-
-End Namespace
