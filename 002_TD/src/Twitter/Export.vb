@@ -13,8 +13,8 @@ Namespace Twitter
         End Function
 
         ''' <summary>
-        ''' Writes only the rows that pass the list's current filter, one line each, e.g.
-        ''' "123,hello,&lt;timestamp&gt;".
+        ''' Writes only the rows that pass the list's current filter. Every field, the last one
+        ''' included, is followed by the delimiter, e.g. "123,hello,&lt;timestamp&gt;," per line.
         ''' </summary>
         Private Overloads Shared Function SaveDelimitedToFile(ByVal fileName As String, ByVal delimiter As String, Optional quiet As Boolean = False) As Boolean
             Dim content As New StringBuilder(10240)
@@ -22,16 +22,16 @@ Namespace Twitter
             For Each t As Types.Tweet In Common.Forms.Main.lvwTweets.FilteredObjects
                 content.Append(t.TweetId)
                 content.Append(delimiter)
-                ' Text holding the delimiter, a quote or a line break is wrapped in double quotes
-                ' (quotes doubled), so it stays one field.
-                If t.Text.IndexOfAny((delimiter & Chr(34) & vbCrLf).ToCharArray()) >= 0 Then
-                    content.Append(Chr(34) & t.Text.Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34))
+                ' Text containing the delimiter is wrapped in double quotes so it stays one field.
+                If t.Text.Contains(delimiter) Then
+                    content.Append(Chr(34) & t.Text & Chr(34))
                 Else
                     content.Append(t.Text)
                 End If
                 content.Append(delimiter)
                 ' Uses the default timestamp format of the current culture.
                 content.Append(t.TimeStamp.ToString)
+                content.Append(delimiter)
                 content.AppendLine()
                 count += 1
             Next

@@ -279,12 +279,21 @@ Namespace Twitter
             End If
 
             Dim json As JArray
-            Dim parsed As New List(Of Tweet)
             Try
                 ' Skipping two characters assumes exactly one character between "=" and the array,
                 ' so "x = [..." starts parsing at "[". If "=" is the last character, Substring
                 ' throws and the Catch reports it.
                 json = JArray.Parse(jsonString.Substring(equals + 2))
+            Catch ex As Exception
+                Startup.App.Message(String.Format("The {0} file didn't seem to be in the format that was expected. Please report this on http://tracker.ixvemex.co.uk so I can fix this issue.{1}{2}    Error: {3}", System.IO.Path.GetFileName(fileName), vbNewLine, vbNewLine, ex.Message), "Tweets.js Import Whoopsy!", , Windows.Forms.MessageBoxIcon.Error)
+                IsLoading = False
+                Return False
+            End Try
+
+            ' Clearing happens only after the array parsed, so a malformed file leaves the current
+            ' archive untouched.
+            List.Clear()
+            Queue.List.Clear()
 
             For Each element As JToken In json
                 If element IsNot Nothing Then
@@ -378,20 +387,9 @@ Namespace Twitter
                         End If
                     End If
 
-                    parsed.Add(newTweet)
+                    List.Add(newTweet)
                 End If
             Next
-            Catch ex As Exception
-                Startup.App.Message(String.Format("The {0} file didn't seem to be in the format that was expected. Please report this on http://tracker.ixvemex.co.uk so I can fix this issue.{1}{2}    Error: {3}", System.IO.Path.GetFileName(fileName), vbNewLine, vbNewLine, ex.Message), "Tweets.js Import Whoopsy!", , Windows.Forms.MessageBoxIcon.Error)
-                IsLoading = False
-                Return False
-            End Try
-
-            ' Nothing is cleared until every element was read, so a malformed file leaves the
-            ' current archive untouched.
-            List.Clear()
-            Queue.List.Clear()
-            List.AddRange(parsed)
 
             Dim x As Integer
             ' Numbering runs from the end of the list starting at 1, so with 3 tweets the last
