@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
-Imports FW.AppFramework
 Imports FW.AppFramework.Plugins
 Imports Newtonsoft.Json.Linq
 Imports TD.Twitter
@@ -14,119 +13,16 @@ Imports Xunit
 <Collection("TD")>
 Public Class TDMiscTests
 
-    ''' <summary>What Startup.Main sets up, with its own data folder (and the stand-in's account, tokens tok/sec).</summary>
-    Private NotInheritable Class Session
-        Implements IDisposable
-
-        Private Const StaticMembers As BindingFlags = BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
-        Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "tdmisc-" & Guid.NewGuid().ToString("N"))
-        Private ReadOnly _previousConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-        Public App As App
-        Public Main As TD.Forms.Main
-
-        Public Sub New(Optional withPlugin As Boolean = False)
-            Directory.CreateDirectory(AccountFolder)
-            Dim account As New JObject From {{"User", New JObject From {{"ScreenName", "standin"}, {"Name", "Stand-in"}}}, {"AccessToken", "tok"}, {"AccessTokenSecret", "sec"}}
-            File.WriteAllText(Path.Combine(AccountFolder, "account.json"), account.ToString())
-            Environment.SetEnvironmentVariable("TWEETINVI_STANDIN_DIR", AccountFolder)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
-            If withPlugin Then
-                ' The test assembly holds a plugin class: a copy of it in the Plugins folder is a plugin library.
-                Directory.CreateDirectory(Path.Combine(Folder, "TDMiscTest", "Plugins"))
-                File.Copy(GetType(TDMiscTests).Assembly.Location, Path.Combine(Folder, "TDMiscTest", "Plugins", "TDMiscPlugin.dll"))
-            End If
-            Start()
-        End Sub
-
-        Public ReadOnly Property AccountFolder As String
-            Get
-                Return Path.Combine(Folder, "account")
-            End Get
-        End Property
-
-        Private Sub Start()
-            App = New App("TDMiscTest", "TDTEST_MISC", {"-nomutex", "-basicui", "-nosetcompatiblefont"})
-            App.Settings.Application.EnablePlugins = FW.AppFramework.Settings.ApplicationSettings.PluginMode.Enabled
-            GetType(TD.Startup).GetProperty("_app", StaticMembers).SetValue(Nothing, App)
-            TD.Plugin.Handler._host = New TD.Plugin.Host(App)
-            GetType(TD.Startup).GetField("_appSettings", StaticMembers).SetValue(Nothing, App.Initialize(Of TD.Types.Settings)(TD.Plugin.Handler.Host))
-            GetType(TD.Startup).GetMethod("Setup_Locations", StaticMembers).Invoke(Nothing, Nothing)
-            TD.Twitter.Archive.List.Clear()
-            Queue.List = New List(Of TD.Types.QueuedTweet)
-            Main = New TD.Forms.Main()
-            TD.Common.Forms._main = Main
-            TD.Plugin.Handler.Initialize()
-            Main.Show()
-            PumpUntil(Function() Not Main.tmrLoadTweets.Enabled)
-        End Sub
-
-        ''' <summary>Saves and closes everything, then starts again, as a restart of the program does.</summary>
-        Public Sub Restart()
-            [Stop]()
-            Start()
-        End Sub
-
-        Private Sub [Stop]()
-            TD.Executive.PerformAnyRequiredSaves()
-            TD.Executive.IsSavingEvent.WaitOne(5000)
-            TD.Common.Forms._ebooks?.Dispose()
-            TD.Common.Forms._queue?.Dispose()
-            TD.Common.Forms._queue = Nothing
-            Main.Close()
-            Main.Dispose()
-            TD.Common.Forms._main = Nothing
-            ' As the program's exit does (App.Exit needs App.Run).
-            App.Settings.Save()
-            App.Dispose()
-        End Sub
-
-        ''' <summary>Puts tweets with these texts into the archive and shows them.</summary>
-        Public Function Archive(ParamArray texts As String()) As TD.Types.Tweet()
-            Dim tweets = texts.Select(Function(t, i) New TD.Types.Tweet With {.TweetId = 500 + i, .Index = i, .Text = t, .TimeStamp = New Date(2020, 1, 1).AddDays(i)}).ToArray()
-            TD.Twitter.Archive.List.AddRange(tweets)
-            TD.Twitter.Archive.Display()
-            Return tweets
-        End Function
-
-        ''' <summary>The tweet ids in the saved Tweets.json.</summary>
-        Public Function SavedIds() As Long()
-            Return JArray.Parse(File.ReadAllText(App.Locations.File.Custom("AppData-TweetArchive"))).Select(Function(t) CLng(t("TweetId"))).ToArray()
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            [Stop]()
-            TD.Common.Features._edition = TD.Common.Features.Editions.Free
-            Tweetinvi.Auth.Credentials = Nothing
-            For Each name In {"_isLoggedIn", "_loggedInUser"}
-                GetType(Auth).GetField(name, StaticMembers).SetValue(Nothing, Nothing)
-            Next
-            Environment.SetEnvironmentVariable("TWEETINVI_STANDIN_DIR", Nothing)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _previousConfig)
-            Directory.Delete(Folder, True)
-        End Sub
-
-    End Class
-
-    ''' <summary>Runs the window messages until the condition holds (20 seconds at most).</summary>
-    Private Shared Sub PumpUntil(condition As Func(Of Boolean))
-        Dim watch = Stopwatch.StartNew()
-        While Not condition() AndAlso watch.Elapsed.TotalSeconds < 20
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        Assert.True(condition())
-    End Sub
-
     ''' <summary>Builds the eBooks model again from the archive, as the first open of the eBooks window does.</summary>
     Private Shared Sub TrainEbooks()
         GetType(Ebooks).GetField("_state", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Ebooks.States.NotReady)
         Ebooks.Initialize()
-        PumpUntil(Function() Ebooks.State = Ebooks.States.Ready)
+        TDSession.PumpUntil(Function() Ebooks.State = Ebooks.States.Ready)
     End Sub
 
     <Fact>
     Public Sub Ebooks_Generate_GivesTheAskedCount_MadeOfTheArchiveWordsOnly()
-        Using s As New Session()
+        Using s As New TDSession()
             s.Archive("the cat sat on the mat", "a dog ran in the park", "the sun is warm today")
             TrainEbooks()
             Dim words = Archive.List.SelectMany(Function(t) t.Text.Split(" "c)).ToList()
@@ -138,7 +34,7 @@ Public Class TDMiscTests
 
     <Fact>
     Public Sub Ebooks_LeaveOutRetweetMarks_Mentions_AndLinks()
-        Using s As New Session()
+        Using s As New TDSession()
             s.Archive("RT @ann: alpha https://t.co/1", "@bob: beta http://example.org/2", "RT gamma ftp://example.org/3")
             TrainEbooks()
             ' Each cleaned tweet is one word, so every generated line is one of those words.
@@ -148,7 +44,7 @@ Public Class TDMiscTests
 
     <Fact>
     Public Sub EbooksWindow_GeneratesTheCountOfItsToolbar_AndKeepsTheCountInTheSettings()
-        Using s As New Session()
+        Using s As New TDSession()
             s.Archive("the cat sat on the mat", "a dog ran in the park")
             TrainEbooks()
             TD.Common.Forms.ShowEbooks()
@@ -156,7 +52,7 @@ Public Class TDMiscTests
             window.tbrMain_TweetsToGenerate.Value = 7
             Assert.Equal(7, TD.Startup.AppSettings.Ebooks.TweetGenerationCount)
             window.tbrMain_Generate.PerformClick()
-            PumpUntil(Function() window.lvwTweets.Items.Count = 7)
+            TDSession.PumpUntil(Function() window.lvwTweets.Items.Count = 7)
 
             s.Restart()
             Assert.Equal(7, TD.Startup.AppSettings.Ebooks.TweetGenerationCount)
@@ -167,7 +63,7 @@ Public Class TDMiscTests
 
     <Fact>
     Public Sub EbooksPost_BehindTheEditionCheck_LandsInTheAccount_AndInTheArchive()
-        Using s As New Session()
+        Using s As New TDSession()
             Assert.True(Auth.SetCredentials("tok", "sec").success)
             ' Past the edition check only by the test's own call: the program itself stays Free.
             TD.Common.Features._edition = TD.Common.Features.Editions.Home
@@ -190,7 +86,7 @@ Public Class TDMiscTests
 
     <Fact>
     Public Sub Options_SaveKeepsTheSettingsOverARestart_CancelDropsTheChanges()
-        Using s As New Session()
+        Using s As New TDSession()
             Using options As New TD.Forms.Options()
                 options.Show()
                 options.chkTweets_ShowTweetGroupsAsInitiallyCollapsed.Checked = True
@@ -215,11 +111,11 @@ Public Class TDMiscTests
 
     <Fact>
     Public Sub PurgeShortcut_RemovesTheSelectedTweetFromTheSavedArchive()
-        Using s As New Session()
+        Using s As New TDSession()
             Dim tweets = s.Archive("keep me", "purge me", "keep me too")
             TD.Executive.SaveArchive()
             TD.Executive.PerformAnyRequiredSaves()
-            PumpUntil(Function() File.Exists(s.App.Locations.File.Custom("AppData-TweetArchive")) AndAlso s.SavedIds().Length = 3)
+            TDSession.PumpUntil(Function() File.Exists(s.App.Locations.File.Custom("AppData-TweetArchive")) AndAlso s.SavedIds().Length = 3)
 
             s.Main.lvwTweets.SelectedObjects = {tweets(1)}
             ' Shift+Del on the list, as the window's key handling passes it to the list's context menu.
@@ -230,7 +126,7 @@ Public Class TDMiscTests
 
             Assert.DoesNotContain(tweets(1), Archive.List)
             TD.Executive.PerformAnyRequiredSaves()
-            PumpUntil(Function() s.SavedIds().Length = 2)
+            TDSession.PumpUntil(Function() s.SavedIds().Length = 2)
             Assert.Equal({500L, 502L}, s.SavedIds())
         End Using
     End Sub
@@ -239,7 +135,7 @@ Public Class TDMiscTests
     Public Sub Plugin_InThePluginsFolder_IsStartedWithTheHost_AndToldOfTheQueueWindow()
         AppDomain.CurrentDomain.SetData(TDMiscTestPlugin.HOST_KEY, Nothing)
         AppDomain.CurrentDomain.SetData(TDMiscTestPlugin.QUEUE_KEY, Nothing)
-        Using s As New Session(withPlugin:=True)
+        Using s As New TDSession(withPlugin:=True)
             Dim found = s.App.Plugins.List.Single(Function(p) p.IPlugin.GetType().Name = NameOf(TDMiscTestPlugin))
             Assert.True(found.IsInitialized)
             Assert.Same(TD.Plugin.Handler.Host, AppDomain.CurrentDomain.GetData(TDMiscTestPlugin.HOST_KEY))
