@@ -136,12 +136,12 @@ Public Class TDTwitterTests
 
     <Fact>
     Public Sub DeleteFromTwitter_BehindTheEditionCheck_DestroysTheQueuedTweets_AndPurgesOnesTheServiceNoLongerHas()
-        Using s As New TDSession(1001, 1002, 1003)
+        Using s As New TDSession(1001, 1002, 1003, 1004)
             Assert.True(Auth.SetCredentials("tok", "sec").success)
-            Dim tweets = s.Archive(1001, 1002, 1003, 9999)
-            Queue.Add(tweets(0))
-            Queue.Add(tweets(1))
-            Queue.Add(tweets(3))
+            Dim tweets = s.Archive(1001, 1002, 1003, 1004, 9999)
+            For Each i In {0, 1, 3, 4}
+                Queue.Add(tweets(i))
+            Next
             TD.Common.Forms.ShowQueue()
             Dim button = TD.Common.Forms.Queue.tbrTweets_DeleteFromServer
             Dim idleText = "Delete Above Checkmarked Tweets from Live Twitter Feed"
@@ -158,8 +158,9 @@ Public Class TDTwitterTests
             Assert.Equal({1003L}, s.AccountTweetIds())
             Assert.Empty(Queue.List)
             Assert.Equal({tweets(2)}, Archive.List)
-            ' 9999 was never on the account: with RemoveNonExistentTweetsFromArchive (the default) it is purged.
-            Assert.Equal("Already deleted; now purged.", tweets(3).Status)
+            ' 9999 was never on the account: with RemoveNonExistentTweetsFromArchive (the default) it is purged, and its
+            ' row, the one left in the open Queue window, shows that status.
+            Assert.Equal("Already deleted; now purged.", TD.Common.Forms.Queue.lvwTweets.Items.Cast(Of ListViewItem)().Single().SubItems(2).Text)
         End Using
     End Sub
 

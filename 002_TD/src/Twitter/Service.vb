@@ -186,6 +186,8 @@ Namespace Twitter
                         queuedTweet.Tweet.Status = ""
                     Else
                         queuedTweet.Tweet.Status = "Deleting tweet..."
+                        ' The Queue window shows each status as it changes, on its own thread.
+                        If Common.Forms.Queue.IsAvailable Then Common.Forms.Queue.Invoke(Sub() Common.Forms.Queue.RefreshObject(queuedTweet))
                         ' The first number counts successful deletions, not the position in the
                         ' list. For example, after 2 deletions and 1 failure out of 10, the next
                         ' attempt shows [3/10].
@@ -203,6 +205,7 @@ Namespace Twitter
                                     App.Logging.Add($"Twitter error while attempting to delete tweet: [401] {err.TwitterDescription}", FW.AppFramework.Logging.LogLevel.Warning, Nothing)
                                     queuedTweet.Tweet.Status = "TD not authorised?"
                                     unauthorisedTDCredentials = True
+                                    If Common.Forms.Queue.IsAvailable Then Common.Forms.Queue.Invoke(Sub() Common.Forms.Queue.RefreshObject(queuedTweet))
                                     ' The next pass takes the unauthorised branch, which shows the
                                     ' warning once and ends the loop, so no further delete
                                     ' requests are sent with these credentials.
@@ -225,6 +228,7 @@ Namespace Twitter
                             queuedTweet.Tweet.Status = $"Error: {ex.Message}"
                         End Try
                     End If
+                    If Common.Forms.Queue.IsAvailable Then Common.Forms.Queue.Invoke(Sub() Common.Forms.Queue.RefreshObject(queuedTweet))
                 End If
             Next
 
