@@ -150,7 +150,9 @@ Partial Friend Class Options
 				' The queue's on-disk data goes only once the archive itself has been removed.
 				TD.Twitter.Queue.DeleteArchiveFromDisk
 				Startup.App.Message("The archive has been deleted.||Twitter Delitter will now restart...", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
-            Windows.Forms.Application.Restart
+            ' The main window closes (and so restarts) only once this dialog has closed.
+            Common.Forms.Main.BeginInvoke(Sub() Startup.App.Restart())
+            Me.Close
 			Else
 				Startup.App.Message("There was an unknown error deleting the archive.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
 				Exit Sub
