@@ -67,7 +67,7 @@ Public Class TDTwitterTests
     End Sub
 
     <Fact>
-    Public Sub ImportLatest_AddsOnlyTweetsNewerThanTheArchive_AndTheRateLimitCountsDown()
+    Public Sub ImportLatest_AddsOnlyTweetsNewerThanTheArchive_AndEachRateLimitCountsDownInItsOwnRow()
         Using s As New TDSession(1001, 1002, 1003, 1004)
             Assert.True(Auth.SetCredentials("tok", "sec").success)
             s.Archive(1001, 1002)
@@ -77,6 +77,10 @@ Public Class TDTwitterTests
                 limits.RefreshRateLimitDisplay()
                 TDSession.PumpUntil(Function() userTimeline() IsNot Nothing)
                 Dim before = CInt(userTimeline().SubItems(1).Text)
+                ' The window asks for 89 distinct limits; names such as "Lookup" stand in several groups, each with its own row.
+                Dim limit = Function(group As String, name As String) limits.lvwRateLimits.Items.Cast(Of ListViewItem)().Single(Function(i) i.Group.Header = group AndAlso i.Text = name)
+                Assert.Equal(89, limits.lvwRateLimits.Items.Count)
+                Assert.Equal({"15", "900", "900"}, {"Friendships", "Statues", "Users"}.Select(Function(g) limit(g, "Lookup").SubItems(2).Text))
 
                 s.Main.mnuTwitter_ImportViaTwitter.PerformClick()
                 Assert.Equal({1001L, 1002L, 1003L, 1004L}, Archive.List.Select(Function(t) t.TweetId).OrderBy(Function(id) id))
@@ -86,6 +90,7 @@ Public Class TDTwitterTests
 
                 limits.RefreshRateLimitDisplay()
                 TDSession.PumpUntil(Function() CInt(userTimeline().SubItems(1).Text) = before - 2)
+                Assert.Equal(89, limits.lvwRateLimits.Items.Count)
             End Using
         End Using
     End Sub

@@ -105,8 +105,8 @@ Friend Class RateLimit
             'little citation
             'http://dev.twitter.com/pages/rate-limiting
             Dim itm As ListViewItem
-            'load current value or create new
-            itm = lvwRateLimits.FindItemWithText(name)
+            'load current value or create new; names repeat across groups, so the row is looked up within its group
+            itm = lvwRateLimits.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(i As ListViewItem) i.Group IsNot Nothing AndAlso i.Group.Header = group AndAlso i.Text = name)
             ' Only a new row gets a group, set once here. Later refreshes rewrite cells 1 to 3 and
             ' keep the row where it is.
             If itm Is Nothing Then
