@@ -43,7 +43,9 @@ Public Class TDMiscTests
     End Sub
 
     <Fact>
-    Public Sub EbooksWindow_GeneratesTheCountOfItsToolbar_AndKeepsTheCountInTheSettings()
+    Public Sub EbooksWindow_GeneratesTheCountOfItsToolbar_AndKeepsTheCountAndTheEnableSwitchInTheSettings()
+        ' The caption button that switches eBooks on and off.
+        Dim enableButton = Function() TD.Common.Forms.Ebooks.Controls.OfType(Of Panel)().SelectMany(Function(p) p.Controls.OfType(Of FW.Forms.Controls.Metro.WindowButtons)()).Single().Buttons.Single()
         Using s As New TDSession()
             s.Archive("the cat sat on the mat", "a dog ran in the park")
             TrainEbooks()
@@ -53,11 +55,17 @@ Public Class TDMiscTests
             Assert.Equal(7, TD.Startup.AppSettings.Ebooks.TweetGenerationCount)
             window.tbrMain_Generate.PerformClick()
             TDSession.PumpUntil(Function() window.lvwTweets.Items.Count = 7)
+            Assert.True(enableButton().Visible)
+            Assert.Equal("EBOOKS IS DISABLED", enableButton().Text)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(enableButton(), {EventArgs.Empty})
+            Assert.True(TD.Startup.AppSettings.Ebooks.Enabled)
 
             s.Restart()
             Assert.Equal(7, TD.Startup.AppSettings.Ebooks.TweetGenerationCount)
+            Assert.True(TD.Startup.AppSettings.Ebooks.Enabled)
             TD.Common.Forms.ShowEbooks()
             Assert.Equal(7D, TD.Common.Forms.Ebooks.tbrMain_TweetsToGenerate.Value)
+            Assert.Equal("EBOOKS IS ENABLED", enableButton().Text)
         End Using
     End Sub
 

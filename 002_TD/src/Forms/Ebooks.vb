@@ -66,6 +66,14 @@ Friend Class Ebooks
         Else
             enableWindowButton = New TextButton("EBOOKS IS DISABLED", "Enable the eBooks feature...")
         End If
+        ' The form holds its caption buttons at the top right, as the framework's Metro forms do, in a
+        ' caption row above the toolbar; the list moves down to make room for it.
+        Dim captionButtons As New WindowButtons With {.Dock = DockStyle.Right}
+        Dim captionRow As New Panel With {.Dock = DockStyle.Top, .Height = captionButtons.Height}
+        captionRow.Controls.Add(captionButtons)
+        Controls.Add(captionRow)
+        captionButtons.Buttons.Add(enableWindowButton)
+        lvwTweets.Top += captionRow.Height : lvwTweets.Height -= captionRow.Height
 
         tbrMain_TweetsToGenerate.Value = Startup.AppSettings.Ebooks.TweetGenerationCount
         AddHandler tbrMain_TweetsToGenerate.NumericUpDown.ValueChanged, AddressOf numTweetsToGenerate_ValueChanged
