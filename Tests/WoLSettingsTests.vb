@@ -408,11 +408,20 @@ Public Class WoLSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Instrumentation_WindowForThisMachine_ShowsTheDefaultInstruments_OtherHostsAreRefused()
-        Using s As New Session(licensed:=True)
+    Public Sub Instrumentation_ToolbarButtonOpensTheWindowForThisMachine_OnlyWithTheFeature_OtherHostsAreRefused()
+        Dim book = New Dictionary(Of String, JObject) From {{"Home.jso", BookJson("Home", "pc1")}}
+        Using s As New Session(book, showWindow:=True)
+            ' The Free edition hides the button.
+            Assert.False(s.Main.tbrMain_Instrumentation.Visible)
+        End Using
+        Using s As New Session(book, licensed:=True, showWindow:=True)
             Core.Instrumentation.Load()
-            Dim device = Instrument("127.0.0.1")
-            Common.Forms.ShowInstrumentation(device)
+            Dim device = s.Device("pc1")
+            s.Main.lvwAddressBook.Items(0).Selected = True
+            Application.DoEvents()
+            Dim button = s.Main.tbrMain_Instrumentation
+            Assert.True(button.Visible AndAlso button.Enabled)
+            button.PerformClick()
             Dim window = Common.Forms.Instrumentations(device)
             Dim items = window.lvwStats.Items.Cast(Of ListViewItem)
             Assert.Equal({"Uptime", "Processes", "Read I/O", "Write I/O", "Frequency", "Usage", "Bytes Received", "Bytes Sent"}, items.Select(Function(i) i.Text))
@@ -423,7 +432,9 @@ Public Class WoLSettingsTests
             Next
             Assert.True(WaitFor(Function() items.All(Function(i) i.SubItems(1).Text <> "-")))
             Assert.True(CLng(items.First().SubItems(1).Text) > 0)
-            Common.Forms.ShowInstrumentation(device)
+            ' A second click closes it.
+            button.PerformClick()
+            Assert.False(Common.Forms.Instrumentations.ContainsKey(device))
 
             Dim remote = Instrument("192.0.2.1")
             Assert.True(WaitFor(Function() remote.Instrumentation.Status = WakeOnLanEX.Types.DeviceClasses.Instrumentation.Statuses.Error))

@@ -68,6 +68,9 @@ Partial Public Class Main : Inherits MetroForm
     ' Set safe exit timer to user-defined interval
     tmrSafeExit.Interval = Common.Settings.Main.Advanced.SafeExitInterval
 
+    ' The per-device Instrumentation windows come with the licensed instrumentation.
+    tbrMain_Instrumentation.Visible = Features.Instrumentation
+
     ' Load multiple address book stuff
     If Features.MultipleAddressBooks Then
       ' Display only once everything is loaded
