@@ -7,7 +7,7 @@ Partial Class VerticalTabControlTabs
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(disposing As Boolean)
         Try
-            If disposing AndAlso (components IsNot Nothing) Then
+            If disposing Then
                 If _backBrush IsNot Nothing Then
                     _backBrush.Dispose()
                 End If
@@ -23,7 +23,7 @@ Partial Class VerticalTabControlTabs
                 If _unselectedTextForeBrush IsNot Nothing Then
                     _unselectedTextForeBrush.Dispose()
                 End If
-                components.Dispose()
+                If components IsNot Nothing Then components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
