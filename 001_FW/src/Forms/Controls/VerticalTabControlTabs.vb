@@ -248,12 +248,15 @@ DefaultValue(GetType(SystemColors), "ControlText") _
 
     Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
         MyBase.OnMouseMove(e)
-        ' Any repaint reached through Refresh happens only when the pointer moves onto a different
-        ' tab, not on every mouse move.
+        ' Any repaint reached through Refresh happens only when the hovered tab changes, not on
+        ' every mouse move.
         Dim pointClient As Point = Me.PointToClient(Cursor.Position)
         Dim newHover As TabRectangle = GetTabAtPoint(pointClient)
         If newHover Is Nothing Then
-            hover = Nothing
+            If hover IsNot Nothing Then
+                hover = Nothing
+                Me.Refresh()
+            End If
         ElseIf newHover IsNot hover Then
             hover = newHover
             Me.Refresh()
@@ -429,7 +432,7 @@ DefaultValue(GetType(SystemColors), "ControlText") _
                     graphics.DrawString(page.Text, Me.Font, _unselectedTextForeBrush, rect, tabStringFormat)
 
                     If page.TextDescription.IsNotEmpty Then
-                        Dim rect2 = New Rectangle(rect.X, rect.Y + rect.Height, rect.Width, rect.Height)
+                        Dim rect2 = New Rectangle(rect.X, rect.Y, rect.Width, rect.Height)
                         graphics.DrawString(page.TextDescription, Me.Font, _unselectedTextForeBrush, rect2)
                     End If
 
@@ -464,6 +467,7 @@ DefaultValue(GetType(SystemColors), "ControlText") _
             ' tab control, not from this control's properties.
             Dim bgBrush As System.Drawing.Drawing2D.LinearGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(rect2, tabControl.SelectedTabStartBackColor, tabControl.SelectedTabEndBackColor, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
             graphics.FillRectangle(bgBrush, rect2)
+            bgBrush.Dispose()
 
             'Draw border
             rect.Width += 1
