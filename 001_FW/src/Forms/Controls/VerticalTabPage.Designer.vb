@@ -7,14 +7,14 @@ Partial Class VerticalTabPage
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(disposing As Boolean)
         Try
-            If disposing AndAlso (components IsNot Nothing) Then
+            If disposing Then
                 If _watermarkImage IsNot Nothing Then
                     _watermarkImage.Dispose()
                 End If
                 If _watermarkImageProcessed IsNot Nothing Then
                     _watermarkImageProcessed.Dispose()
                 End If
-                components.Dispose()
+                If components IsNot Nothing Then components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
