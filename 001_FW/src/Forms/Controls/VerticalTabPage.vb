@@ -66,6 +66,7 @@ Partial Public Class VerticalTabPage
             _imageWidth = If(_image IsNot Nothing, _image.Width, 0)
             _imageHeight = If(_image IsNot Nothing, _image.Height, 0)
             ' Inactive tabs use this copy at half opacity with saturation 0.
+            If _imageCold IsNot Nothing Then _imageCold.Dispose()
             _imageCold = If(_image IsNot Nothing, Utility.Image.SetOpacitySaturationBrightness(_image, 0.5F, 0F, 1F), Nothing)
             Dim tabControl As VerticalTabControl = TryCast(Me.Parent, VerticalTabControl)
             If tabControl IsNot Nothing Then
@@ -204,6 +205,13 @@ Partial Public Class VerticalTabPage
         Me.SetStyle(ControlStyles.SupportsTransparentBackColor, False)
     End Sub
 
+    Private Sub VerticalTabPage_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If _imageCold IsNot Nothing Then _imageCold.Dispose()
+        _imageCold = Nothing
+        If _watermarkImageProcessed IsNot Nothing Then _watermarkImageProcessed.Dispose()
+        _watermarkImageProcessed = Nothing
+    End Sub
+
     Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
         ' The watermark is drawn as background, so child controls paint over it.
         MyBase.OnPaintBackground(e)
@@ -211,15 +219,22 @@ Partial Public Class VerticalTabPage
             Dim x As Integer = 0
             Dim y As Integer = 0
             Select Case _watermarkImageAlignment
-                ' Only BottomRight is placed. Any other alignment draws at (0,0), and the offset
-                ' is not used. Example: page 300x200, image 64x64, offset (10,5) gives x 226, y
-                ' 131.
-                Case ContentAlignment.BottomRight
-                    x = Me.Width - _watermarkImageProcessedWidth - _watermarkImageOffset.X
-                    y = Me.Height - _watermarkImageProcessedHeight - _watermarkImageOffset.Y
-                    Exit Select
+                ' The offset moves the image inward from the aligned edge. Example: BottomRight,
+                ' page 300x200, image 64x64, offset (10,5) gives x 226, y 131.
+                Case ContentAlignment.TopLeft, ContentAlignment.MiddleLeft, ContentAlignment.BottomLeft
+                    x = _watermarkImageOffset.X
+                Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter
+                    x = (Me.Width - _watermarkImageProcessedWidth) \ 2 + _watermarkImageOffset.X
                 Case Else
-                    'do nothing
+                    x = Me.Width - _watermarkImageProcessedWidth - _watermarkImageOffset.X
+            End Select
+            Select Case _watermarkImageAlignment
+                Case ContentAlignment.TopLeft, ContentAlignment.TopCenter, ContentAlignment.TopRight
+                    y = _watermarkImageOffset.Y
+                Case ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight
+                    y = (Me.Height - _watermarkImageProcessedHeight) \ 2 + _watermarkImageOffset.Y
+                Case Else
+                    y = Me.Height - _watermarkImageProcessedHeight - _watermarkImageOffset.Y
             End Select
             e.Graphics.DrawImage(_watermarkImageProcessed, x, y, _watermarkImageProcessedWidth, _watermarkImageProcessedHeight)
         End If
@@ -265,6 +280,7 @@ Partial Public Class VerticalTabPage
         _watermarkImageProcessedWidth = If(_watermarkImage IsNot Nothing, _watermarkImage.Width, 0)
         _watermarkImageProcessedHeight = If(_watermarkImage IsNot Nothing, _watermarkImage.Height, 0)
 
+        If _watermarkImageProcessed IsNot Nothing Then _watermarkImageProcessed.Dispose()
         If _watermarkImage Is Nothing Then
             _watermarkImageProcessed = Nothing
             Return
