@@ -37,7 +37,7 @@ Public Class IOTests
     End Sub
 
     <Fact>
-    Public Sub NaturalSortPutsFile2BeforeFile10()
+    Public Sub NaturalSortPutsFile2BeforeFile10_SizeSortPutsTheLargestLast()
         Dim path = MakeFolder()
         Try
             Dim files = Directory.GetFiles(path, System.IO.SearchOption.TopDirectoryOnly)
@@ -45,6 +45,8 @@ Public Class IOTests
             Assert.Equal({"file1.txt", "file2.txt", "file10.txt"}, files.Items.Select(Function(i) i.FileName))
             files.Sort(Directory.FileItems.SortMode.FileNameNatural, True)
             Assert.Equal("file10.txt", files.Items(0).FileName)
+            files.Sort(Directory.FileItems.SortMode.FileSize)
+            Assert.Equal("file10.txt", files.Items.Last().FileName)
         Finally
             System.IO.Directory.Delete(path, True)
         End Try

@@ -410,6 +410,7 @@ Namespace IO
                     If expression.Match(value).Success Then
                         ' The returned list holds full paths, whichever field was matched.
                         removedItems.Add(Items(i).PathAndFilename)
+                        _size -= Items(i).FileSize
                         Items.RemoveAt(i)
                     End If
                 Next
@@ -964,9 +965,9 @@ Namespace IO
                     Dim value0 As Integer
 
                     If x.FileSize < y.FileSize Then
-                        value0 = 1
-                    ElseIf x.FileSize > y.FileSize Then
                         value0 = -1
+                    ElseIf x.FileSize > y.FileSize Then
+                        value0 = 1
                     End If
 
                     If isDecending Then value0 *= -1
@@ -1061,7 +1062,7 @@ Namespace IO
                     sortStopwatch = New Stopwatch
                 End If
 
-                sortStopwatch.Start()
+                sortStopwatch.Restart()
 
                 Select Case mode
                     ' List.Sort is not stable, so items that compare as equal may change their
@@ -1178,9 +1179,9 @@ Namespace IO
         ''' </summary>
         Shared Sub New()
             If System.Environment.OSVersion.Version.Major >= 6 AndAlso System.Environment.OSVersion.Version.Minor >= 0 Then
-                _fIndexSearchFlags = Constants.FINDEX_SEARCH_FLAG.FindExCaseInsensitive
-            Else
                 _fIndexSearchFlags = Constants.FINDEX_SEARCH_FLAG.FIND_FIRST_EX_LARGE_FETCH
+            Else
+                _fIndexSearchFlags = Constants.FINDEX_SEARCH_FLAG.FindExCaseInsensitive
             End If
         End Sub
 
@@ -1205,8 +1206,7 @@ Namespace IO
         Public Shared Function IsDirectory(path As String, Optional quiet As Boolean = False) As (Result As Boolean, ErrorMessage As String)
             If path.IsEmpty Then Throw New ArgumentNullException(NameOf(path), $"{NameOf(path)} is null (Nothing in Visual Basic) or empty.")
 
-            If Not quiet AndAlso
-                Not Exists(path).Result Then Return (False, "Path does not exist")
+            If Not Exists(path).Result Then Return (False, "Path does not exist")
 
             Try
                 Dim fi = New FileInfo(path)
@@ -1288,7 +1288,7 @@ Namespace IO
                 di = System.IO.Directory.GetFiles(path)
                 If di.Length > 0 Then Return (False, Nothing)
             Catch ex As Exception
-                Return (Nothing, Nothing)
+                Return (False, ex.Message)
             End Try
 
             'No files found; now check for directories which will typically be processed a lot faster...
@@ -1342,7 +1342,8 @@ Namespace IO
                     My.Computer.FileSystem.CopyDirectory(sourcePath, destinationPath)
                     ' Runs only after CopyDirectory returns without throwing, so a failed copy
                     ' leaves the source in place.
-                    Delete(sourcePath)
+                    Dim deleted = Delete(sourcePath)
+                    If Not deleted.Result Then Return (False, deleted.ErrorMessage)
                 End If
             Catch ex As Exception
                 Return (False, ex.Message)
@@ -1376,7 +1377,7 @@ Namespace IO
         ''' <exception cref="ArgumentNullException"> Thrown when one or more required arguments are null. </exception>
         Public Shared Function Explore(path As String, Optional preSelect As Boolean = False) As (Result As Boolean, ErrorMessage As String)
             If path.IsEmpty Then Throw New ArgumentNullException(NameOf(path), $"{NameOf(path)} is null (Nothing in Visual Basic) or empty.")
-            If Not Exists(path).Result Then Return (False, "The location does not exist.")
+            If Not Exists(path).Result AndAlso Not File.Exists(path).Result Then Return (False, "The location does not exist.")
 
             Try
                 If Not preSelect Then
@@ -1806,8 +1807,10 @@ Namespace IO
 
                     'Traverse all the files starting in a particular directory level.
                     Dim nextFile = New Win32.Structures.WIN32_FIND_DATA()
+                    Dim pendingFirst = (fileData.dwFileAttributes And FileAttributes.Directory) <> FileAttributes.Directory
 
-                    Do While Kernel32.UnsafeNativeMethods.FindNextFile(handle, nextFile)
+                    Do While pendingFirst OrElse Kernel32.UnsafeNativeMethods.FindNextFile(handle, nextFile)
+                        If pendingFirst Then nextFile = fileData : pendingFirst = False
                         If handle.IsInvalid Then Continue Do
                         If nextFile.cFileName = "." OrElse nextFile.cFileName = ".." Then Continue Do
 
@@ -1831,6 +1834,7 @@ Namespace IO
                             End If
                         End If
 ProcessFileItem:
+                        If searchOptions.IsSystemFile(nextFile.cFileName) Then Continue Do
                         ' ".*" matches every file name, so the regex is not evaluated at all. Any
                         ' other pattern, even one with the same meaning, takes the slower branch
                         ' below.
@@ -2102,8 +2106,10 @@ GetNextItem:
 
                     'Traverse all the files starting in a particular directory level.
                     Dim nextFile = New Win32.Structures.WIN32_FIND_DATA()
+                    Dim pendingFirst = (fileData.dwFileAttributes And FileAttributes.Directory) <> FileAttributes.Directory
 
-                    Do While Kernel32.UnsafeNativeMethods.FindNextFile(handle, nextFile)
+                    Do While pendingFirst OrElse Kernel32.UnsafeNativeMethods.FindNextFile(handle, nextFile)
+                        If pendingFirst Then nextFile = fileData : pendingFirst = False
                         If handle.IsInvalid Then Continue Do
                         If nextFile.cFileName = "." OrElse nextFile.cFileName = ".." Then Continue Do
 
@@ -2121,6 +2127,7 @@ GetNextItem:
 
                         ' Same filters as GetFiles, but only a counter is kept, so no FileItem
                         ' objects are built.
+                        If searchOptions.IsSystemFile(nextFile.cFileName) Then Continue Do
                         If searchOptions.SearchPatternRegEx <> ".*" Then
                             If (ignoreFilesPatternRegEx Is Nothing OrElse Not ignoreFilesPatternRegEx.IsMatch(nextFile.cFileName)) AndAlso patternRegex.IsMatch(nextFile.cFileName) Then
                                 Dim fileItemSize = (CType(nextFile.nFileSizeHigh, Long) * 4294967296L) + nextFile.nFileSizeLow
@@ -2365,8 +2372,10 @@ GetNextItem:
 
                     'Traverse all the files starting in a particular directory level.
                     Dim nextFile = New Win32.Structures.WIN32_FIND_DATA()
+                    Dim pendingFirst = (fileData.dwFileAttributes And FileAttributes.Directory) <> FileAttributes.Directory
 
-                    Do While Kernel32.UnsafeNativeMethods.FindNextFile(handle, nextFile)
+                    Do While pendingFirst OrElse Kernel32.UnsafeNativeMethods.FindNextFile(handle, nextFile)
+                        If pendingFirst Then nextFile = fileData : pendingFirst = False
                         If handle.IsInvalid Then Continue Do
                         If nextFile.cFileName = "." OrElse nextFile.cFileName = ".." Then Continue Do
 
@@ -2388,6 +2397,7 @@ GetNextItem:
                             End If
                         End If
 ProcessFileItem:
+                        If searchOptions.IsSystemFile(nextFile.cFileName) Then Continue Do
                         ' ".+" is treated like ".*" here, because no file name is empty.
                         If searchOptions.SearchPatternRegEx = ".*" OrElse searchOptions.SearchPatternRegEx = ".+" Then 'Use the faster path
                             If (ignoreFilesPatternRegEx Is Nothing OrElse Not ignoreFilesPatternRegEx.IsMatch(nextFile.cFileName)) Then
