@@ -81,9 +81,9 @@ Namespace IO
 
             Try
                 ' OnlyErrorDialogs lets Windows show a dialog when the copy fails;
-                ' UICancelOption.DoNothing makes cancelling that dialog return normally instead of
-                ' throwing.
-                My.Computer.FileSystem.CopyFile(sourcePath, destinationPath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                ' UICancelOption.ThrowException makes cancelling that dialog throw, so it is
+                ' reported as a failure.
+                My.Computer.FileSystem.CopyFile(sourcePath, destinationPath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
             Catch ex As Exception
                 Return (False, ex.Message)
             End Try
