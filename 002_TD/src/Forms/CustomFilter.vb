@@ -7,6 +7,7 @@ Namespace Forms
 Friend Class CustomFilter
 #Region "Private Variables"
     Private isCellEditing As Boolean
+    Private escapeDownWhileEditing As Boolean
 #End Region
 
 #Region "Private Events"
@@ -29,12 +30,16 @@ Friend Class CustomFilter
     ''' <summary>
     ''' KeyPreview is on, so the form sees these keys before the focused control does.
     ''' </summary>
+    Private Sub CustomFilter_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then escapeDownWhileEditing = isCellEditing
+    End Sub
+
     Private Sub CustomFilter_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
         Select Case e.KeyCode
             Case Keys.Escape
                 ' Escape closes the window only while no operator edit is open, so during that
                 ' edit Escape reaches the editor instead of closing the form.
-                If isCellEditing = False Then Me.Close()
+                If isCellEditing = False AndAlso Not escapeDownWhileEditing Then Me.Close()
 
             Case Keys.F12, Keys.PrintScreen
                 Common.Gui.ScreenshotForm(Me)
