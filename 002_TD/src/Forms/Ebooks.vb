@@ -28,8 +28,7 @@ Friend Class Ebooks
 #Region " Private Variables "
 
     ''' <summary>
-    ''' Set only while PostTweets runs. FormClosing then skips saving columns and releasing the form
-    ''' reference.
+    ''' Set only while PostTweets runs. FormClosing then cancels the close.
     ''' </summary>
     Private isPosting As Boolean
 
@@ -104,7 +103,9 @@ Friend Class Ebooks
         Common.Help.Show(Common.Help.OnlineDocumentation.FORMS.HELP_EBOOKS)
     End Sub
     Private Sub Ebooks_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        If Not isPosting Then
+        If isPosting Then
+            e.Cancel = True
+        Else
             Startup.App.Settings.System.Columns.Update(lvwTweets)
 
             Common.Forms._ebooks = Nothing
