@@ -269,14 +269,17 @@ Public Class TDArchiveTests
         Assert.Equal({3L, 6L}, Shown())
     End Sub
 
-    ''' <summary> Ticking items of the filter pane, then Reset. </summary>
+    ''' <summary> Ticking items of the filter pane, then Reset; its icons faded out to nothing. </summary>
     <Fact>
-    Public Sub FilterPane_TicksFilter_AndResetShowsAll()
+    Public Sub FilterPane_TicksFilter_AndResetShowsAll_WithItsIconsHidden()
         StartApp()
         Dim main = TD.Common.Forms.Main, handle = main.Handle
         Archive.List = SampleTweets()
         Archive.ObtainFilteringOptionsFromList()
+        _settings.Tweets.ReduceContrastOfFilterIcons = True
+        _settings.Advanced.FilterIconOpacity = 0
         main.SetupGui_Filtering()
+        Assert.Equal(0, CType(main.imlImages.Images(0), Drawing.Bitmap).GetPixel(8, 8).A)
         Archive.Display()
         Assert.Equal(9, Shown().Length)
         main.ItemFilter_HasReplies.Checked = True

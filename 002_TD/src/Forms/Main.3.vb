@@ -58,9 +58,9 @@ Partial Public Class Main
                         If AppSettings.Advanced.FilterIconOpacity > 0 Then
                             tmpImage = tmpImage.SetOpacitySaturationBrightness(AppSettings.Advanced.FilterIconOpacity, 1, 1)
                         Else 'It's 0
-                            ' At 0 the icon is replaced with Nothing, which hides it rather than
-                            ' drawing a fully transparent copy.
-                            tmpImage = Nothing
+                            ' At 0 the icon is replaced with a blank, fully transparent image of
+                            ' the same size, which hides it.
+                            tmpImage = New Bitmap(tmpImage.Width, tmpImage.Height)
                         End If
                         'Change the icon
                         imlImages.Images(i) = tmpImage
