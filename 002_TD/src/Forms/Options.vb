@@ -108,7 +108,7 @@ Partial Friend Class Options
       ' nothing. Dialogs opened with a preselection leave the remembered tab alone.
       If Startup.AppSettings.Advanced.RememberLastSelectedTabs AndAlso Me.preselection = 0 AndAlso Me.tabMain.SelectedTab IsNot Me.tabMain_Startup Then
          Startup.AppSettings.Session.LastSelectedOptionsTabName = Me.tabMain.SelectedTab.Name
-      Else
+      ElseIf Me.preselection = PreselectOption.None Then
          Startup.AppSettings.Session.LastSelectedOptionsTabName = Nothing
       End If
 	End Sub
