@@ -47,6 +47,7 @@ Namespace Twitter
             End If
 
             'Now get the user, to verify that the credentials are correct
+            _loggedInUser = Nothing
             Try
                 ' An exception here is logged and not rethrown; the check below decides whether
                 ' anything is shown to the user.
