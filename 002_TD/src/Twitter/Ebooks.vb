@@ -87,10 +87,10 @@ Namespace Twitter
             If Archive.List.Count = 0 Then
                 _state = States.NotReady
             Else
-                ' Order 1: each word depends only on the word before it. The model is published
-                ' before it is filled, so Generate can run against a partial model while in the
-                ' GettingReady state.
-                _model = New Markov.MarkovChain(Of String)(1)
+                ' Order 1: each word depends only on the word before it. The model is filled
+                ' first and published afterwards, so Generate keeps using any earlier model while
+                ' in the GettingReady state.
+                Dim newModel As New Markov.MarkovChain(Of String)(1)
                 _state = States.GettingReady
                 Dim allTweets As New List(Of String)(Archive.List.Count - 1)
                 Dim separators As Char() = {" "c}
@@ -99,8 +99,9 @@ Namespace Twitter
                     ' Splits on spaces only; empty entries are dropped so repeated spaces give no
                     ' empty words.
                     Dim lineItems As String() = line.Split(separators, StringSplitOptions.RemoveEmptyEntries)
-                    Model.Add(lineItems)
+                    newModel.Add(lineItems)
                 Next
+                _model = newModel
                 _state = States.Ready
             End If
         End Sub
