@@ -317,7 +317,7 @@ Public Class TDArchiveTests
 
 #Region " Export "
 
-    ''' <summary> Every field is followed by the delimiter; the text is quoted only where it holds the delimiter. </summary>
+    ''' <summary> Every field is followed by the delimiter; the text is quoted only where it holds the delimiter, a quote or a line break, with its quotes doubled. </summary>
     <Fact>
     Public Sub Export_WritesTheShownRows_EachFieldFollowedByTheDelimiter()
         Dim tweets = SampleTweets()
@@ -325,7 +325,7 @@ Public Class TDArchiveTests
         TD.Common.Forms.Main.lvwTweets.ModelFilter = New BrightIdeasSoftware.ModelFilter(Function(t) CType(t, Tweet).TweetId <= 2)
         Dim fileName = Path.Combine(_folder, "shown.csv")
         Assert.True(Export.AsCsv(fileName, True))
-        Assert.Equal({$"1,""My cat, ""Tom"""",{tweets(0).TimeStamp},", $"2,tweet 2,{tweets(1).TimeStamp},"}, File.ReadAllLines(fileName))
+        Assert.Equal({$"1,""My cat, """"Tom"""""",{tweets(0).TimeStamp},", $"2,tweet 2,{tweets(1).TimeStamp},"}, File.ReadAllLines(fileName))
     End Sub
 
 #End Region

@@ -22,9 +22,10 @@ Namespace Twitter
             For Each t As Types.Tweet In Common.Forms.Main.lvwTweets.FilteredObjects
                 content.Append(t.TweetId)
                 content.Append(delimiter)
-                ' Text containing the delimiter is wrapped in double quotes so it stays one field.
-                If t.Text.Contains(delimiter) Then
-                    content.Append(Chr(34) & t.Text & Chr(34))
+                ' Text containing the delimiter, a double quote or a line break is wrapped in double
+                ' quotes, with embedded quotes doubled, so it stays one field.
+                If t.Text.Contains(delimiter) OrElse t.Text.Contains("""") OrElse t.Text.Contains(vbCr) OrElse t.Text.Contains(vbLf) Then
+                    content.Append(Chr(34) & t.Text.Replace("""", """""") & Chr(34))
                 Else
                     content.Append(t.Text)
                 End If
