@@ -153,6 +153,13 @@ Public Class TDTwitterTests
 
             TD.Common.Features._deleteTweets = True
             Try
+                Dim queued = Queue.List.ToList()
+                Queue.List.Clear()
+                Dim shown = WoLBookTests.MessagesShownBy(Sub() button.PerformClick())
+                Assert.StartsWith("Add at least one tweet", Assert.Single(shown))
+                Assert.NotEqual("STOP DELETING", button.Text)
+                Queue.List.AddRange(queued)
+
                 button.PerformClick()
                 Assert.Equal("STOP DELETING", button.Text)
                 TDSession.PumpUntil(Function() button.Text = idleText)

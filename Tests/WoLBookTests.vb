@@ -111,7 +111,7 @@ Public Class WoLBookTests
     End Function
 
     ''' <summary>Runs <paramref name="action"/>, answering each message box it shows with OK; returns their texts.</summary>
-    Private Shared Function MessagesShownBy(action As Action) As List(Of String)
+    Friend Shared Function MessagesShownBy(action As Action) As List(Of String)
         Dim texts As New List(Of String)
         Using timer As New System.Windows.Forms.Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()

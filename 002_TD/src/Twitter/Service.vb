@@ -56,13 +56,18 @@ Namespace Twitter
         End Enum
 
         ''' <summary>
-        ''' An existing stream is resumed rather than replaced. A monitor thread is created only
-        ''' while no stream exists. As a background thread it does not keep the process alive.
+        ''' An existing stream is reused rather than replaced. A monitor thread is created while no
+        ''' stream exists or the stream has stopped. As a background thread it does not keep the process alive.
         ''' </summary>
         Friend Shared Sub StartStream()
             If filteredStream IsNot Nothing Then
                 Try
-                    If filteredStream.StreamState <> Tweetinvi.Models.StreamState.Running Then filteredStream.ResumeStream()
+                    If filteredStream.StreamState = Tweetinvi.Models.StreamState.Stop Then
+                        userStreamThread = New Threading.Thread(AddressOf doStartStream) With {.Name = "Twitter Monitor", .IsBackground = True, .Priority = Threading.ThreadPriority.Lowest}
+                        userStreamThread.Start()
+                    ElseIf filteredStream.StreamState <> Tweetinvi.Models.StreamState.Running Then
+                        filteredStream.ResumeStream()
+                    End If
                 Catch ex As Exception
                     Gui.Status($"Error starting Twitter monitor: {ex.Message}", Gui.StatusSeverity.Error)
                 End Try
@@ -206,10 +211,10 @@ Namespace Twitter
                                     queuedTweet.Tweet.Status = "TD not authorised?"
                                     unauthorisedTDCredentials = True
                                     If Common.Forms.Queue.IsAvailable Then Common.Forms.Queue.Invoke(Sub() Common.Forms.Queue.RefreshObject(queuedTweet))
-                                    ' The next pass takes the unauthorised branch, which shows the
-                                    ' warning once and ends the loop, so no further delete
-                                    ' requests are sent with these credentials.
-                                    Continue For
+                                    ' The warning is shown once here and the loop ends, so no
+                                    ' further delete requests are sent with these credentials.
+                                    App.Message("It doesn't seem that Twitter Delitter is authorised to delete tweets from the currently logged-in Twitter account; has its access been revoked?||Try restarting Twitter Delitter to see if that fixes the issue; sorry about this!", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Warning, "\t\", "|")
+                                    Exit For
                                 ElseIf err IsNot Nothing AndAlso err.StatusCode = 404 Then
                                     'tweet does not exist (deleted via another client before here?)
                                     If AppSettings.Queue.RemoveNonExistentTweetsFromArchive Then
@@ -219,7 +224,7 @@ Namespace Twitter
                                         queuedTweet.Tweet.Status = "Already deleted."
                                     End If
                                 Else
-                                    queuedTweet.Tweet.Status = $"Error: {err.TwitterDescription}"
+                                    queuedTweet.Tweet.Status = $"Error: {If(err?.TwitterDescription, "Tweet could not be deleted.")}"
                                 End If
                             End If
                         Catch ex As Tweetinvi.Exceptions.TwitterException
@@ -329,7 +334,7 @@ Namespace Twitter
             Dim count As Integer
             ' Only one deletion run may be active at a time.
             If IsProcessingQueue Then Exit Sub
-            If Archive.List.Count = 0 Then
+            If Queue.List.Count = 0 Then
                 App.Message("Add at least one tweet by right-clicking on a tweet in the main list and selecting Add Tweet(s) to Deletion Queue.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
                 Exit Sub
             End If
@@ -353,6 +358,7 @@ Namespace Twitter
             ' The Pause button's text and image are put back when a run ends while paused, for
             ' example when it is stopped during a pause.
             If IsPaused AndAlso Common.Forms.Main.IsAvailable Then
+                _isPaused = False
                 Common.Forms.Queue.tbrTweets_Pause.Text = "Pause"
                 Common.Forms.Queue.tbrTweets_Pause.Image = My.Resources.media_pause
             End If
