@@ -585,7 +585,7 @@ Namespace Twitter
             Dim tweet As Tweet = CType(obj, Tweet)
 
             'Check if we're either only displaying tweets that have been queued for deletion, retweets, replies, or tweets that have urls...
-            If Filtering.IsReply AndAlso tweet.ReplyToUserId = 0 Then Return False
+            If Filtering.IsReply AndAlso tweet.ReplyToUserId = 0 AndAlso tweet.ReplyToStatusId = 0 Then Return False
             If Filtering.IsRetweet AndAlso tweet.RetweetedStatusId = 0 Then Return False
             If Filtering.ContainsUrls AndAlso (tweet.ExpandedUrls Is Nothing OrElse tweet.ExpandedUrls.Count = 0) Then Return False
             If Filtering.InDeletionQueue AndAlso tweet.InDeletionQueue = False Then Return False
