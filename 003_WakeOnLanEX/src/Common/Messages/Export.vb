@@ -42,7 +42,7 @@ Namespace Common.Messages
             "The export has failed due to an unknown reason.", _
             Nothing, _
             System.Windows.Forms.MessageBoxButtons.OK, _
-            System.Windows.Forms.MessageBoxIcon.Information, _
+            System.Windows.Forms.MessageBoxIcon.Error, _
             "\t\", _
             "|" )
 
