@@ -295,7 +295,7 @@ Friend Class Actions
                 isKnownStatus = True
         End Select
 
-        If isKnownStatus AndAlso action Is Nothing OrElse action.Filename.IsEmpty(True) Then
+        If Not isKnownStatus OrElse action Is Nothing OrElse action.Filename.IsEmpty(True) Then
             ' We may get here when the device has a custom action defined, but the custom action has been deleted.
             device.History.AddItem($"{device.InternalState.ConnectionStatus.ToString()} has a custom action defined, but it's set to a non-existent Action.", DeviceClasses.History.Severities.Fatal)
             Return $"{device.InternalState.ConnectionStatus.ToString()} has a non-existent Action."
@@ -313,7 +313,7 @@ Friend Class Actions
             device.InternalState.ListViewItem.SubItems("status").Text = $"Action {action.Name} completed."
         Catch ex As Exception
             status = $"{action.Name} action error; see History."
-            device.History.AddItem($"Action {action.Name} failed: {ex.Message}", DeviceClasses.History.Severities.Information)
+            device.History.AddItem($"Action {action.Name} failed: {ex.Message}", DeviceClasses.History.Severities.Fatal)
             device.InternalState.ListViewItem.SubItems("status").Text = $"Error: {ex.Message}"
         End Try
 
