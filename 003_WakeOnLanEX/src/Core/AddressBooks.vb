@@ -384,6 +384,12 @@ Namespace Core
 				Common.Forms.Main.BeginInvoke(d, {oldBook, newBook})
 				Return Nothing
 			End If
+			' The list entry is replaced even when the book is not shown in the toolbar.
+			Dim needsInsertAtList = List.IndexOf(oldBook)
+			If needsInsertAtList > -1 Then
+				List.RemoveAt(needsInsertAtList)
+				List.Insert(needsInsertAtList, newBook)
+			End If
 			If Common.Forms.Main.tbrMain_AddressBooks.Items.Contains(oldBook) Then
 				With Common.Forms.Main.tbrMain_AddressBooks.Items
 					' The new book takes the old book's place in both the toolbar and the list, so
@@ -391,13 +397,9 @@ Namespace Core
 					Dim needsInsertAt = .IndexOf(oldBook)
 					If needsInsertAt > -1 Then
 						Dim selectedAt = Common.Forms.Main.tbrMain_AddressBooks.SelectedIndex
-						Dim needsInsertAtList = List.IndexOf(oldBook)
 
 						.Remove(oldBook)
 						.Insert(needsInsertAt, newBook)
-
-						List.Remove(oldBook)
-						List.Insert(needsInsertAtList, newBook)
 
 						' Removing the selected item clears the selection, so the previous index
 						' is restored.
