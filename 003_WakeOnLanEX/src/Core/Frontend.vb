@@ -19,7 +19,7 @@ Namespace Core
       ' Placeholders such as %ip are replaced first, so the browser gets the substituted address.
       Dim url As String = Devices.InjectCodes(device, device.General.Frontend)
 
-      url.Contains("://")
+      If Not url.Contains("://") Then url = "http://" & url
 
       Return url.LaunchInBrowser.Item1
 
