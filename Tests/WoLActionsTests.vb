@@ -222,7 +222,7 @@ Public Class WoLActionsTests
     End Sub
 
     <Fact>
-    Public Sub ActionEditor_Save_WritesTheList_AndRebuildsTheMenus()
+    Public Sub ActionEditor_Save_WritesTheList_AndRebuildsTheMenus_CancelPutsBackTheEdits()
         Using s As New Session(New JArray(DeviceJson("PC1", Mac1, 9)))
             Using editor As New WakeOnLanEX.Forms.ActionEditor()
                 editor.Show()
@@ -238,6 +238,15 @@ Public Class WoLActionsTests
             Assert.Equal("echo", sendItem.Text)
             Assert.Equal(Keys.Control Or Keys.D1, sendItem.ShortcutKeys)
             Assert.Equal("echo", s.Main.ctxAddressBook_Custom.DropDownItems(0).Text)
+
+            Using editor As New WakeOnLanEX.Forms.ActionEditor()
+                editor.Show()
+                editor.txtName.Text = "renamed"
+                editor.txtApplication.Text = "/bin/true"
+                editor.cmdCancel.PerformClick()
+                editor.Close()
+            End Using
+            Assert.Equal({"echo", "/bin/sh"}, {Core.Actions.Custom(0).Name, Core.Actions.Custom(0).Filename})
         End Using
     End Sub
 

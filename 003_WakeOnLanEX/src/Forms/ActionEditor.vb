@@ -8,7 +8,8 @@ Imports WakeOnLanEX.Types
 Namespace Forms
 ''' <summary>
 ''' Edits the custom action list. Name, file and parameter edits go straight into the CustomAction
-''' objects held in item tags. Membership and order are written back only by Save.
+''' objects held in item tags, and closing without saving puts their recorded values back.
+''' Membership and order are written back only by Save.
 ''' </summary>
 Friend Class ActionEditor
 
@@ -63,6 +64,10 @@ Friend Class ActionEditor
     ''' Removed actions are kept here until Save, so Cancel leaves them in Core.Actions.Custom.
     ''' </summary>
     Private removedActions As List(Of CustomAction) = New List(Of CustomAction)
+    ''' <summary>
+    ''' Name, file and parameters of each listed action as loaded, until Save.
+    ''' </summary>
+    Private originalValues As List(Of KeyValuePair(Of CustomAction, String())) = New List(Of KeyValuePair(Of CustomAction, String()))
     ''' <summary>
     ''' When False, control events raised by this code's own updates are not copied into the
     ''' selected action.
@@ -119,6 +124,12 @@ Friend Class ActionEditor
             RemoveHandler ctrl.Click, AddressOf ParameterCode_Click
         Next
 
+        For Each entry As KeyValuePair(Of CustomAction, String()) In Me.originalValues
+            entry.Key.Name = entry.Value(0)
+            entry.Key.Filename = entry.Value(1)
+            entry.Key.Parameters = entry.Value(2)
+        Next
+
         Me.RemoveFormDragger(Me.graFooter)
         Common.Forms.ActionEditor = Nothing
 
@@ -162,7 +173,7 @@ Friend Class ActionEditor
             Me.lvwActions.Items.Item(e.Item).Text = e.Label
             CType(Me.lvwActions.Items.Item(e.Item).Tag, CustomAction).Name = e.Label
             ' Only refresh the name box when the renamed item is the one shown in the panel.
-            If (Me.lvwActions.SelectedItems.Count > 0 AndAlso Me.SelectedAction IsNot Nothing AndAlso Me.SelectedAction Is Me.lvwActions.SelectedItems.Item(0).Tag) Then
+            If (Me.lvwActions.SelectedItems.Count > 0 AndAlso Me.SelectedAction IsNot Nothing AndAlso Me.SelectedAction Is Me.lvwActions.Items.Item(e.Item).Tag) Then
                 Me.txtName.Text = e.Label
             End If
             Me.userFired = True
@@ -251,13 +262,14 @@ Friend Class ActionEditor
     End Sub
 
     Private Sub cmdApplication_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdApplication.Click
-        Dim opfBrowse As OpenFileDialog = New OpenFileDialog With {
+        Using opfBrowse As OpenFileDialog = New OpenFileDialog With {
           .Title = "Select an application ...",
           .Filter = "All Files (*.*)|*.*"
         }
-        If opfBrowse.ShowDialog(Me) = DialogResult.OK Then
-            Me.txtApplication.Text = opfBrowse.FileName
-        End If
+            If opfBrowse.ShowDialog(Me) = DialogResult.OK Then
+                Me.txtApplication.Text = opfBrowse.FileName
+            End If
+        End Using
     End Sub
 
     Private Sub cmdParameters_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdParameters.Click
@@ -300,6 +312,7 @@ Friend Class ActionEditor
         ' Actions.Display shows it.
         Me.SaveActions()
         Actions.Save()
+        Me.originalValues.Clear()
         Actions.Display()
         Me.DialogResult = DialogResult.OK
 
@@ -321,6 +334,7 @@ Friend Class ActionEditor
         If (Core.Actions.Custom.Count > 0) Then
 
             For Each Action As CustomAction In Core.Actions.Custom
+                Me.originalValues.Add(New KeyValuePair(Of CustomAction, String())(Action, New String() {Action.Name, Action.Filename, Action.Parameters}))
                 Dim item As ListViewItem = New ListViewItem(Action.Name) With {
                   .Checked = Action.IsEnabled,
                   .Tag = Action
