@@ -233,10 +233,10 @@ Namespace Forms
             For Each lvw In AddressBooksToSync()
                 book = CType(lvw.Tag, AddressBook)
                 If Not book.RemoteSource.Url.IsEmpty(True) Then
-                    Dim synced As AddressBook = SyncAddressBook(book, SyncTypes.Store)
+                    Dim synced As AddressBook = SyncAddressBook(book, SyncTypes.Store, book.RemoteSource.UserName, book.RemoteSource.Password)
                     ' Reassigning the selection refreshes the property panel from the newly
                     ' downloaded object. Books with an empty URL are skipped without a message.
-                    If synced IsNot Nothing Then SelectedAddressBook = synced
+                    If synced IsNot Nothing AndAlso lvwBooks.SelectedItems.Count > 0 Then SelectedAddressBook = synced
                 End If
             Next
         End Sub
@@ -351,20 +351,23 @@ Namespace Forms
                     Startup.App.Message("There was a problem generating a temporary file within your Windows' TEMP directory. Test aborted.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
                 Else
                     Try
-                        My.Computer.Network.DownloadFile(_selectedAddressBook.RemoteSource.Url(), destFile)
+                        My.Computer.Network.DownloadFile(_selectedAddressBook.RemoteSource.Url(), destFile, txtProperties_SourceRemote_Username.Text(), txtProperties_SourceRemote_Password.Text())
                     Catch ex As WebException
                         If ex.Response IsNot Nothing AndAlso CType(ex.Response, HttpWebResponse).StatusCode = HttpStatusCode.NotFound Then
                             Startup.App.Message(String.Format("The address book was not found on the server. Please ensure its filename has been typed correctly.||    Error: {0}", ex.Message()), Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
                         Else
                             Startup.App.Message(String.Format("Error attempting to download the address book.||    Error: {0}", ex.Message()), Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
                         End If
+                        If destFile.ExistsOnDisk.Item1 Then destFile.DeleteFromDisk(False)
                         Exit Sub
                     Catch ex As Exception
                         Startup.App.Message(String.Format("Error attempting to download the specified address book.||    Error: {0}", ex.Message()), Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
+                        If destFile.ExistsOnDisk.Item1 Then destFile.DeleteFromDisk(False)
                         Exit Sub
                     End Try
 
                     Dim book As AddressBook = AddressBooks.Load(destFile)
+                    If destFile.ExistsOnDisk.Item1 Then destFile.DeleteFromDisk(False)
                     If book Is Nothing Then
                         Startup.App.Message("While the URL appears to be valid, Address Book itself isn't.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "\t\", "|")
                     Else
@@ -534,7 +537,7 @@ Namespace Forms
 
             If syncType = SyncTypes.Test Then
                 destFile = Startup.App.Locations.GetTempFile("jso", "tmp", True)
-                If destFile.IsEmpty(True) Then Startup.App.Message("Error asking the operating system if it could create a temporary empty file.|Ensure WoLEX3 has write permissions to the system's Temp directory.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
+                If destFile.IsEmpty(True) Then Startup.App.Message("Error asking the operating system if it could create a temporary empty file.|Ensure WoLEX3 has write permissions to the system's Temp directory.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|") : Return Nothing
             Else
                 Dim fileName As String = System.IO.Path.GetFileName(book.RemoteSource.Url())
                 If Not fileName.IsEmpty(True) Then fileName = fileName.MakeFilesystemLegal(False)
