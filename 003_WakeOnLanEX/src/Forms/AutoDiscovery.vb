@@ -19,7 +19,6 @@ Namespace Forms
         Private threadResolveHostNames As Threading.Thread
 
         Private Delegate Sub DisplayArpEntriesDelegate()
-        Private Delegate Sub ResolveHostNamesDelegate()
 
         Friend Class Adapter
 #Region " Properties "
@@ -286,7 +285,7 @@ Namespace Forms
             If e.Item.Checked Then
                 ' SelectedEntries holds the AdapterEntry objects from item tags, in the order they
                 ' were checked. cmdAdd is enabled only while it holds any.
-                SelectedEntries.Add(entry)
+                If Not SelectedEntries.Contains(entry) Then SelectedEntries.Add(entry)
             Else
                 SelectedEntries.Remove(entry)
             End If
@@ -391,9 +390,12 @@ Namespace Forms
             getArpEntriesFailureDueToTimeout = False
             Dim process As Process
             Dim processExited As Boolean
+            Dim outputTask As Threading.Tasks.Task(Of String)
             Try
                 startInfo.RedirectStandardOutput = True
                 process = Diagnostics.Process.Start(startInfo)
+                ' The output is read while waiting, so arp.exe never blocks on a full pipe.
+                outputTask = process.StandardOutput.ReadToEndAsync()
                 processExited = process.WaitForExit(Common.Settings.Main.Advanced.ArpWaitInterval)
             Catch ex As Exception
                 getArpEntriesFailure = True
@@ -404,6 +406,12 @@ Namespace Forms
             ' milliseconds. This case is flagged separately so the debug text can name the
             ' timeout.
             If Not processExited Then
+                Try
+                    process.Kill()
+                Catch ex As Exception
+                    ' no action
+                End Try
+                process.Dispose()
                 getArpEntriesFailure = True
                 getArpEntriesFailureDueToTimeout = True
                 getArpEntriesFailureMessage = "Error was: Arp.exe timed out. Maybe increase interval in Settings>Advanced?"
@@ -412,7 +420,8 @@ Namespace Forms
             ' arp output is split on CR after folding CRLF into CR, so each table row becomes one
             ' element; rows of four characters or fewer, including blank ones, are skipped by the
             ' length check below.
-            Dim lines As String() = process.StandardOutput.ReadToEnd().Replace(vbNewLine, vbCr).Split(vbCr)
+            Dim lines As String() = outputTask.Result.Replace(vbNewLine, vbCr).Split(vbCr)
+            process.Dispose()
             Dim output As New List(Of Adapter)()
             Dim currentAdapter As Adapter = Nothing
             If lines.Length > 1 Then
@@ -473,11 +482,16 @@ Namespace Forms
             startInfo.WindowStyle = ProcessWindowStyle.Hidden
             startInfo.CreateNoWindow = True
             Dim process As Process = Nothing
+            Dim outputTask As Threading.Tasks.Task(Of String) = Nothing
             Try
                 startInfo.RedirectStandardOutput = True
                 startInfo.RedirectStandardError = True
                 process = Diagnostics.Process.Start(startInfo)
-                process.WaitForExit(Common.Settings.Main.Advanced.ArpWaitInterval)
+                ' The output is read while waiting, so arp.exe never blocks on a full pipe.
+                outputTask = process.StandardOutput.ReadToEndAsync()
+                If Not process.WaitForExit(Common.Settings.Main.Advanced.ArpWaitInterval) Then
+                    process.Kill()
+                End If
             Catch ex As Exception
                 ' no action
             End Try
@@ -500,9 +514,9 @@ Namespace Forms
                                   vbNewLine)
             text &= String.Format("STANDARD OUTPUT{0}===============", vbNewLine)
             Try
-                ' If Process.Start failed, process is Nothing and this read throws. The exception
+                ' If Process.Start failed, outputTask is Nothing and this read throws. The exception
                 ' text is then copied in place of the output.
-                text &= String.Format("{0}", process.StandardOutput.ReadToEnd)
+                text &= String.Format("{0}", outputTask.Result)
             Catch ex As Exception
                 text &= String.Format("Getting during GetArpEntriesForDebugging (Standard Output):{0}    {1}", vbNewLine, ex.Message)
             End Try
@@ -515,6 +529,7 @@ Namespace Forms
             Catch ex As Exception
                 text &= String.Format("Getting during GetArpEntriesForDebugging (Standard Error):{0}    {1}", vbNewLine, ex.Message)
             End Try
+            If process IsNot Nothing Then process.Dispose()
 
             Try
                 text.ToClipboard(TextDataFormat.Text, 4)
@@ -667,32 +682,43 @@ Namespace Forms
 #End Region
 
         Private Sub ResolveHostNames()
-            ' The link starts a thread, but that thread only posts this call. The loop itself runs
-            ' on the UI thread, so list items are touched directly.
-            If Me.InvokeRequired Then
-                Dim del As New ResolveHostNamesDelegate(AddressOf ResolveHostNames)
-                Me.BeginInvoke(del)
-                Exit Sub
-            End If
-
-            Cursor = Cursors.WaitCursor
-            lnkGetHostNamesForIPs.Enabled = False
-            For idx As Integer = 0 To lvwEntries.Items.Count - 1
-                ' Checked before and after each lookup so that nothing is written to a disposed
-                ' form.
-                If Me.IsDisposed Then Exit Sub
-                Dim entry As AdapterEntry = lvwEntries.Items(idx).Tag
-                Dim hostName As String = HostNames.ResolveFromIP(entry.InternetAddress)
-                If Me.IsDisposed Then Exit Sub
-                ' Only a real name is stored for use as the device name. The cell below still
-                ' shows whatever came back, including "-" or error text.
-                If hostName.IsNotEmpty AndAlso Not (hostName = "-" OrElse hostName.StartsWith("Error")) Then
-                    entry.HostName = hostName
-                End If
-                lvwEntries.Items(idx).SubItems(1).Text = hostName
-            Next
-            Cursor = Cursors.Default
-            lnkGetHostNamesForIPs.Enabled = True
+            ' The link starts a thread that runs this loop. The lookups run on that thread, while
+            ' list items and controls are touched on the UI thread through Invoke.
+            Dim entries As New List(Of AdapterEntry)()
+            Try
+                Me.Invoke(New MethodInvoker(Sub()
+                                                Cursor = Cursors.WaitCursor
+                                                lnkGetHostNamesForIPs.Enabled = False
+                                                For Each item As ListViewItem In lvwEntries.Items
+                                                    entries.Add(item.Tag)
+                                                Next
+                                            End Sub))
+                For idx As Integer = 0 To entries.Count - 1
+                    ' Checked before and after each lookup so that nothing is written to a disposed
+                    ' form.
+                    If Me.IsDisposed Then Exit Sub
+                    Dim entry As AdapterEntry = entries(idx)
+                    Dim hostName As String = HostNames.ResolveFromIP(entry.InternetAddress)
+                    If Me.IsDisposed Then Exit Sub
+                    ' Only a real name is stored for use as the device name. The cell below still
+                    ' shows whatever came back, including "-" or error text.
+                    If hostName.IsNotEmpty AndAlso Not (hostName = "-" OrElse hostName.StartsWith("Error")) Then
+                        entry.HostName = hostName
+                    End If
+                    Dim index As Integer = idx
+                    Me.Invoke(New MethodInvoker(Sub()
+                                                    If index < lvwEntries.Items.Count AndAlso lvwEntries.Items(index).Tag Is entry Then
+                                                        lvwEntries.Items(index).SubItems(1).Text = hostName
+                                                    End If
+                                                End Sub))
+                Next
+                Me.Invoke(New MethodInvoker(Sub()
+                                                Cursor = Cursors.Default
+                                                lnkGetHostNamesForIPs.Enabled = True
+                                            End Sub))
+            Catch ex As InvalidOperationException
+                ' The form was closed while the lookups ran.
+            End Try
         End Sub
 
         Private Sub SetPleaseWaitBanner(ByVal visible As Boolean)
