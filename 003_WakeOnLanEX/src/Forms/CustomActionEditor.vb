@@ -3,6 +3,7 @@ Friend Class CustomActionEditor
 
     Private SelectedAction As Types.CustomAction
     Private UserFired As Boolean
+    Private OriginalValues As New List(Of KeyValuePair(Of Types.CustomAction, String()))
 
 #Region "Form Methods"
 
@@ -46,6 +47,13 @@ Friend Class CustomActionEditor
         For Each ts As ToolStripMenuItem In ctxParameters.Items
             ' Removes the handlers added in Load, one per menu item.
             RemoveHandler ts.Click, AddressOf ParameterCode_Click
+        Next
+
+        ' put back the values of existing actions when closing without saving
+        For Each entry As KeyValuePair(Of Types.CustomAction, String()) In OriginalValues
+            entry.Key.Name = entry.Value(0)
+            entry.Key.Filename = entry.Value(1)
+            entry.Key.Parameters = entry.Value(2)
         Next
 
         ' remove the static reference to this CustomList
@@ -214,6 +222,7 @@ Friend Class CustomActionEditor
         SaveActions()
         ' Save runs only after SaveActions has replaced the collection with the list contents.
         Core.Actions.Save()
+        OriginalValues.Clear()
 
         ' update the main screen actions
         Core.Actions.Display()
@@ -245,8 +254,10 @@ Friend Class CustomActionEditor
             ' add items to the container
             For Each CustomAction In Core.Actions.Custom
                 ' Tag holds the same object that sits in Core.Actions.Custom, so edits in the text
-                ' boxes change it directly. Cancel only drops added, removed or reordered actions,
-                ' because the collection is rebuilt in SaveActions and nothing else writes it.
+                ' boxes change it directly; closing without saving puts the recorded values back.
+                ' Added, removed or reordered actions are dropped because the collection is rebuilt
+                ' in SaveActions and nothing else writes it.
+                OriginalValues.Add(New KeyValuePair(Of Types.CustomAction, String())(CustomAction, New String() {CustomAction.Name, CustomAction.Filename, CustomAction.Parameters}))
                 lviCustomAction = New ListViewItem(CustomAction.Name) With {.Tag = CustomAction}
                 lvwActions.Items.Add(lviCustomAction)
             Next
