@@ -303,7 +303,7 @@ Partial Friend Class DeviceEditor
 
     Private Sub lvwHistory_Items_DoubleClick(sender As Object, e As MouseEventArgs) Handles lvwHistory_Items.DoubleClick
         ' Nothing to show when the history list is empty.
-        If lvwHistory_Items.Items.Count = 0 Then Return
+        If lvwHistory_Items.SelectedItems.Count = 0 Then Return
         Startup.App.Message(String.Format("{0}|{1}{2}", lvwHistory_Items.SelectedItems(0).Text, vbTab, lvwHistory_Items.SelectedItems(0).SubItems(1).Text), "History Item", MessageBoxButtons.OK, MessageBoxIcon.Information, "\t\", "|")
     End Sub
 
