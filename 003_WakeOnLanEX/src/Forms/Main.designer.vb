@@ -615,7 +615,7 @@ Partial Class Main
         Me.tbrMain_Action_Custom_EditList.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.tbrMain_Action_Custom_EditList.Image = My.Resources.Resources.gearwheel_edit
         Me.tbrMain_Action_Custom_EditList.Name = "tbrMain_Action_Custom_EditList"
-        Me.tbrMain_Action_Custom_EditList.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
+        Me.tbrMain_Action_Custom_EditList.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.tbrMain_Action_Custom_EditList.Size = New System.Drawing.Size(167, 22)
         Me.tbrMain_Action_Custom_EditList.Text = "Edit List..."
         Me.tbrMain_Action_Custom_EditList.ToolTipText = "Edit the Custom Actions list..."
