@@ -34,10 +34,10 @@ Namespace Forms
 		End Property
 
 		''' <summary>
-		''' The optional arguments default to concrete values, so the overrides are always set.
-		''' Settings apply only when a caller passes Nothing explicitly.
+		''' The optional arguments default to Nothing, so an override is set only when a caller
+		''' passes a value. Otherwise the settings apply.
 		''' </summary>
-		Public Sub New(ByVal device As Types.Device, ByVal displayText As String, ByVal imageKey As String, Optional ByVal notificationPosition As Types.SettingsClasses.Gui.NotificationPositions? = Types.SettingsClasses.Gui.NotificationPositions.BottomRight, Optional ByVal notificationBackgroundStyle As Types.SettingsClasses.Gui.NotificationBackgroundStyle? = Types.SettingsClasses.Gui.NotificationBackgroundStyle.Glass, Optional ByVal notificationIconStyle As Types.SettingsClasses.Gui.NotificationIconStyle? = Types.SettingsClasses.Gui.NotificationIconStyle.Glass)
+		Public Sub New(ByVal device As Types.Device, ByVal displayText As String, ByVal imageKey As String, Optional ByVal notificationPosition As Types.SettingsClasses.Gui.NotificationPositions? = Nothing, Optional ByVal notificationBackgroundStyle As Types.SettingsClasses.Gui.NotificationBackgroundStyle? = Nothing, Optional ByVal notificationIconStyle As Types.SettingsClasses.Gui.NotificationIconStyle? = Nothing)
 			InitializeComponent()
 
 			Me.device = device
@@ -103,8 +103,9 @@ Namespace Forms
 					Me.Opacity += 0.02F
 				Else
 					tmrFade.Enabled = False
-					' The display time starts only once the popup is fully faded in.
-					tmrCloseWindow.Enabled = True
+					' The display time starts only once the popup is fully faded in. As without
+					' fading, a zero setting leaves the timer off.
+					If Common.Settings.Main.Gui.ShowNotificationInterval > 0 Then tmrCloseWindow.Enabled = True
 					Me.WindowState = FormWindowState.Normal
 					MyBase.Show()
 					Me.Visible = True
