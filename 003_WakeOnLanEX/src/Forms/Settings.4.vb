@@ -85,18 +85,19 @@ Namespace Forms
 			graMenu.BackColor = If(active, FW.MetroBackend.ActiveTheme.Colors.Accent, FW.MetroBackend.ActiveTheme.Colors.ControlLightLight)
 			graBottom.BackColor = If(active, FW.MetroBackend.ActiveTheme.Colors.AccentLight, FW.MetroBackend.ActiveTheme.Colors.ControlLightLight)
 
-			' Menu links are recoloured only when inactive: the current link gets a white
-			' background, and the others get white text on transparent.
-			If Not active Then
-				For Each ctl As Control In graMenu.Controls
-					If TypeOf ctl Is LinkLabel Then
-						Dim menuItemLinkLabel As LinkLabel = DirectCast(ctl, LinkLabel)
-						menuItemLinkLabel.ActiveLinkColor = If(menuItemLinkLabel Is activeLinkLabel, FW.MetroBackend.ActiveTheme.Colors.Accent, Color.White)
-						menuItemLinkLabel.LinkColor = If(menuItemLinkLabel Is activeLinkLabel, FW.MetroBackend.ActiveTheme.Colors.ControlLightLight, Color.White)
-						menuItemLinkLabel.BackColor = If(menuItemLinkLabel Is activeLinkLabel, Color.White, Color.Transparent)
-					End If
-				Next
-			End If
+			' Menu links are recoloured in both states: the current link gets a white
+			' background, and the others get transparent backgrounds with white text when
+			' active or accent text when inactive. The current link's text is accent while
+			' active, as the menu sets it.
+			Dim otherLinkColor As Color = If(active, Color.White, FW.MetroBackend.ActiveTheme.Colors.Accent)
+			For Each ctl As Control In graMenu.Controls
+				If TypeOf ctl Is LinkLabel Then
+					Dim menuItemLinkLabel As LinkLabel = DirectCast(ctl, LinkLabel)
+					menuItemLinkLabel.ActiveLinkColor = If(menuItemLinkLabel Is activeLinkLabel, FW.MetroBackend.ActiveTheme.Colors.Accent, otherLinkColor)
+					menuItemLinkLabel.LinkColor = If(menuItemLinkLabel Is activeLinkLabel, If(active, FW.MetroBackend.ActiveTheme.Colors.Accent, FW.MetroBackend.ActiveTheme.Colors.ControlLightLight), otherLinkColor)
+					menuItemLinkLabel.BackColor = If(menuItemLinkLabel Is activeLinkLabel, Color.White, Color.Transparent)
+				End If
+			Next
 		End Sub
 
 	End Class
