@@ -309,7 +309,7 @@ Partial Class Settings
         Me.numInterface_ShowNotificationWindowInterval.Enabled = False
         Me.numInterface_ShowNotificationWindowInterval.Location = New System.Drawing.Point(269, 65)
         Me.numInterface_ShowNotificationWindowInterval.Maximum = New Decimal(New Integer() {600, 0, 0, 0})
-        Me.numInterface_ShowNotificationWindowInterval.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.numInterface_ShowNotificationWindowInterval.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
         Me.numInterface_ShowNotificationWindowInterval.Name = "numInterface_ShowNotificationWindowInterval"
         Me.numInterface_ShowNotificationWindowInterval.Size = New System.Drawing.Size(59, 22)
         Me.numInterface_ShowNotificationWindowInterval.TabIndex = 4
@@ -1200,7 +1200,7 @@ Partial Class Settings
         '
         Me.tbrAdvanced_StaggerWakeUp_Intervals_11.Name = "tbrAdvanced_StaggerWakeUp_Intervals_11"
         Me.tbrAdvanced_StaggerWakeUp_Intervals_11.Size = New System.Drawing.Size(132, 22)
-        Me.tbrAdvanced_StaggerWakeUp_Intervals_11.Tag = "90000000"
+        Me.tbrAdvanced_StaggerWakeUp_Intervals_11.Tag = "86400000"
         Me.tbrAdvanced_StaggerWakeUp_Intervals_11.Text = "24 hours"
         '
         'labAdvanced_StaggerWakeUp
