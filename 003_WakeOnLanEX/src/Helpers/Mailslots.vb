@@ -77,7 +77,7 @@ Partial Public Class Mailslots
          GENERIC_WRITE, FILE_SHARE_WRITE, secattr, OPEN_EXISTING, _
          FILE_ATTRIBUTE_NORMAL, 0)
         ' Close handle if valid mailslot handle opened    
-        If Not handle.Equals(IntPtr.Zero) Then
+        If Not handle.Equals(New IntPtr(INVALID_HANDLE_VALUE)) Then
             WriteFile(handle, byted, byted.Length, numWritten, 0)
             ' Each call opens its own handle, writes once and closes it, so no handle outlives the
             ' call.
