@@ -174,6 +174,21 @@ Public Class WoLActionsTests
     End Sub
 
     <Fact>
+    Public Sub CommandLine_MacFile_BehindTheEditionCheck_WakesEachRowAtItsAddress()
+        Using listen = Listener(), s As New Session(New JArray(), showWindow:=False)
+            Dim file = Path.Combine(s.Folder, "macs.txt")
+            IO.File.WriteAllLines(file, {"# devices", "name,mac,ip,port", $"PC9,AA:BB:CC:DD:EE:09,127.0.0.1,{PortOf(listen)}"})
+            Common.Features._macFile = True
+            Try
+                Assert.True(s.CommandLine($"/macfile={file}"))
+            Finally
+                Common.Features._macFile = False
+            End Try
+            Assert.Equal({MagicPacket("AA-BB-CC-DD-EE-09")}, Received(listen, 1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CommandLine_UnknownName_KeepsTheWindow()
         Using s As New Session(New JArray(DeviceJson("PC1", Mac1, 9)), showWindow:=False)
             Assert.False(s.CommandLine("/shutdown=nobody"))

@@ -329,7 +329,7 @@ Imports FW.Network
 
 				'Wake up listed devices.
 				For Each dv As Types.Device In devices
-					Dim f = New MagicPacket.Device(dv.Network.MacID) With {.Port = dv.Network.Port, .TotalSends = dv.Network.TotalSends}
+					Dim f = New MagicPacket.Device(dv.Network.MacID) With {.Host = dv.Network.IP, .Port = dv.Network.Port, .TotalSends = dv.Network.TotalSends}
 					f.WakeUp(Nothing)
 				Next
 				'      {Power Action Parameters}
