@@ -37,9 +37,9 @@ Namespace Types.DeviceClasses
 
 		<ComponentModel.EditorBrowsable(ComponentModel.EditorBrowsableState.Advanced), ComponentModel.Browsable(False)>
 		Public Function ShouldSerializeMetrics() As Boolean
-			' Metrics with an empty Size are not written, even when Location is set, so a stored
-			' position alone does not survive a save.
-			Return If(_metrics Is Nothing, False, Not _metrics.Size.IsEmpty)
+			' Metrics are written when either Size or Location is set, so a stored position alone
+			' survives a save.
+			Return If(_metrics Is Nothing, False, Not _metrics.Size.IsEmpty OrElse Not _metrics.Location.IsEmpty)
 		End Function
 
 		<ComponentModel.Browsable(True), ComponentModel.Category(""), ComponentModel.Description("")>
