@@ -63,7 +63,7 @@ Namespace Global.System.Management
     End Class
 
     Friend Class ManagementObjectCollection
-        Implements IEnumerable
+        Implements IEnumerable, IDisposable
 
         Private ReadOnly _items As List(Of ManagementObject)
 
@@ -74,9 +74,15 @@ Namespace Global.System.Management
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _items.GetEnumerator()
         End Function
+
+        ''' <summary> The results hold no handles, so there is nothing to release. </summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Friend Class ManagementBaseObject
+        Implements IDisposable
+
         Protected ReadOnly Properties As Dictionary(Of String, Object)
 
         Friend Sub New(properties As Dictionary(Of String, Object))
@@ -93,6 +99,10 @@ Namespace Global.System.Management
                 Properties(propertyName) = value
             End Set
         End Property
+
+        ''' <summary> The object holds no handles, so there is nothing to release. </summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Friend Class ManagementObject

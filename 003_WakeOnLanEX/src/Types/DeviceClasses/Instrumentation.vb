@@ -336,6 +336,8 @@ Namespace Types.DeviceClasses
 
 			If Startup.IsShuttingDown Then Return
 
+			_status = Statuses.Instrumenting
+
 			' Queues the first poll as soon as the searchers exist.
 			Update
 		End Sub
@@ -402,13 +404,18 @@ Namespace Types.DeviceClasses
 						End If
 					Catch ex As Exception
 					End Try
+
+					objItem.Dispose()
 				Next
+
+				objects.Dispose()
+				objects = Nothing
 			End If
 
 			If Not objectSearcherProcessorInformation Is Nothing Then
-				objects = objectSearcherProcessorInformation.Get()
-
 				Try
+					objects = objectSearcherProcessorInformation.Get()
+
 					' Every returned instance overwrites the previous one, so the values kept are
 					' those of the last instance.
 					For Each objItem As ManagementObject In objects
@@ -416,15 +423,20 @@ Namespace Types.DeviceClasses
 
 						_deviceCpuFrequency = CInt(objItem("ProcessorFrequency"))
 						_deviceCpuUsage = CInt(objItem("PercentProcessorTime"))
+
+						objItem.Dispose()
 					Next
 				Catch ex As Exception
+				Finally
+					objects?.Dispose()
+					objects = Nothing
 				End Try
 			End If
 
 			If Not objectSearcherNetworkInformation Is Nothing Then
-				objects = objectSearcherNetworkInformation.Get()
-
 				Try
+					objects = objectSearcherNetworkInformation.Get()
+
 					For Each objItem As ManagementObject In objects
 						If Startup.IsShuttingDown Then Return
 
@@ -435,8 +447,13 @@ Namespace Types.DeviceClasses
 							_deviceNetworkSentPerSec = CInt(objItem("BytesSentPersec"))
 							_deviceNetworkReceivedPerSec = CInt(objItem("BytesReceivedPersec"))
 						End If
+
+						objItem.Dispose()
 					Next
 				Catch ex As Exception
+				Finally
+					objects?.Dispose()
+					objects = Nothing
 				End Try
 			End If
 		End Sub
@@ -456,6 +473,8 @@ Namespace Types.DeviceClasses
 
 			' Enables the shutdown privilege in this process before the remote method is invoked.
 			FW.Win32.AdvApi32.SetPrivilege("SeShutdownPrivilege", True)
+
+			If managementScope Is Nothing Then Return
 
 			Dim Query As New SelectQuery("Win32_OperatingSystem")
 			' Uses the scope opened by Initialize.
