@@ -195,7 +195,7 @@ Public Class Network
         End Set
     End Property
 
-    Private _SambaNetworkShare As String
+    Private _SambaNetworkShare As String = ""
     <Category("Gui")>
     <Description("A valid path to a network shared location. Allows you to specify more than just a computer. For example, you can link to a network shared device like a video camera, and give it a custom wake action.")>
     <DefaultValue("")>
