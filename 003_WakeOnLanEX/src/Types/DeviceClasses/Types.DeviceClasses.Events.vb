@@ -154,7 +154,7 @@ Namespace Types.DeviceClasses
             End Set
         End Property
 
-        Public Function ShouldSerializeString() As Boolean
+        Public Function ShouldSerializeOnErrorCustomAction() As Boolean
             Return False
         End Function
 
