@@ -252,12 +252,12 @@ Namespace Types.SettingsClasses
         Public Property AutoDiscovery_CopyToClipboard_All_IP As String = "%ip"
 
         ''' <summary>The format to apply to any date-time codes.</summary>
-        ''' <value>The default is <c>"yyyyMMdd-hhmmss"</c>. Use Google to find more codes.</value>
-        <DefaultValue("yyyyMMdd-hhmmss")>
+        ''' <value>The default is <c>"yyyyMMdd-HHmmss"</c>. Use Google to find more codes.</value>
+        <DefaultValue("yyyyMMdd-HHmmss")>
         <Category("Codes")>
-        <Description("The format to apply to any date-time codes. Default: yyyyMMdd-hhmmss. For more codes, do a web-search for: c# datetime format")>
+        <Description("The format to apply to any date-time codes. Default: yyyyMMdd-HHmmss. For more codes, do a web-search for: c# datetime format")>
         <Browsable(True)>
-        Public Property DateTimeFormatting As String = "yyyyMMdd-hhmmss"
+        Public Property DateTimeFormatting As String = "yyyyMMdd-HHmmss"
 
 #End Region
 
