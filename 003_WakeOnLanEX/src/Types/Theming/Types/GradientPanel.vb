@@ -288,6 +288,9 @@ Namespace Types.Theming.Types
             panel.GradientDirection = Me._gradientDirection
             panel.HighlightAlpha = Me._highlightAlpha
             panel.HighlightBottom = Me._highlightBottom
+            If Me._image.Length > 0 Then
+                panel.Image = File.LoadThemeImage(Me._image)
+            End If
             panel.ImageAlignment = Me._imageAlignment
             panel.ImageOffsetX = Me._imageOffsetX
             panel.ImageOffsetY = Me._imageOffsetY
