@@ -210,6 +210,7 @@ Namespace Types.Theming.Types
             listView.GridLines = Me._Gridlines
             listView.FullRowSelect = Me._FullRowSelect
             listView.LabelEdit = Me._LabelWrap
+            listView.LabelWrap = Me._LabelWrap
             listView.View = Me._ViewMode
         End Sub
     End Class
