@@ -192,7 +192,7 @@ Namespace Types
             End Set
         End Property
 
-        Public Function ShouldSerializeString() As Boolean
+        Public Function ShouldSerializeEntries() As Boolean
             Return _entries IsNot Nothing AndAlso _entries.Count > 0
         End Function
 
