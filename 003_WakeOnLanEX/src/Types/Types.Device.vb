@@ -52,6 +52,7 @@ Namespace Types
             Network = New DeviceClasses.Network(Me)
             Instrumentation = New DeviceClasses.Instrumentation(Me)
             ExtendedInstrumentation = New DeviceClasses.ExtendedInstrumentation(Me)
+            Advanced = New DeviceClasses.Advanced(Me)
             Events = New DeviceClasses.Events(Me)
             History = New DeviceClasses.History(Me)
             _InternalState = New DeviceClasses.InternalState(Me)
