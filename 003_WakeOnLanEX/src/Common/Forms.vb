@@ -143,12 +143,9 @@ Namespace Common
 
         Friend Shared Sub ShowPopup(device As Types.Device, displayText As String, imageKey As String)
             ' While a popup is held, this overload drops the request and does not replace the
-            ' existing popup. Its position and styles are fixed and not taken from the settings.
+            ' existing popup. Its position and styles are taken from the settings.
             If Forms.Popup Is Nothing Then
-                Forms.Popup = New WakeOnLanEX.Forms.Popup(device, displayText, imageKey,
-                                              Types.SettingsClasses.Gui.NotificationPositions.BottomRight,
-                                              Types.SettingsClasses.Gui.NotificationBackgroundStyle.Glass,
-                                              Types.SettingsClasses.Gui.NotificationIconStyle.Glass)
+                Forms.Popup = New WakeOnLanEX.Forms.Popup(device, displayText, imageKey)
                 Forms.Popup.Show()
             End If
         End Sub
