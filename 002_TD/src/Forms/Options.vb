@@ -106,7 +106,7 @@ Partial Friend Class Options
 
       ' The Startup tab is never stored; it is the fallback tab on load, so storing it would add
       ' nothing. Dialogs opened with a preselection leave the remembered tab alone.
-      If Startup.AppSettings.Advanced.RememberLastSelectedTabs AndAlso Me.preselection = 0 AndAlso Me.tabMain.SelectedTab IsNot Me.tabMain_Startup Then
+      If Startup.AppSettings.Advanced.RememberLastSelectedTabs AndAlso Me.preselection = PreselectOption.None AndAlso Me.tabMain.SelectedTab IsNot Me.tabMain_Startup Then
          Startup.AppSettings.Session.LastSelectedOptionsTabName = Me.tabMain.SelectedTab.Name
       ElseIf Me.preselection = PreselectOption.None Then
          Startup.AppSettings.Session.LastSelectedOptionsTabName = Nothing
@@ -133,7 +133,7 @@ Partial Friend Class Options
 	
 	Private Sub tabMain_Selected(sender As Object, e As TabControlEventArgs) Handles tabMain.Selected
       ' Keeps the remembered tab current while switching; FormClosing makes the final decision.
-      If Startup.AppSettings.Advanced.RememberLastSelectedTabs AndAlso Me.preselection = 0 Then Startup.AppSettings.Session.LastSelectedOptionsTabName = Me.tabMain.SelectedTab.Name
+      If Startup.AppSettings.Advanced.RememberLastSelectedTabs AndAlso Me.preselection = PreselectOption.None Then Startup.AppSettings.Session.LastSelectedOptionsTabName = Me.tabMain.SelectedTab.Name
 	End Sub
 	
 	Private Sub chkStartup_ShowSystrayIcon_CheckedChanged(sender As Object, e As EventArgs) Handles chkStartup_ShowSystrayIcon.CheckedChanged
