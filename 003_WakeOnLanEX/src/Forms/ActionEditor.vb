@@ -78,7 +78,7 @@ Friend Class ActionEditor
 
 #Region "Window"
 
-    Private Sub CustomList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ActionEditor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         SetAccents(True)
 
@@ -110,15 +110,15 @@ Friend Class ActionEditor
 
     End Sub
 
-    Private Sub EditEntry_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub ActionEditor_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         Me.SetAccents(True)
     End Sub
 
-    Private Sub EditEntry_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub ActionEditor_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Me.SetAccents(False)
     End Sub
 
-    Private Sub CustomList_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ActionEditor_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         For Each ctrl As ToolStripMenuItem In Me.ctxParameters.Items
             RemoveHandler ctrl.Click, AddressOf ParameterCode_Click

@@ -162,13 +162,13 @@ Namespace Forms
             SelectedEntries = New List(Of AdapterEntry)()
             BeginArp()
         End Sub
-        Private Sub EditEntry_Activated( _
+        Private Sub AutoDiscovery_Activated( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs) _
     Handles Me.Activated
             SetAccents(True)
         End Sub
-        Private Sub EditEntry_Deactivate( _
+        Private Sub AutoDiscovery_Deactivate( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs) _
     Handles Me.Deactivate

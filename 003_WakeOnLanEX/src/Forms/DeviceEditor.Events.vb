@@ -101,7 +101,7 @@ Partial Friend Class DeviceEditor
         End Set
     End Property
 
-    Private Sub EditEntry_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub DeviceEditor_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         graBottom.SetupDefaultButtons()
 
         windowButtonHelp = New FW.Forms.Controls.Metro.WindowButtons.HelpButton(True) With {.MarginTop = 1, .ToolTip = "Display the online documentation for this window..."}
@@ -180,15 +180,15 @@ Partial Friend Class DeviceEditor
         userFired = True
     End Sub
 
-    Private Sub EditEntry_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+    Private Sub DeviceEditor_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         SetAccents(True)
     End Sub
 
-    Private Sub EditEntry_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub DeviceEditor_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
         SetAccents(False)
     End Sub
 
-    Private Sub EditEntry_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub DeviceEditor_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Stops the timer so its Tick cannot focus a control on a closing form.
         tmrActivateGeneralName.Enabled = False
         RemoveFormDragger(graMenu, graBottom, panelEvents, panelGeneral, panelHistory, panelInstrumentation, panelNetwork, picNotice, lnkMenu_General, lnkMenu_Network, lnkMenu_Instrumentation, lnkMenu_Events, lnkMenu_History)
