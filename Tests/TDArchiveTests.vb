@@ -269,14 +269,17 @@ Public Class TDArchiveTests
         Assert.Equal({3L, 6L}, Shown())
     End Sub
 
-    ''' <summary> Ticking items of the filter pane, then Reset. </summary>
+    ''' <summary> Ticking items of the filter pane, then Reset; its icons faded out to nothing. </summary>
     <Fact>
-    Public Sub FilterPane_TicksFilter_AndResetShowsAll()
+    Public Sub FilterPane_TicksFilter_AndResetShowsAll_WithItsIconsHidden()
         StartApp()
         Dim main = TD.Common.Forms.Main, handle = main.Handle
         Archive.List = SampleTweets()
         Archive.ObtainFilteringOptionsFromList()
+        _settings.Tweets.ReduceContrastOfFilterIcons = True
+        _settings.Advanced.FilterIconOpacity = 0
         main.SetupGui_Filtering()
+        Assert.Equal(0, CType(main.imlImages.Images(0), Drawing.Bitmap).GetPixel(8, 8).A)
         Archive.Display()
         Assert.Equal(9, Shown().Length)
         main.ItemFilter_HasReplies.Checked = True
@@ -314,7 +317,7 @@ Public Class TDArchiveTests
 
 #Region " Export "
 
-    ''' <summary> Every field is followed by the delimiter; the text is quoted only where it holds the delimiter. </summary>
+    ''' <summary> Every field is followed by the delimiter; the text is quoted only where it holds the delimiter, a quote or a line break, with its quotes doubled. </summary>
     <Fact>
     Public Sub Export_WritesTheShownRows_EachFieldFollowedByTheDelimiter()
         Dim tweets = SampleTweets()
@@ -322,7 +325,7 @@ Public Class TDArchiveTests
         TD.Common.Forms.Main.lvwTweets.ModelFilter = New BrightIdeasSoftware.ModelFilter(Function(t) CType(t, Tweet).TweetId <= 2)
         Dim fileName = Path.Combine(_folder, "shown.csv")
         Assert.True(Export.AsCsv(fileName, True))
-        Assert.Equal({$"1,""My cat, ""Tom"""",{tweets(0).TimeStamp},", $"2,tweet 2,{tweets(1).TimeStamp},"}, File.ReadAllLines(fileName))
+        Assert.Equal({$"1,""My cat, """"Tom"""""",{tweets(0).TimeStamp},", $"2,tweet 2,{tweets(1).TimeStamp},"}, File.ReadAllLines(fileName))
     End Sub
 
 #End Region

@@ -174,6 +174,21 @@ Public Class WoLActionsTests
     End Sub
 
     <Fact>
+    Public Sub CommandLine_MacFile_BehindTheEditionCheck_WakesEachRowAtItsAddress()
+        Using listen = Listener(), s As New Session(New JArray(), showWindow:=False)
+            Dim file = Path.Combine(s.Folder, "macs.txt")
+            IO.File.WriteAllLines(file, {"# devices", "name,mac,ip,port", $"PC9,AA:BB:CC:DD:EE:09,127.0.0.1,{PortOf(listen)}"})
+            Common.Features._macFile = True
+            Try
+                Assert.True(s.CommandLine($"/macfile={file}"))
+            Finally
+                Common.Features._macFile = False
+            End Try
+            Assert.Equal({MagicPacket("AA-BB-CC-DD-EE-09")}, Received(listen, 1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CommandLine_UnknownName_KeepsTheWindow()
         Using s As New Session(New JArray(DeviceJson("PC1", Mac1, 9)), showWindow:=False)
             Assert.False(s.CommandLine("/shutdown=nobody"))
@@ -222,7 +237,7 @@ Public Class WoLActionsTests
     End Sub
 
     <Fact>
-    Public Sub ActionEditor_Save_WritesTheList_AndRebuildsTheMenus()
+    Public Sub ActionEditor_Save_WritesTheList_AndRebuildsTheMenus_CancelPutsBackTheEdits()
         Using s As New Session(New JArray(DeviceJson("PC1", Mac1, 9)))
             Using editor As New WakeOnLanEX.Forms.ActionEditor()
                 editor.Show()
@@ -238,6 +253,15 @@ Public Class WoLActionsTests
             Assert.Equal("echo", sendItem.Text)
             Assert.Equal(Keys.Control Or Keys.D1, sendItem.ShortcutKeys)
             Assert.Equal("echo", s.Main.ctxAddressBook_Custom.DropDownItems(0).Text)
+
+            Using editor As New WakeOnLanEX.Forms.ActionEditor()
+                editor.Show()
+                editor.txtName.Text = "renamed"
+                editor.txtApplication.Text = "/bin/true"
+                editor.cmdCancel.PerformClick()
+                editor.Close()
+            End Using
+            Assert.Equal({"echo", "/bin/sh"}, {Core.Actions.Custom(0).Name, Core.Actions.Custom(0).Filename})
         End Using
     End Sub
 
