@@ -14,6 +14,9 @@ Partial Class VerticalTabPage
                 If _watermarkImageProcessed IsNot Nothing Then
                     _watermarkImageProcessed.Dispose()
                 End If
+                If _imageCold IsNot Nothing Then
+                    _imageCold.Dispose()
+                End If
                 If components IsNot Nothing Then components.Dispose()
             End If
         Finally

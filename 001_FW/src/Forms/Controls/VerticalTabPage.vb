@@ -205,13 +205,6 @@ Partial Public Class VerticalTabPage
         Me.SetStyle(ControlStyles.SupportsTransparentBackColor, False)
     End Sub
 
-    Private Sub VerticalTabPage_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
-        If _imageCold IsNot Nothing Then _imageCold.Dispose()
-        _imageCold = Nothing
-        If _watermarkImageProcessed IsNot Nothing Then _watermarkImageProcessed.Dispose()
-        _watermarkImageProcessed = Nothing
-    End Sub
-
     Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
         ' The watermark is drawn as background, so child controls paint over it.
         MyBase.OnPaintBackground(e)
