@@ -118,7 +118,24 @@ Public Class TDMiscTests
     End Sub
 
     <Fact>
-    Public Sub PurgeShortcut_RemovesTheSelectedTweetFromTheSavedArchive()
+    Public Sub CustomFilter_PickedOperator_IsWrittenToTheRowsFilter()
+        Using s As New TDSession()
+            Using window As New TD.Forms.CustomFilter()
+                window.Show()
+                Dim row = window.tvwFilters.Items(1)
+                Dim filter = DirectCast(row.Tag, TD.Types.Filter)
+                Dim cell = row.SubItems(1).Bounds
+                GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(window.tvwFilters, New Object() {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 4, cell.Y + 4, 0)})
+                window.tvwFilters.Controls.OfType(Of FW.Forms.Controls.ComboBoxEx)().Single().SelectItemByData(TD.Types.Filter.GeneralComparison.NotEqual)
+                window.tvwFilters.FinishCellEdit(False)
+                Assert.Equal(TD.Types.Filter.GeneralComparison.NotEqual, filter.Comparison)
+                Assert.Equal("NotEqual", row.SubItems(1).Text)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PurgeShortcut_RemovesTheSelectedTweetFromTheSavedArchive_AndASaveAskedDuringTheWriteIsKept()
         Using s As New TDSession()
             Dim tweets = s.Archive("keep me", "purge me", "keep me too")
             TD.Executive.SaveArchive()
@@ -136,6 +153,18 @@ Public Class TDMiscTests
             TD.Executive.PerformAnyRequiredSaves()
             TDSession.PumpUntil(Function() s.SavedIds().Length = 2)
             Assert.Equal({500L, 502L}, s.SavedIds())
+
+            ' A save asked for while the archive is being written stays pending for the next pass.
+            TD.Executive.IsSavingEvent.WaitOne(5000)
+            Dim pass As New Threading.Thread(AddressOf TD.Executive.PerformAnyRequiredSaves)
+            SyncLock Archive.List
+                TD.Executive.SaveArchive()
+                pass.Start()
+                TDSession.PumpUntil(Function() (pass.ThreadState And Threading.ThreadState.WaitSleepJoin) <> 0)
+                TD.Executive.SaveArchive()
+            End SyncLock
+            pass.Join()
+            Assert.True(TD.Executive.ArchiveMarkedForSave)
         End Using
     End Sub
 

@@ -73,16 +73,16 @@ Friend Class Executive
             IsSavingEvent.Reset()
 
 
+            ' Each flag is cleared before its file is written, so a Save* call made during the
+            ' write marks it again for the next pass.
             If ArchiveMarkedForSave Then
-                TD.Twitter.Archive.Save()
-                ' Cleared only after Save returns, so the pending indicator stays visible
-                ' while the file is written.
                 ArchiveMarkedForSave = False
+                TD.Twitter.Archive.Save()
             End If
 
             If QueueMarkedForSave Then
-                TD.Twitter.Queue.Save()
                 QueueMarkedForSave = False
+                TD.Twitter.Queue.Save()
             End If
 
             IsSavingEvent.Set()

@@ -84,7 +84,10 @@ Friend Class CustomFilter
         ' behaviour comes back afterwards.
         Me.isCellEditing = False
 
-
+        ' A confirmed operator edit is written to the row's filter; a cancelled one leaves it.
+        If Not e.Cancel AndAlso e.Column Is tvwFilters_Operator AndAlso TypeOf e.Control Is ComboBoxEx Then
+            DirectCast(e.RowObject, Filter).Comparison = DirectCast(DirectCast(e.Control, ComboBoxEx).SelectedItemData, Filter.GeneralComparison)
+        End If
     End Sub
 
     Private Sub tvwFilters_CellEditFinished(sender As Object, e As CellEditEventArgs) Handles tvwFilters.CellEditFinished
