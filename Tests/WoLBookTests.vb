@@ -205,6 +205,18 @@ Public Class WoLBookTests
     End Sub
 
     <Fact>
+    Public Sub EditEntry_Cancel_PutsBackTheGridsEdits()
+        Dim entry As New WakeOnLanEX.Types.AddressBookEntry With {.Name = "Printer", .Port = 9}
+        Using window As New WakeOnLanEX.Forms.EditEntry(WakeOnLanEX.Enumerations.EditType.EditEntry, entry)
+            window.Show()
+            ' The property grid writes an edit through the entry's property descriptor.
+            System.ComponentModel.TypeDescriptor.GetProperties(entry)("Name").SetValue(entry, "Renamed")
+            window.graBottom.Button1.PerformClick()
+        End Using
+        Assert.Equal(("Printer", 9), (entry.Name, entry.Port))
+    End Sub
+
+    <Fact>
     Public Sub Editor_EditMode_ChangesTheDeviceInPlace()
         Dim device = NewDevice("Old name", "00-11-22-33-44-55", "127.0.0.1")
         Core.Devices.Add(device)
@@ -215,6 +227,34 @@ Public Class WoLBookTests
         editor.cmdSave.PerformClick()
 
         Assert.Equal("New name", Assert.Single(Book.Entries).General.Name)
+    End Sub
+
+    <Fact>
+    Public Sub Editor_FrontendLink_OpensTheTypedAddress_BehindTheEditionCheck()
+        Dim device = NewDevice("Router", "00-11-22-33-44-55", "127.0.0.1")
+        device.General.Frontend = "saved.invalid"
+        Core.Devices.Add(device)
+        ' A stand-in opener first on the PATH records the address it is given.
+        Dim opener = Path.Combine(_folder, "xdg-open"), opened = Path.Combine(_folder, "opened.txt")
+        File.WriteAllText(opener, $"#!/bin/sh{vbLf}echo ""$1"" >> '{opened}'{vbLf}")
+        Process.Start("chmod", $"+x '{opener}'").WaitForExit()
+        Dim searchPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", _folder & Path.PathSeparator & searchPath)
+        Common.Features._gotoFrontend = True
+        Try
+            Dim editor = OpenEditor(WakeOnLanEX.Enumerations.EditType.EditEntry, device)
+            editor.txtGeneral_Frontend.Text = "%ip:8080"
+            Dim link = editor.lnkGeneral_Frontend
+            MessagesShownBy(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(link.Links(0))}))
+            Dim watch = Stopwatch.StartNew()
+            While Not File.Exists(opened) AndAlso watch.Elapsed.TotalSeconds < 10
+                Application.DoEvents()
+            End While
+        Finally
+            Common.Features._gotoFrontend = False
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+        Assert.Equal("http://127.0.0.1:8080", File.ReadAllLines(opened).Single())
     End Sub
 
     <Fact>

@@ -463,13 +463,32 @@ Public Class WoLSettingsTests
     End Sub
 
     <Fact>
-    Public Sub InstrumentationCounters_ListThisMachinesCategories()
+    Public Sub InstrumentationCounters_ListThisMachinesCategories_OnceWhenRefreshedWhileListing()
         Using s As New Session(licensed:=True)
             Dim device As New WakeOnLanEX.Types.Device(Core.AddressBooks.List(0))
             device.Network.IP = "127.0.0.1"
+            ' Refreshed while a slow read still runs, it lists each category once.
             Using window As New WakeOnLanEX.Forms.InstrumentationCounters(device)
-                window.GetType().GetMethod("doEnumeratePerformanceCounterCategories", InstanceMembers).Invoke(window, Nothing)
+                Dim release As New Threading.ManualResetEvent(False)
+                Dim slow As New System.ComponentModel.BackgroundWorker()
+                AddHandler slow.DoWork, Sub() release.WaitOne(10000)
+                ' Set through the WithEvents property, so the window's own handlers run after the wait.
+                Dim worker = window.GetType().GetProperty("bkgWorker", InstanceMembers)
+                worker.SetValue(window, slow)
+                slow.RunWorkerAsync()
+                WoLBookTests.MessagesShownBy(Sub()
+                                                 window.GetType().GetMethod("EnumeratePerformanceCounterCategories", InstanceMembers).Invoke(window, Nothing)
+                                                 Dim refreshed = CType(worker.GetValue(window), System.ComponentModel.BackgroundWorker)
+                                                 While refreshed IsNot slow AndAlso refreshed.IsBusy
+                                                     Application.DoEvents()
+                                                 End While
+                                                 release.Set()
+                                                 While slow.IsBusy
+                                                     Application.DoEvents()
+                                                 End While
+                                             End Sub)
                 Dim categories = CType(window.GetType().GetField("performanceCounters", InstanceMembers).GetValue(window), List(Of WakeOnLanEX.Types.Instrumentation.PerfCounterCategory))
+                Assert.Equal(categories.Count, categories.Select(Function(c) c.Category).Distinct().Count())
                 Dim processor = categories.Single(Function(c) c.Category = "Processor")
                 Assert.Contains("_Total", processor.Counters.Single().Instances)
                 Assert.NotEmpty(processor.Counters.Single().Counters)

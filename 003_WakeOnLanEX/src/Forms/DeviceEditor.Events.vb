@@ -222,9 +222,12 @@ Partial Friend Class DeviceEditor
     End Sub
 
     Private Sub lnkGeneral_Frontend_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkGeneral_Frontend.LinkClicked
+        ' The address is launched as typed, through a copy of the device, before it is saved.
+        Dim typed As Device = _device.Duplicate()
+        typed.General.Frontend = txtGeneral_Frontend.Text
         If txtGeneral_Frontend.Text.IsEmpty(True) Then
             Messages.DeviceEditor.FrontendIsEmpty()
-        ElseIf Not Frontend.Launch(_device) Then
+        ElseIf Not Frontend.Launch(typed) Then
             Startup.App.Message("There was an error attempting to launch the system's default web-browser.", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
         End If
     End Sub

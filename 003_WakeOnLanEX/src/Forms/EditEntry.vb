@@ -5,6 +5,7 @@ Friend Class EditEntry
 
     Private _editType As EditType = WakeOnLanEX.Enumerations.EditType.AddEntry
     Private _entry As Types.AddressBookEntry
+    Private _saved As Types.AddressBookEntry
 
     Public Sub New(ByVal editType As EditType, ByRef entry As Types.AddressBookEntry)
 
@@ -32,11 +33,12 @@ Friend Class EditEntry
         Else
 
             Me.Text = "Edit Entry: " & Me._entry.Name
+            Me._saved = Me._entry.Clone()
 
         End If
 
-        ' The grid writes changes straight into this entry object, and Cancel only closes the
-        ' form.
+        ' The grid writes changes straight into this entry object. An edited entry is put back
+        ' from _saved when the form closes without OK.
         prpGrid.SelectedObject = Me._entry
         prpGrid.Focus()
 
@@ -47,6 +49,12 @@ Friend Class EditEntry
     Private Sub EditEntry_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Common.Forms.EditEntry = Nothing
+
+        If Me._saved IsNot Nothing Then
+            For Each p As Reflection.PropertyInfo In GetType(Types.AddressBookEntry).GetProperties()
+                If p.CanWrite Then p.SetValue(Me._entry, p.GetValue(Me._saved, Nothing), Nothing)
+            Next
+        End If
 
     End Sub
 
@@ -72,6 +80,8 @@ Friend Class EditEntry
 
         End If
 
+        ' OK keeps the edits.
+        Me._saved = Nothing
         Core.AddressBooks.Save()
         Core.Devices.Display(Common.Forms.Main.lvwAddressBook)
 

@@ -149,6 +149,9 @@ Public Class InstrumentationCounters : Inherits MetroForm
     End Sub
 
     Private Sub bkgWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bkgWorker.RunWorkerCompleted
+        ' A failed enumeration is reported; the categories read before the failure are still listed.
+        If e.Error IsNot Nothing Then Call Startup.App.Message(e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, "\t\", "|")
+
         ' Add items to listview...
         Call Me.PopulateCategories()
 
@@ -207,6 +210,9 @@ Public Class InstrumentationCounters : Inherits MetroForm
     End Sub
 
     Private Sub EnumeratePerformanceCounterCategories()
+        ' A refresh while the worker still fills the list is ignored, so two workers never share it.
+        If Me.bkgWorker IsNot Nothing AndAlso Me.bkgWorker.IsBusy Then Exit Sub
+
         ' First of all... enumerate all network system categories...
         Me.performanceCounters.Clear()
 

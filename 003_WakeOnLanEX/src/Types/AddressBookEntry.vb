@@ -244,6 +244,11 @@ Namespace Types
             Return device
         End Function
 
+        ''' <summary> A copy of this entry, kept by the edit form to put the entry back on cancel. </summary>
+        Friend Function Clone() As AddressBookEntry
+            Return DirectCast(MemberwiseClone(), AddressBookEntry)
+        End Function
+
     End Class
 
 End Namespace
