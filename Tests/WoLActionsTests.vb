@@ -68,7 +68,7 @@ Public Class WoLActionsTests
     End Function
 
     ''' <summary>The lines of the file once it has <paramref name="count"/> of them (10 seconds at most).</summary>
-    Private Shared Function LinesOf(file As String, count As Integer) As String()
+    Friend Shared Function LinesOf(file As String, count As Integer) As String()
         Dim watch = Stopwatch.StartNew()
         Dim lines As String() = {}
         Do

@@ -246,15 +246,11 @@ Public Class WoLBookTests
             editor.txtGeneral_Frontend.Text = "%ip:8080"
             Dim link = editor.lnkGeneral_Frontend
             MessagesShownBy(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(link.Links(0))}))
-            Dim watch = Stopwatch.StartNew()
-            While Not File.Exists(opened) AndAlso watch.Elapsed.TotalSeconds < 10
-                Application.DoEvents()
-            End While
         Finally
             Common.Features._gotoFrontend = False
             Environment.SetEnvironmentVariable("PATH", searchPath)
         End Try
-        Assert.Equal("http://127.0.0.1:8080", File.ReadAllLines(opened).Single())
+        Assert.Equal({"http://127.0.0.1:8080"}, WoLActionsTests.LinesOf(opened, 1))
     End Sub
 
     <Fact>
